@@ -1,0 +1,50 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnNewNetworkPlace As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripLabel2 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SpeedTestToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TS_SendWakeOnLAN As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CreateVNCDesktopShortcutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WaitPanel As System.Windows.Forms.Panel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents SetPasswordsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CaptureScreenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SplitContainer2 As System.Windows.Forms.SplitContainer
+    Friend WithEvents NavigatorMenuItem1 As PureComponents.ActionSet.Navigators.Items.NavigatorMenuItem
+    Friend WithEvents NavigatorMenuSection1 As PureComponents.ActionSet.Navigators.Items.NavigatorMenuSection
+    Friend WithEvents NavigatorMenuItem2 As PureComponents.ActionSet.Navigators.Items.NavigatorMenuItem
+    Friend WithEvents VNCToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RDPToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SSHToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NavigatorMenuItem3 As PureComponents.ActionSet.Navigators.Items.NavigatorMenuItem
+    Friend WithEvents NavigatorsThemeController1 As PureComponents.ActionSet.Navigators.NavigatorsThemeController
+    Friend WithEvents ExportComputersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FromGroupsxmlFileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem24 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ImportOldCoonectionLogsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NavigatorGroupItemContainer7 As PureComponents.ActionSet.Navigators.Items.NavigatorGroupItemContainer
+    Friend WithEvents NavigatorGroupItemContainerPanel7 As PureComponents.ActionSet.Navigators.Items.NavigatorGroupItemContainerPanel
+    Friend WithEvents DefaultConnectActiomToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tbRefreshGroups As System.Windows.Forms.ToolStripButton
+    Friend WithEvents QuickMaintenanceLogToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem26 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents RefreshComputerDataToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UpdateMACAddressesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RescanSelectedComputerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Clients7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RefreshCommentFromADToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUseActiveDirectory As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ActiveDirectoryPickerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ManualEntryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ActiveDirectoryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NavigatorMenuItem4 As PureComponents.ActionSet.Navigators.Items.NavigatorMenuItem
+    Friend WithEvents NavigatorMenuItem5 As PureComponents.ActionSet.Navigators.Items.NavigatorMenuItem
+    Friend WithEvents ButtonItem1 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ColumnHeader15 As DevComponents.AdvTree.ColumnHeader
+    Friend WithEvents ColumnHeader16 As DevComponents.AdvTree.ColumnHeader
+    Friend WithEvents OutlookNavigator1 As PureComponents.ActionSet.Navigators.OutlookNavigator
+End Class

@@ -1,0 +1,54 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader12 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader6 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader7 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader8 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader9 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader10 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader11 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader13 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader14 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents miniToolStrip As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripDropDownButton1 As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents AddManuallyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ActiveDirectoryPickerToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ActiveDirectorySearrchToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmdVNC As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdRDP As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdSSH As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdTelnet As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdSnapshot As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmdRefresh As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip3 As System.Windows.Forms.ToolStrip
+    Friend WithEvents GetVerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IPNetworkScanToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmdRescanGroup As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdPowerShell As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdExport As System.Windows.Forms.ToolStripButton
+    Friend WithEvents EditHostsFileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EncryptToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmdCmd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents txtFilter As NCI.Windows.Controls.PromptedTextBox
+    Friend WithEvents cmdClearFilter As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents spacerPanel As System.Windows.Forms.Panel
+    Friend WithEvents cmdBrowser80 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdBrowserSSL As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuEventLog As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RightTab As DevComponents.DotNetBar.TabControl
+    Friend WithEvents TabControlPanel1 As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents ManagedListTab As DevComponents.DotNetBar.TabItem
+    Friend WithEvents cmdEcentViewer As DevComponents.DotNetBar.ButtonItem
+End Class
