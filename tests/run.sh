@@ -1,0 +1,19 @@
+#!/usr/bin/env bash
+# Builds all four parts and runs every test under Mono and Xvfb; the last line is "N passed, N failed".
+set -o pipefail
+cd "$(dirname "$0")/.."
+dotnet build tests/Tests.vbproj -nologo -v q -clp:ErrorsOnly || exit 1
+runner=$(find "$(dotnet nuget locals global-packages --list | sed 's/^[^:]*: *//')"xunit.runner.console/2.9.3/tools/net472 -name xunit.console.exe | head -1)
+out=tests/bin/Debug/net48
+rm -f "$out/results.xml"
+MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$out/Tests.dll" -noshadow -parallel none -xml "$out/results.xml"
+python3 - "$out/results.xml" <<'PY'
+import sys, xml.etree.ElementTree as ET
+try:
+    a = ET.parse(sys.argv[1]).getroot().find("assembly")
+    passed, failed = int(a.get("passed")), int(a.get("failed")) + int(a.get("errors", 0))
+except Exception:
+    passed, failed = 0, 1
+print(f"{passed} passed, {failed} failed")
+sys.exit(1 if failed or not passed else 0)
+PY
