@@ -10,10 +10,10 @@ Public Class clsGeneral
     ''' <returns>decrypted string</returns>
     Public Shared Function Decrypt(ByVal sToDecrypt As String, ByVal Password As String) As String
         Const CipherMode As Security.Cryptography.CipherMode = System.Security.Cryptography.CipherMode.ECB
-        Dim encryptedBytes As Byte() = System.Convert.FromBase64String(sToDecrypt)
         Dim keyArr As Byte()
 
         Try
+            Dim encryptedBytes As Byte() = System.Convert.FromBase64String(sToDecrypt)
 
 
             ' Hash the password with MD5

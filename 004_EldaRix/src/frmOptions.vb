@@ -796,7 +796,7 @@ Public Class frmOptions
 
         For af = 0 To sa
 
-            GroupSettings.set_SortRank(lstGroups.Items(af).Text, af)
+            GroupSettings.SortRank(lstGroups.Items(af).Text) = af
 
         Next
 

@@ -1323,6 +1323,20 @@ Public Class ClientSettings
             SetSetting("LastRefresh", Value, cn, gn)
         End Set
     End Property
+    ''' <summary>
+    ''' When the computer's address was last refreshed from DNS; an unset or unreadable value gives
+    ''' the zero date.
+    ''' </summary>
+    Overloads Property LastDNSlookup(ByVal cn As String, ByVal gn As String) As Date
+        Get
+            Dim d As Date
+            Date.TryParse(GetSetting("LastDNSlookup", cn, gn), d)
+            Return d
+        End Get
+        Set(ByVal Value As Date)
+            SetSetting("LastDNSlookup", Value.ToString, cn, gn)
+        End Set
+    End Property
     Overloads Property Comments(ByVal cn As String, ByVal gn As String) As String
         Get
             Dim _comments As String = GetSetting("Comments", cn, gn)

@@ -383,6 +383,36 @@ Public Class clsGroupSettings
         End Set
     End Property
     ''' <summary>
+    ''' The group's computers come from Active Directory: the SyncAD flag.
+    ''' </summary>
+    Public ReadOnly Property UseAD(ByVal GroupName As String) As Boolean
+        Get
+            Return SyncAD(GroupName)
+        End Get
+    End Property
+    Public ReadOnly Property IsADEnabled(ByVal GroupName As String) As Boolean
+        Get
+            Return SyncAD(GroupName)
+        End Get
+    End Property
+    ''' <summary>
+    ''' Copy each computer's AD description into its comments during the background scan.
+    ''' </summary>
+    Public Property SyncADDesc(ByVal GroupName As String) As Boolean
+        Get
+            Dim S As Boolean
+            Try
+                S = CBool(GetSetting("SyncADDesc", GroupName))
+            Catch ex As Exception
+
+            End Try
+            Return S
+        End Get
+        Set(ByVal Value As Boolean)
+            SetSetting("SyncADDesc", Value.ToString, GroupName)
+        End Set
+    End Property
+    ''' <summary>
     ''' SyncADPath and IsActiveDirectory read and write the same column, spelled with different
     ''' case. Jet does not distinguish case in column names, so setting one changes the other.
     ''' </summary>
