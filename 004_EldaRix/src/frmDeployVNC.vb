@@ -722,4 +722,42 @@ Public Class frmDeployVNC
         RaiseEvent StatusText(text)
     End Sub
 
+    ''' <summary>
+    ''' Adds an entry to the computer's maintenance log, in the database or the XML files as
+    ''' AccessDb says. The group is the one the computers are being added to (the thread's name,
+    ''' see AddComputersToGroup), else the form's group.
+    ''' </summary>
+    Private Sub AddMaintLog(ByVal Computer As String, ByVal Subject As String, ByVal Data As String)
+        Try
+            If AccessDb Then
+                Dim Log As New clsMaintLog.MaintLog
+                Log.MaintDate = Now.ToString
+                Log.Subject = Subject
+                Log.Data = Data
+                Log.User = Environment.UserName
+                Log.strSource = Environment.MachineName
+                Log.ComputerName = Computer
+                Log.Group = System.Threading.Thread.CurrentThread.Name
+                If Log.Group = "" Then Log.Group = MyGroup
+                Dim Logs As New clsMaintLog
+                Logs.AddLog(Log)
+            Else
+                Dim Logs As New VNCScanSettings.MaintenanceLogs
+                Logs.AddLog(Computer, Subject, Data)
+            End If
+        Catch ex As Exception
+            DW(ex.ToString)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The user name as psexec and net use take it: trimmed, without surrounding quotes, with a
+    ''' "DOMAIN/user" slash turned into a backslash. Applying it twice changes nothing.
+    ''' </summary>
+    Private Function ParseUserName(ByVal UserName As String) As String
+        Dim s As String = Trim(UserName)
+        If Len(s) > 1 AndAlso s.StartsWith(Chr(34)) AndAlso s.EndsWith(Chr(34)) Then s = Trim(Mid(s, 2, Len(s) - 2))
+        Return Replace(s, "/", "\")
+    End Function
+
 End Class

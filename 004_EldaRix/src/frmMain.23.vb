@@ -564,7 +564,7 @@ Partial Public Class frmMain
     End Sub
     Private Sub GetVerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GetVerToolStripMenuItem.Click
         Dim rComputers() As String = GetSelectedComputers(True)
-        Dim strInfo As New clsSelrolioNetworking.clsNewRemoteInfo
+        Dim strInfo As New clsNewRemoteInfo
         ' Only the first selected computer is queried.
         Dim ver As clsNewRemoteInfo.HostDetails = strInfo.GetInfo(rComputers(0))
         MsgBox(ver.OSName & " " & ver.OSVersion)

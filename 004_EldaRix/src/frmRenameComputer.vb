@@ -218,4 +218,15 @@ Public Class frmRenameComputer
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         Me.Close()
     End Sub
+
+    ''' <summary>
+    ''' The account as DOMAIN\user: a name that already names its domain (DOMAIN\user or
+    ''' user@domain) is kept, else Domain is put in front, or with no domain the computer
+    ''' (Computer\user, a local account of that computer).
+    ''' </summary>
+    Private Function FormUserName(ByVal UserName As String, ByVal Domain As String, ByVal Computer As String) As String
+        If InStr(UserName, "\") > 0 Or InStr(UserName, "@") > 0 Then Return UserName
+        If Domain <> "" Then Return Domain & "\" & UserName
+        Return Computer & "\" & UserName
+    End Function
 End Class

@@ -42,8 +42,8 @@ Public Class IPCalc
     ''' exception is swallowed.
     ''' </summary>
     Public Function CountRange(ByVal IPStart As String, ByVal IPEnd As String) As Object
-        Dim iStart As IPRangeCollection.IPAdd
-        Dim iEnd As IPRangeCollection.IPAdd
+        Dim iStart As IPAdd
+        Dim iEnd As IPAdd
 
         Try
             Dim parts() As String = Split(IPStart, ".")
