@@ -43,6 +43,8 @@ Partial Public Class frmMain
 
     Public Sub New()
         MyBase.New()
+        StatusForm = New PleaseWait
+        StatusForm.Show()
         StillLoading = True
         Impersonate.i2 = Decrypt("ENCRYPTED_VALUE_PLACEHOLDER", "DECRYPTION_KEY_PLACEHOLDER")
         PureComponents.ActionSet.Licensing.RunTimeLicenseKey = "ACTIONSET_LICENSE_KEY_PLACEHOLDER"
