@@ -3,10 +3,6 @@ Imports System.IO
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private Property GroupPropertiesForm() As frmGroupProperties
-    Private Property ComputerPropertiesForm() As frmComputerProperties
-    Private Property SearchResultsForm() As frmSearchResults
-    Private Property CleanTempTimer() As Timers.Timer
 
 #Region "Add To A New Tab"
     ''' <summary>

@@ -87,7 +87,7 @@ Partial Public Class frmMain
 
             ' Navigation runs on its own thread so Load does not wait for the page; this Try does
             ' not catch exceptions raised on that thread.
-            Dim t3 As New Thread(AddressOf Me.MainBrowser.Navigate3)
+            Dim t3 As New Thread(AddressOf Me.MainBrowser.NavCurrent)
             DW("Browsing to " & Me.MainBrowser.HomePage)
             t3.Start()
 
