@@ -189,7 +189,7 @@ Public Class frmRebootWizard
                     Dim TheText As String = ini.GetFromINI(TheSection, "operating systems", "", File)
                     If InStr(LCase(TheText), "/safeboot:network") Then
                         TheText = Replace(TheText, " /safeboot:network", "")
-                        ini.AddToINI(TheSection, "operating systems", TheText, File)
+                        ini.AddToINI("operating systems", TheSection, TheText, File)
                     End If
                 Catch ex As Exception : Return False
                 End Try

@@ -7,6 +7,7 @@
 
 CREATE TABLE tblComputers (
   [HostName] TEXT COLLATE NOCASE,
+  [LastDNSlookup] TEXT COLLATE NOCASE,
   [GroupName] TEXT COLLATE NOCASE,
   [IPAddress] TEXT COLLATE NOCASE,
   [Mac] TEXT COLLATE NOCASE,
@@ -95,6 +96,7 @@ CREATE TABLE tblComputers (
 );
 
 CREATE TABLE tblGroups (
+  [SyncADDesc] TEXT COLLATE NOCASE,
   [GroupName] TEXT COLLATE NOCASE,
   [strFreeField1] TEXT COLLATE NOCASE,
   [strFreeField2] TEXT COLLATE NOCASE,

@@ -412,7 +412,7 @@ Public Class ClientSettings
             ' an UPDATE changes just that column. Either way, Exists is True afterwards.
             If Not Exists Then
                 If Setting = "HostName" Then
-                    _sql = "INSERT INTO tblComputers (HostName,GroupName) VALUES (@" & Setting & ",@GroupName)"
+                    _sql = "INSERT INTO tblComputers (GroupName,HostName) VALUES (@GroupName,@" & Setting & ")"
                 Else
                     ' Only HostName, GroupName and this one column are set on the new row, so
                     ' every other column takes its database default.

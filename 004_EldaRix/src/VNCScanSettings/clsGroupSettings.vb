@@ -1416,7 +1416,7 @@ Public Class clsGroupSettings
                 Case 9
                     ord = "[LastUp]"
                 Case 10
-                    ord = "[VNCVerson]"
+                    ord = "[VNCVersion]"
             End Select
             Sql = "SELECT * FROM tblComputers WHERE GroupName = ? ORDER BY " & ord
         End If
