@@ -216,7 +216,11 @@ Public Class frmGroupProperties
         End Try
         DW("Saved the settings of group " & GroupName)
         RaiseEvent RefreshLists(False, NewGroup)
-        If chkScanNow.Checked Then RaiseEvent ExitScan(GroupName)
+        ' A scan is asked for only when the group has something to scan.
+        Try
+            If chkScanNow.Checked And (Trim(txtEndIP.Text) <> "" Or chkSyncAD.Checked OrElse GroupSettings.GetComputerNames_AL(GroupName).Count > 0) Then RaiseEvent ExitScan(GroupName)
+        Catch ex As Exception
+        End Try
         Me.Close()
     End Sub
 
