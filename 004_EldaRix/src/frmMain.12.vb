@@ -51,7 +51,7 @@ Partial Public Class frmMain
             ReDim CurrentItem(1, 3)
             ' Column 2 records whether the caller passed an IP (1) or a host name (0). Column 0
             ' always ends up holding a host name.
-            If IsValidIP(ComputerName) Then
+            If IsRealIP(ComputerName) Then
                 CurrentItem(0, 0) = GroupSettings.GetHostNameFromIP(ComputerName, GroupName)
                 CurrentItem(0, 1) = ComputerName
                 CurrentItem(0, 2) = 1
@@ -83,7 +83,7 @@ Partial Public Class frmMain
                     CurrentServer = theHostName
                 Else
                     If Not gComputer.IPAddress(theHostName, GroupName) = "" And Not gComputer.IPAddress(theHostName, GroupName) = "..." Then
-                        If IsValidIP(gComputer.IPAddress(theHostName, GroupName)) Then
+                        If IsRealIP(gComputer.IPAddress(theHostName, GroupName)) Then
                             CurrentServer = gComputer.IPAddress(theHostName, GroupName)
                         Else
                             CurrentServer = theHostName
@@ -314,7 +314,7 @@ Partial Public Class frmMain
                     ' valid.
                     If gComputer.Mac(theHostName, GroupName) = "" Then
                         Dim clsLocalStuff As New clsNetwork.clsStuff
-                        If IsValidIP(IP) Then
+                        If IsRealIP(IP) Then
                             tmpMAC = clsNetwork.clsStuff.GetMac(IP)
                         End If
                     Else
@@ -375,7 +375,7 @@ Partial Public Class frmMain
                 End Try
 
                 ' The status window falls back to the host name when no valid IP is stored.
-                If Not IsValidIP(IP) Then
+                If Not IsRealIP(IP) Then
                     IP = theHostName
                 End If
                 ' A new status window is created for every target.
@@ -387,9 +387,8 @@ Partial Public Class frmMain
 
     Private Sub ConnectToVNC(ByVal ViewOnly As Boolean, ByVal ThumbNail As Boolean, Optional ByVal ComputerName As String = "", Optional ByVal GroupName As String = "")
 
-        ' Connections go through the newer routine; ConnectToVNCOld is not called from here.
-        ConnectToVNCNew(ViewOnly, ThumbNail, ComputerName, GroupName)
-        DW("Connecting: ConnectToVNCNew(" & CStr(ViewOnly) & "," & CStr(ThumbNail) & "," & ComputerName & ")")
+        ConnectToVNCOld(ViewOnly, ThumbNail, ComputerName, GroupName)
+        DW("Connecting: ConnectToVNCOld(" & CStr(ViewOnly) & "," & CStr(ThumbNail) & "," & ComputerName & ")")
     End Sub
 
 End Class

@@ -164,7 +164,7 @@ Partial Public Class frmMain
                 DW(Host & " is responding.  VNC=" & VNC & " RDP=" & RDP & " Windows box=" & windows)
                 ' A host given as an address with no stored IP in this group has no record to
                 ' update, so it is ignored.
-                If IsValidIP(Host) And gComputer.IPAddress(Host, mGroupname) = "" Then Exit Sub
+                If IsRealIP(Host) And gComputer.IPAddress(Host, mGroupname) = "" Then Exit Sub
                 'Host is up, check to see if the broadcast has changed since last scan
                 Dim ipExists As Boolean
                 Dim ipRDPExists As Boolean
@@ -411,7 +411,7 @@ Partial Public Class frmMain
                 DW(host & " is responding.")
                 ' As in the online handler, an address with no stored record in this group is
                 ' ignored.
-                If IsValidIP(host) And gComputer.IPAddress(host, mGroupname) = "" Then Exit Sub
+                If IsRealIP(host) And gComputer.IPAddress(host, mGroupname) = "" Then Exit Sub
                 Dim ipExists As Boolean
                 Dim ipRDPExists As Boolean
                 Dim ipOnLine As Boolean

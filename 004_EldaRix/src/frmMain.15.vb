@@ -52,6 +52,7 @@ Partial Public Class frmMain
 	End Sub
 
     Private Sub CustomCommands(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If lstClients.SelectedItems.Count > 0 Then RunCustomCommand2(CType(sender, ToolStripItem).Text)
     End Sub
 
 	Private Sub RunCustomCommand2(ByVal Command As String)

@@ -396,7 +396,7 @@ Partial Public Class frmMain
                         sp1.Text = "Script " & myName & " starting on " & SelComputers(i)
                         DW("Script " & myName & " starting on " & SelComputers(i))
                         Dim ComputerName As String
-                        If IsValidIP(SelComputers(i)) = False Then
+                        If IsRealIP(SelComputers(i)) = False Then
                             ComputerName = SelComputers(i)
                         Else
                             ComputerName = GroupSettings.GetHostNameFromIP(SelComputers(i), SelectedGroup)
@@ -487,7 +487,7 @@ Partial Public Class frmMain
                 sp1.Text = "Script " & myName & " starting on " & ComputerName
                 DW("Script " & myName & " starting on " & ComputerName)
                 Dim IpAddress As String
-                If IsValidIP(Address) = False Then
+                If IsRealIP(Address) = False Then
                     IpAddress = ComputerName
                 Else
                     IpAddress = GroupSettings.GetHostNameFromIP(ComputerName, GroupName)

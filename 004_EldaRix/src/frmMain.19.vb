@@ -381,11 +381,11 @@ Partial Public Class frmMain
             Select Case e.SubItem
                 Case 0
 
-                ' Only text that IsValidIP accepts is stored; otherwise the stored address is
+                ' Only text that IsRealIP accepts is stored; otherwise the stored address is
                 ' unchanged.
                 Case 1 '"IP Address"
                     If e.DisplayText <> "" Then
-                        If IsValidIP(e.DisplayText) = True Then
+                        If IsRealIP(e.DisplayText) = True Then
                             If e.Item.Text <> "" Then
                                 gComputer.IPAddress(e.Item.Text, SelectedGroup) = e.DisplayText
                             End If

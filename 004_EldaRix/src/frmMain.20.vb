@@ -170,7 +170,7 @@ Partial Public Class frmMain
             For i = 0 To lstClients.SelectedItems.Count - 1
                 ' Only rows whose second column holds a valid IP are rescanned. The name in the
                 ' first column is what gets passed on.
-                If IsValidIP(lstClients.SelectedItems(i).SubItems(1).Text) Then
+                If IsRealIP(lstClients.SelectedItems(i).SubItems(1).Text) Then
                     iIs.Add(CStr(lstClients.SelectedItems(i).Text))
                 End If
             Next

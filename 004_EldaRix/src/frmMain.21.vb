@@ -35,7 +35,7 @@ Partial Public Class frmMain
             ' Gives two rows. Only row 0 is filled, and row 1 stays empty so the loop below skips
             ' it.
             ReDim ComArray(1, 3)
-            If IsValidIP(Computername) Then
+            If IsRealIP(Computername) Then
                 ComArray(0, 0) = GroupSettings.GetHostNameFromIP(Computername, Groupname)
                 ComArray(0, 1) = Computername
                 ComArray(0, 2) = 1
@@ -69,7 +69,7 @@ Partial Public Class frmMain
                     CurrentServer = gComputer.Computer(Computer, Groupname)
                 Else
                     If gComputer.IPAddress(Computer, Groupname) <> "" And gComputer.IPAddress(Computer, Groupname) <> "..." Then
-                        If IsValidIP(gComputer.IPAddress(Computer, Groupname)) Then
+                        If IsRealIP(gComputer.IPAddress(Computer, Groupname)) Then
                             CurrentServer = gComputer.IPAddress(Computer, Groupname)
                         Else
                             CurrentServer = gComputer.Computer(Computer, Groupname)

@@ -469,8 +469,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub ConnectActionDone(ByVal Group As String)
-
-
+        If Group = SelectedGroup Then RefreshClients()
     End Sub
 
     Private Sub ImportCSV_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles ImportCSV.FormClosed

@@ -177,7 +177,17 @@ Partial Public Class frmMain
 
     Private Sub ReloadClientsMenu()
         Try
-
+            ' The custom commands (FillCommands' list) under one entry of the computer menu; each
+            ' runs on the selection through CustomCommands.
+            If mnuCustomCommands Is Nothing Then
+                mnuCustomCommands = New ToolStripMenuItem("Custom Commands")
+                ClientsMenu.Items.Insert(ClientsMenu.Items.IndexOf(ExecuteCommandToolStripMenuItem), mnuCustomCommands)
+            End If
+            mnuCustomCommands.DropDownItems.Clear()
+            For Each Command As String In cmbCommands.Items
+                mnuCustomCommands.DropDownItems.Add(Command, Nothing, hndl)
+            Next
+            mnuCustomCommands.Visible = mnuCustomCommands.DropDownItems.Count > 0
 
         Catch ex As Exception
 

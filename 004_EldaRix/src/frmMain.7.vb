@@ -49,7 +49,7 @@ Partial Public Class frmMain
                     ' fails is tried again on the next connect.
                     If CurrentDate.Date <> Now.Date Then
                         OriginalIP = Selrolio.CoolStuff.ResolveToIP(sItemTake)
-                        If IsValidIP(OriginalIP) And OriginalIP <> "0.0.0.0" And PS.DisableDNSCheck = False Then
+                        If IsRealIP(OriginalIP) And OriginalIP <> "0.0.0.0" And PS.DisableDNSCheck = False Then
                             gComputer.IPAddress(sItemTake, SelectedGroup) = OriginalIP
                             lstClients.SelectedItems(YU).SubItems(1).Text = gComputer.IPAddress(sItemTake, SelectedGroup)
                             gComputer.LastDNSlookup(sItemTake, SelectedGroup) = Now
@@ -59,7 +59,7 @@ Partial Public Class frmMain
                     ' The address column decides the target. With a valid IP there, ShouldUseIP
                     ' chooses between that IP and the host name. Without one, the host name is
                     ' always used.
-                    If (IsValidIP(lstClients.SelectedItems(YU).SubItems(1).Text)) Then
+                    If (IsRealIP(lstClients.SelectedItems(YU).SubItems(1).Text)) Then
                         usingIP = gComputer.ShouldUseIP(lstClients.SelectedItems(YU).Text, SelectedGroup)
                         IPaddress = gComputer.IPAddress(lstClients.SelectedItems(YU).Text, SelectedGroup)
                         If usingIP = True Then
