@@ -358,7 +358,7 @@ Partial Public Class frmComputerProperties
         ' Re-enabled on every path, including failures.
         cmdEnableTS.Enabled = True
     End Sub
-    Private Sub EnableTS()
+    Friend Sub EnableTS()
         Try
             lstEnableStatus.Items.Add("Enabling Terminal Server")
             Dim regConnect As RegistryKey
@@ -455,7 +455,7 @@ Partial Public Class frmComputerProperties
     ''' Restarts the help session manager first, then Terminal Services. If a stop fails, its
     ''' message is shown and the start is still tried.
     ''' </summary>
-    Private Sub RestartTS()
+    Friend Sub RestartTS()
         Try
             lstEnableStatus.Items.Add("Stopping Terminal Services")
             Dim s As New ServiceController("Remote Desktop Help Session Manager", Me.IP1.Value)
