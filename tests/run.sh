@@ -5,8 +5,11 @@ cd "$(dirname "$0")/.."
 dotnet build tests/Tests.vbproj -nologo -v q -clp:ErrorsOnly || exit 1
 runner=$(find "$(dotnet nuget locals global-packages --list | sed 's/^[^:]*: *//')"xunit.runner.console/2.9.3/tools/net472 -name xunit.console.exe | head -1)
 out=tests/bin/Debug/net48
+# The runner goes beside the tests, so that Application.StartupPath is the folder that holds
+# EldaRix.exe's files (vncscan.mdb.bak, the stubs/bin tools) as it does for the program.
+cp "$(dirname "$runner")"/xunit.* "$out/"
 rm -f "$out/results.xml"
-MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$out/Tests.dll" -noshadow -parallel none -xml "$out/results.xml"
+(cd "$out" && PATH="$PWD:$PATH" MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" mono xunit.console.exe Tests.dll -noshadow -parallel none -xml results.xml)
 python3 - "$out/results.xml" <<'PY'
 import sys, xml.etree.ElementTree as ET
 try:
