@@ -257,7 +257,7 @@ Public Class frmRebootWizard
                 End If
             Else
                 Dim String1 As String = "bcdedit /set safeboot network"
-                Dim PsExecString As String = Chr$(34) & Application.StartupPath & "\" & PS.ScriptEngine & Chr$(34) & " " & QuoteArgument("\\" & Computer)
+                Dim PsExecString As String = Chr(34) & Application.StartupPath & "\" & PS.ScriptEngine & Chr(34) & " " & QuoteArgument("\\" & Computer)
                 ' These per-group credentials overwrite the UserName and Password fields set on
                 ' Finish.
                 Dim t = GetUserName(GroupName, Computer)
@@ -265,7 +265,7 @@ Public Class frmRebootWizard
                 Password = t(1)
                 DW("UserName started out as " & UserName)
                 If UserName <> "" Then
-                    UserName = Replace(UserName, Chr$(34), "")
+                    UserName = Replace(UserName, Chr(34), "")
                     If Password <> "" Then
                         PsExecString = PsExecString & " -p " & QuoteArgument(Password)
                     End If
@@ -276,8 +276,8 @@ Public Class frmRebootWizard
                     PsExecString = PsExecString & " -u " & QuoteArgument(UserName)
                 End If
                 DW("Using username: " & UserName)
-                If InStr(UserName, " ") <> 0 AndAlso InStr(UserName, Chr$(34)) = 0 Then
-                    UserName = Chr$(34) & UserName & Chr$(34)
+                If InStr(UserName, " ") <> 0 AndAlso InStr(UserName, Chr(34)) = 0 Then
+                    UserName = Chr(34) & UserName & Chr(34)
                 End If
 
                 Dim ci As New clsNewRemoteInfo
@@ -336,7 +336,7 @@ Public Class frmRebootWizard
             If txtMessage.Text <> "" Then
                 ' Double quotes are removed from the message because it is wrapped in quotes on
                 ' the command line.
-                _cmd = _cmd & " -c " & Chr$(34) & Replace(txtMessage.Text, Chr$(34), "") & Chr$(34) & " -t " & txtSeconds.Value
+                _cmd = _cmd & " -c " & Chr(34) & Replace(txtMessage.Text, Chr(34), "") & Chr(34) & " -t " & txtSeconds.Value
             End If
         Else
             _cmd = _cmd & " -t 2"
@@ -361,7 +361,7 @@ Public Class frmRebootWizard
         Dim _cmd As String = "AT " & QuoteArgument("\\" & ComputerName) & " " & _time & " shutdown"
         If chkDisplayMessage.Checked = True Then
             If txtMessage.Text <> "" Then
-                _cmd = _cmd & " -c " & Chr$(34) & Replace(txtMessage.Text, Chr$(34), "") & Chr$(34) & " -t " & txtSeconds.Value
+                _cmd = _cmd & " -c " & Chr(34) & Replace(txtMessage.Text, Chr(34), "") & Chr(34) & " -t " & txtSeconds.Value
             End If
         Else
             _cmd = _cmd & " -t 2"
