@@ -252,7 +252,7 @@ Partial Public Class frmMain
         Else
             Dim curPass As String = GroupSettings.Password(groupname)
             Try
-                If curPass <> "" Then CurrentSet.Password = Decrypt(curPass, "")
+                If curPass <> "" Then CurrentSet.Password = Decrypt(curPass, "vncscan")
             Catch : End Try
 
             If CurrentSet.Password <> "" Then
