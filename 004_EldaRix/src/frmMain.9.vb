@@ -381,7 +381,8 @@ Partial Public Class frmMain
             Reg.Flush()
         Else
             Try
-                x = Decrypt(x, "")
+                ' Read with the key the stamp is written with (y above).
+                x = Decrypt(x, "vncscan")
             Catch
                 DaysLeft = 0
                 RequestReg()
