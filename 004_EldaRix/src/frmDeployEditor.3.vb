@@ -154,7 +154,7 @@ Partial Public Class frmDeployEditor
 
 #Region "Connections Tab"
 
-    Private Sub connections_cmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub connections_cmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles connections_cmdAdd.Click
         Dim f As New frmAuthHosts
         f.Show()
         ' f is shown modeless, and this loop spins on DoEvents until the host form sets emask. It
@@ -168,7 +168,7 @@ Partial Public Class frmDeployEditor
         RefreshHost()
     End Sub
 
-    Private Sub connections_cmdRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub connections_cmdRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles connections_cmdRemove.Click
         Try
             ' RemoveAt(-1) throws when nothing is selected, and the catch swallows it.
             Connections_lstAuthHosts.Items.RemoveAt(Connections_lstAuthHosts.SelectedIndex)
@@ -178,7 +178,7 @@ Partial Public Class frmDeployEditor
         End Try
     End Sub
 
-    Private Sub connections_cmdEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub connections_cmdEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles connections_cmdEdit.Click
         If Connections_lstAuthHosts.SelectedItems.Count >= 1 Then
             Dim f As New frmAuthHosts
             Dim tmp_item1 As String = Connections_lstAuthHosts.SelectedItem
@@ -227,7 +227,7 @@ Partial Public Class frmDeployEditor
         End If
     End Sub
 
-    Private Sub cmdAddCustom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdAddCustom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddCustom.Click
         Dim lvI As New ListViewItem
         lvI.Text = cmbAddKey.Text
         ' SelectedItem is Nothing when no type is chosen.
@@ -257,7 +257,7 @@ Partial Public Class frmDeployEditor
         End Try
     End Sub
 
-    Private Sub cmbVNCVersion_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbVNCVersion_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbVNCVersion.SelectedIndexChanged
         VNCVersionOptions()
     End Sub
 
@@ -313,7 +313,7 @@ Partial Public Class frmDeployEditor
         End If
     End Sub
 
-    Private Sub lblVistaNotice_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub lblVistaNotice_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lblVistaNotice.LinkClicked
         MsgBox("" & _
                "Deploying FROM a Windows 7 or Windows Vista computer" & ControlChars.NewLine & _
                "----------------------------------------------------" & ControlChars.NewLine & ControlChars.NewLine & _

@@ -265,6 +265,7 @@ Public Class frmDeployVNC
             Me.UseWaitCursor = True
             Me.Cursor = Cursors.WaitCursor
             OutputWindow = New frmOutput
+            OutputWindow.Show()
             Me.Visible = False
             Dim PushThread As New System.Threading.Thread(AddressOf DeployClass.Deploy)
             PushThread.Start()
@@ -670,7 +671,12 @@ Public Class frmDeployVNC
     Private Sub DeployClass_ScriptText(ByVal text As String) Handles DeployClass.ScriptText
         Try
             ' The output window may already be closed, and lines sent to it then are dropped.
-            OutputWindow.AddLine(text & vbNewLine)
+            ' The deploy thread raises this; the window's own thread adds the line.
+            If OutputWindow.InvokeRequired Then
+                OutputWindow.BeginInvoke(New Action(Of String)(AddressOf OutputWindow.AddLine), text & vbNewLine)
+            Else
+                OutputWindow.AddLine(text & vbNewLine)
+            End If
         Catch ex As Exception
 
         End Try
