@@ -20,7 +20,7 @@ Public Class IPCalc
 
 
     Public Function GetIPs(ByVal IPStart As String, ByVal IPEnd As String, ByVal Num As Integer) As String()
-        ReDim GetIPs(Num)
+        ReDim IPs(Num - 1)
         Counting = True
         CountRange(IPStart, IPEnd)
         If Num = 1 Then
@@ -33,7 +33,7 @@ Public Class IPCalc
             End While
 
         End If
-
+        GetIPs = IPs
 
     End Function
 
