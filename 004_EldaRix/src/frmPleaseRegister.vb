@@ -63,7 +63,7 @@ Public Class frmPleaseRegister
         End If
 
         Try
-            dd = Decrypt(dd, "")
+            dd = Decrypt(dd, "vncscan")
         Catch
             DaysLeft = 0
             Return DaysLeft
