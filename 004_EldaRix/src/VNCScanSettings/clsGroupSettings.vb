@@ -163,7 +163,7 @@ Public Class clsGroupSettings
     End Function
     Public Function SearchForComputers(ByVal Text As String) As List(Of lComputers)
         Dim Computers As New List(Of lComputers)
-        Dim ocommand As New System.Data.OleDb.OleDbCommand("SELECT * FROM tblComputers WHERE HostName LIKE ? OR IPAddress LIKE ? OR Comment LIKE ?", oAccessConn)
+        Dim ocommand As New System.Data.OleDb.OleDbCommand("SELECT * FROM tblComputers WHERE HostName LIKE ? OR IPAddress LIKE ? OR Comments LIKE ?", oAccessConn)
         ocommand.Parameters.AddWithValue("?", "%" & Text & "%")
         ocommand.Parameters.AddWithValue("?", "%" & Text & "%")
         ocommand.Parameters.AddWithValue("?", "%" & Text & "%")
@@ -179,7 +179,7 @@ Public Class clsGroupSettings
                 Computer.HostName = dataReader("HostName").ToString
                 Computer.IPAddress = dataReader("IPAddress").ToString
                 Computer.ScanName = dataReader("GroupName").ToString
-                Computer.Comment = dataReader("Comment").ToString
+                Computer.Comment = dataReader("Comments").ToString
                 Computers.Add(Computer)
             End While
         End If

@@ -1929,7 +1929,7 @@ Public Class clsProgramSettings
         Dim c(a.Count, 2) As String
 
         If PS.SortSpecial Then
-            Dim d(a.Count - 1, 2) As String
+            Dim d(a.Count - 1, 1) As Object
             Dim i As Integer
             For i = 0 To a.Count - 1
 
@@ -1941,7 +1941,7 @@ Public Class clsProgramSettings
                 If x <> "" Then
                     d(i, 0) = Val(x)
                 Else
-                    d(i, 0) = i
+                    d(i, 0) = CDbl(i)
                 End If
 
 
@@ -1952,7 +1952,7 @@ Public Class clsProgramSettings
             Try
                 mc = New valdeRa.MDAs.MultiDimensionalArrayComparer
 
-                valdeRa.MDAs.Sorting.Sort(d, mc)
+                valdeRa.MDAs.Sorting.Sort(d, valdeRa.MDAs.MultiDimensionalSortType.Surface, mc)
 
             Catch ex As Exception
 
