@@ -2,7 +2,8 @@ Public Class frmAuth
 
   
   Private Sub frmAuth_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-
+    ' The saved accounts are listed as the window opens.
+    FillLabels()
   End Sub
   Private Sub FillLabels()
 

@@ -10,13 +10,13 @@ Partial Public Class frmComputerProperties
 
     Private Sub cmdResolveMAC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
-    Private Sub TrackBar1_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TrackBar1_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBar1.Scroll
     End Sub
     Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' The RDP settings can be edited only while the override is checked.
         grpRDP.Enabled = chkOverrideTS.Checked
     End Sub
-    Private Sub txtRDPPassword_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtRDPPassword_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtRDPPassword.TextChanged
 
     End Sub
     Private Sub tskNetwork_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -172,7 +172,7 @@ Partial Public Class frmComputerProperties
 
         End Try
     End Function
-    Private Sub TabControlEX1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TabControlEX1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControlEX1.SelectedIndexChanged
 
         Dim selIndex As Integer = TabControlEX1.SelectedIndex
         Dim currTabName As String = TabControlEX1.SelectedTab.Name
@@ -180,7 +180,7 @@ Partial Public Class frmComputerProperties
 
     End Sub
 
-    Private Sub cmdNewEntry_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdNewEntry_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNewEntry.Click
 
         NewEntry = New frmNewEntry(ComputerName, m_CurrScanName)
         NewEntry.Show()
@@ -246,7 +246,7 @@ Partial Public Class frmComputerProperties
         FillMaintLogs()
     End Sub
 
-    Private Sub lstMaintLogs_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lstMaintLogs_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstMaintLogs.DoubleClick
         'handles getting the info for a maint log
         If lstMaintLogs.SelectedItems.Count > 0 Then
 
@@ -257,7 +257,7 @@ Partial Public Class frmComputerProperties
         End If
     End Sub
 
-    Private Sub lstMaintLogs_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub lstMaintLogs_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles lstMaintLogs.KeyDown
         If e.KeyCode = Keys.Delete Then
 
             Try
@@ -288,10 +288,10 @@ Partial Public Class frmComputerProperties
         End If
     End Sub
 
-    Private Sub tbTerminal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tbTerminal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbTerminal.Click
 
     End Sub
-    Private Sub cmdEnableTS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdEnableTS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnableTS.Click
         ' The label text, not the button caption, decides whether this click enables or disables.
         If LCase(lblTSDetected.Text) = "false" Then
             'ts is off and user want to enable it
@@ -580,7 +580,7 @@ Partial Public Class frmComputerProperties
         End If
     End Sub
 
-    Private Sub txtIconNumber_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtIconNumber_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtIconNumber.ValueChanged
 
         ' The icon is saved as soon as the value changes, not when the dialog closes.
         lblPreview.ImageIndex = txtIconNumber.Value
@@ -597,7 +597,7 @@ Partial Public Class frmComputerProperties
 
     End Sub
 
-    Private Sub cmbCompany_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbCompany_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbCompany.SelectedIndexChanged
 
     End Sub
     Private Sub FillCompanies()
@@ -670,7 +670,7 @@ Partial Public Class frmComputerProperties
 
     End Sub
 
-    Private Sub cmbUserName_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbUserName_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbUserName.SelectedIndexChanged
         Myuser = cmbUserName.Text
         SelectUser(cmbUserName.Text)
         ShouldRefresh = True
@@ -680,7 +680,7 @@ Partial Public Class frmComputerProperties
     ''' This event fires only on a user's choice, not when SelectCompany sets the item in code, so
     ''' loading a computer does not clear the user list.
     ''' </summary>
-    Private Sub cmbCompany_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbCompany_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbCompany.SelectionChangeCommitted
         MyCompany = cmbCompany.Text
 
 
@@ -689,7 +689,7 @@ Partial Public Class frmComputerProperties
     End Sub
 
 
-    Private Sub cmdEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEdit.Click
         If cmbUserName.Text <> "" And cmbCompany.Text <> "" Then
 
             ' The assignment is saved before the editor opens. UserInfoClosed reloads the contact
@@ -708,7 +708,7 @@ Partial Public Class frmComputerProperties
         SelectUser(mComputer.User(ComputerName, m_CurrScanName))
     End Sub
 
-    Private Sub cmdPrintList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdPrintList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrintList.Click
 
         CreateMaintPrintText()
 
@@ -744,7 +744,7 @@ Partial Public Class frmComputerProperties
         End Try
     End Sub
 
-    Private Sub cmdPrintConnectionLogs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdPrintConnectionLogs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrintConnectionLogs.Click
 
 
         CreateConnPrintText()

@@ -46,7 +46,7 @@ Partial Public Class frmComputerProperties
             End Try
         End If
     End Sub
-    Private Sub cmdDeleteEntry_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdDeleteEntry_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDeleteEntry.Click
         If AccessDb Then
             Try
 
@@ -93,10 +93,10 @@ Partial Public Class frmComputerProperties
     Private Sub IP_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         ShouldRefresh = True
     End Sub
-    Private Sub txtLocation_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtLocation_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtLocation.TextChanged
         ShouldRefresh = True
     End Sub
-    Private Sub txtPurchaseDate_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtPurchaseDate_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPurchaseDate.TextChanged
         ShouldRefresh = True
     End Sub
 
@@ -273,7 +273,7 @@ Partial Public Class frmComputerProperties
         End If
     End Sub
 
-    Private Sub TrackBar1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TrackBar1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBar1.ValueChanged
         Dim MaxVal As Integer = TrackBar1.Value
         ' Positions 0 to 4 map to fixed resolutions. Positions 3 and 4 share the 60x60 icon size.
         Select Case TrackBar1.Value
@@ -479,11 +479,11 @@ Partial Public Class frmComputerProperties
 
     End Sub
 
-    Private Sub GroupBox3_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GroupBox3_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupBox3.Enter
 
     End Sub
 
-    Private Sub GroupBox1_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GroupBox1_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupBox1.Enter
 
     End Sub
 End Class

@@ -312,7 +312,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub mnuRefreshClients_Click(ByVal sender as system.object, ByVal e as system.eventargs)
+    Private Sub mnuRefreshClients_Click(ByVal sender as system.object, ByVal e as system.eventargs) Handles View6.Click
         Dim SelectedTab As Integer = RightTab.SelectedTabIndex
         If SelectedTab = 0 Then
             RefreshClients()
@@ -466,16 +466,22 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' The window state is saved and the tray icon hidden before End. End stops the process at
-    ''' once, so later cleanup would not run.
+    ''' The window size and state and the list layout are saved and the tray icon hidden; the
+    ''' timers and the background scan are stopped, and the window then closes (Application.Run
+    ''' returns).
     ''' </summary>
-    Private Sub frmMain_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles Me.Closing
+    Private Sub frmMain_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles Me.FormClosing
         Try
             PS.WindowState = WindowState
+            PS.Window_Height = Me.Size.Height
+            PS.Window_Width = Me.Size.Width
+            PS.MainForm_WindowState = Me.WindowState
+            SaveListViewSettings()
+            PS.Flush()
             TrayIcon.Visible = False
         Catch ex As Exception
         End Try
-        End
+        StopBackgroundWork()
     End Sub
 
     Private Sub mnuCloseTerminalSession_Click(ByVal sender as system.object, ByVal e as system.eventargs)
@@ -505,7 +511,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub mnuSendNote_Click(ByVal sender as system.object, ByVal e as system.eventargs)
+    Private Sub mnuSendNote_Click(ByVal sender as system.object, ByVal e as system.eventargs) Handles Help4.Click
         Try
             System.Diagnostics.Process.Start("mailto:support@vendor.example")
         Catch ex As Exception

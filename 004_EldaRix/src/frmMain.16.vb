@@ -626,7 +626,7 @@ Partial Public Class frmMain
         ConnecttoTelnet()
     End Sub
 
-    Private Sub mnuEditIgnores_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuEditIgnores_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Groups3.Click
         If SelectedGroup <> "" Then
             Dim frm1 As New frmIgnoreList(SelectedGroup)
             frm1.Show()

@@ -173,7 +173,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub GroupsTree_NodeMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs)
+    Private Sub GroupsTree_NodeMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles GroupsTree.NodeMouseDoubleClick
         Control.CheckForIllegalCrossThreadCalls = False
         If e.Node.Text = "My Network Places" Then
             DomainFiller = New BackgroundWorker()
@@ -377,7 +377,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub m_Exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles File3.Click
+    Private Sub m_Exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles File3.Click, Task3.Click
         Me.Close()
     End Sub
 
@@ -438,7 +438,7 @@ Partial Public Class frmMain
     ''' The tab's Tag decides which items show: none for "main", one for "thumbnails", all four
     ''' otherwise.
     ''' </summary>
-    Private Sub TabsMenuStrip_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub TabsMenuStrip_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TabsMenuStrip.Opening
         Select Case Me.RightTab.Tabs.Item(Me.RightTab.SelectedTabIndex).Tag
             Case "main"
                 Me.Tabs3.Visible = False

@@ -32,7 +32,7 @@ Partial Public Class frmMain
             End If
         End If
     End Sub
-    Private Sub tbPreferences_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tbPreferences_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbPreferences.Click, Tools9.Click, Task2.Click
 
         MyProperties = New frmOptions
         MyProperties.Show()
@@ -48,7 +48,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub StartupThread_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub StartupThread_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles StartupThread.RunWorkerCompleted
         AllSetUp = True
     End Sub
 
@@ -175,7 +175,7 @@ Partial Public Class frmMain
         End Try
 
     End Sub
-    Private Sub DomainsMenuStrip_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub DomainsMenuStrip_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles DomainsMenuStrip.Opening
         ' Only one of the two items shows: Domain2 while an enumeration runs, Domain1 otherwise.
         If EnumeratingDomain <> "" Then
             Domain1.Visible = False
@@ -232,7 +232,7 @@ Partial Public Class frmMain
         If Icons Then RefreshIcons()
         ShouldRefresh = True
     End Sub
-    Private Sub Clients2_8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Clients2_8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Clients2_8.Click
         CheckForServiceAccount()
         Try
             Dim c As New ArrayList
@@ -264,24 +264,24 @@ Partial Public Class frmMain
         End Try
 
     End Sub
-    Private Sub Tools10_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Tools10_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tools10_1.Click
         ScriptEditForm = New frmEditScripts
         ScriptEditForm.Show()
     End Sub
-    Private Sub Tools10_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Tools10_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tools10_2.Click
         CustomCommandsEditor = New frmAddCommand
         CustomCommandsEditor.Show()
     End Sub
-    Private Sub Tools11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Tools11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tools11.Click
         Dim logpad As New frmLogViewer
         logpad.Show()
     End Sub
-    Private Sub Clients14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Clients14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Clients14.Click
         If lstClients.SelectedItems.Count < 1 Then Return
         Dim EntryChanges As New frmNewEntry(lstClients.SelectedItems(0).Text, SelectedGroup)
         EntryChanges.Show()
     End Sub
-    Private Sub Groups12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Groups12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Groups12.Click
         Export2csv()
     End Sub
 
@@ -290,7 +290,7 @@ Partial Public Class frmMain
     End Sub
     Private Sub TestToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
-    Private Sub ComputerAutoRunsEditorToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ComputerAutoRunsEditorToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComputerAutoRunsEditorToolStripMenuItem.Click
         CheckForServiceAccount()
         Dim frmRemoteStartups1 As New frmRemoteStartups
         Dim Computers() As String = GetSelectedComputers(True)
@@ -305,7 +305,7 @@ Partial Public Class frmMain
         frmRemoteStartups1.Refresh()
 
     End Sub
-    Private Sub ImportFromActiveDirectoryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ImportFromActiveDirectoryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tools1_3.Click
         If GroupSelected() Then
             ImportAD = New frmImportAD(SelectedGroup)
             ImportAD.Show()
@@ -314,7 +314,7 @@ Partial Public Class frmMain
     Private Sub ImportAD_Disposed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportAD.Disposed
         ShouldRefresh = True
     End Sub
-    Private Sub Groups5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Groups5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Groups5.Click
         If SelectedGroup = "" Then
             'No scan
         Else
@@ -324,7 +324,7 @@ Partial Public Class frmMain
             ComputerPropertiesForm.Show()
         End If
     End Sub
-    Private Sub Groups1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Groups1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Groups1.Click
         If GroupSelected() Then
             If SelectedGroup = "" Then
                 'No scan
@@ -365,7 +365,7 @@ Partial Public Class frmMain
         End Try
 
     End Sub
-    Private Sub cmdMinimizeToTray_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdMinimizeToTray_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdMinimizeToTray.Click
         ' Size and window state are stored before the form hides, leaving only the tray icon. The
         ' tray menu is cleared and rebuilt each time so repeated minimising does not duplicate
         ' items.
@@ -414,11 +414,11 @@ Partial Public Class frmMain
         End Try
 
     End Sub
-    Private Sub SaveManagedListStateToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SaveManagedListStateToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveManagedListStateToolStripMenuItem.Click
         SaveListViewSettings()
 
     End Sub
-    Private Sub cmdUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdUpdate.Click
 
         Try
             Dim MyUpdate As String = UpgDate

@@ -267,7 +267,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub cmdSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Tools2.Click
         SearchResultsForm = New frmSearchResults
         SearchResultsForm.Show()
     End Sub
@@ -339,7 +339,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub ToolBox_RegionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolBox_RegionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolBox.RegionChanged
 
     End Sub
 
@@ -472,7 +472,7 @@ Partial Public Class frmMain
     End Sub
 
 
-    Private Sub ToolStripDropDownButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripDropDownButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripDropDownButton1.Click
 
     End Sub
 

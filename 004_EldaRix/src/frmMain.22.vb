@@ -86,7 +86,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub cmbScripts_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbScripts_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbScripts.SelectedIndexChanged
 
     End Sub
 

@@ -474,7 +474,7 @@ Public Class frmRemoteScript
 
         End Try
     End Sub
-    Private Sub lstConditions_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub lstConditions_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstConditions.SelectedIndexChanged
 
     End Sub
     ''' <summary>
