@@ -1,11 +1,15 @@
 ''' <summary>
-''' The progress window frmMain declares (WithEvents) while a VNC deployment runs: a message and
-''' a running bar, nothing to answer.
+''' The progress window frmMain declares (WithEvents) while a VNC deployment runs: the
+''' "please wait" window with its own text.
 ''' </summary>
 Public Class frmPleaseWait_Deploy
+    Inherits PleaseWait
 
-    Private Sub frmPleaseWait_Deploy_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
-        ' Shown while work runs on the calling thread, so it is painted at once.
-        If Me.Visible Then Me.Refresh()
+    Public Sub New()
+        MyBase.New()
+        Me.Name = "frmPleaseWait_Deploy"
+        Me.Text = "Deployment"
+        Me.TopMost = False
+        Me.lblWait.Text = "Deploying VNC, please wait..."
     End Sub
 End Class

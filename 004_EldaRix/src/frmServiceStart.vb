@@ -1,12 +1,15 @@
 ''' <summary>
 ''' The progress window frmMain declares (WithEvents) while the VNC services are being
-''' started on the selected computers: a message and
-''' a running bar, nothing to answer.
+''' started on the selected computers: the "please wait" window with its own text.
 ''' </summary>
 Public Class frmServiceStart
+    Inherits PleaseWait
 
-    Private Sub frmServiceStart_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
-        ' Shown while work runs on the calling thread, so it is painted at once.
-        If Me.Visible Then Me.Refresh()
+    Public Sub New()
+        MyBase.New()
+        Me.Name = "frmServiceStart"
+        Me.Text = "Starting Services"
+        Me.TopMost = False
+        Me.lblWait.Text = "Starting services, please wait..."
     End Sub
 End Class
