@@ -107,6 +107,23 @@ Namespace MSTSCLib
             End Get
         End Property
 
+        ''' <summary>
+        ''' Selecting the control while it is already being selected does nothing more, as with
+        ''' the real control, which takes the focus into its own window once. Mono raises the
+        ''' container's Enter inside Select, before the container records its active control, and
+        ''' SelrolioRDP's Enter handler selects this control again.
+        ''' </summary>
+        Protected Overrides Sub [Select](ByVal directed As Boolean, ByVal forward As Boolean)
+            If _selecting Then Exit Sub
+            _selecting = True
+            Try
+                MyBase.Select(directed, forward)
+            Finally
+                _selecting = False
+            End Try
+        End Sub
+        Private _selecting As Boolean
+
         Public Sub Connect()
             If _session IsNot Nothing Then Exit Sub
             Dim client As New TcpClient
