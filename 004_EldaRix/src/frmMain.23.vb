@@ -388,7 +388,9 @@ Partial Public Class frmMain
                 SplitContainer2.SplitterDistance = SplitContainer2.Width - 30
             Else
                 SplitContainer2.SplitterDistance = SplitContainer2.Width - 200
-                OutlookNavigator1.Width = 200
+                ' Docked to fill Panel2, the bar already takes Panel2's width; setting it as well makes the
+                ' layout and this handler resize it in turn without end (under Mono).
+                If OutlookNavigator1.Dock <> DockStyle.Fill Then OutlookNavigator1.Width = 200
 
             End If
         Catch ex As Exception
