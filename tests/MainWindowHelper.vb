@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Microsoft.Win32
 
 ''' <summary>
@@ -55,20 +54,10 @@ Friend Module MainWindowHelper
     End Sub
 
     ''' <summary>
-    ''' Closes the main window. The program's Closing handler ends the process (End), as it does
-    ''' when a user closes it; here it is taken off so that the test run goes on, and the window's
-    ''' timers are stopped as the end of the process would stop them. The settings root of the
-    ''' registry is put back.
+    ''' Closes the main window as the user does (its FormClosing saves the settings and stops its
+    ''' timers), with the windows it left open, and puts back the registry's settings root.
     ''' </summary>
     Sub CloseMainWindow(ByVal f As EldaRix.frmMain)
-        Const AnyInstance As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
-        Dim closing As MethodInfo = GetType(EldaRix.frmMain).GetMethod("frmMain_Closing", AnyInstance)
-        RemoveHandler f.Closing, CType([Delegate].CreateDelegate(GetType(ComponentModel.CancelEventHandler), f, closing), ComponentModel.CancelEventHandler)
-        For Each fi As FieldInfo In GetType(EldaRix.frmMain).GetFields(AnyInstance)
-            Dim t As Object = fi.GetValue(f)
-            If TypeOf t Is Timers.Timer Then CType(t, Timers.Timer).Stop()
-            If TypeOf t Is System.Windows.Forms.Timer Then CType(t, System.Windows.Forms.Timer).Stop()
-        Next
         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToArray()
             If frm IsNot f Then
                 Try
