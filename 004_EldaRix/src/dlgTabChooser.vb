@@ -16,6 +16,8 @@ Public Class dlgTabChooser
         If LastTabs.Computers.Count > 0 Then
             FillTabs()
         End If
+        ' Rows are added already ticked, and Mono raises no ItemChecked for them.
+        cmdOK.Enabled = lstTabs.CheckedItems.Count > 0
 
     End Sub
 

@@ -5,5 +5,8 @@ Module main
         Application.EnableVisualStyles()
         Application.SetCompatibleTextRenderingDefault(False)
         Application.Run(New frmMain)
+        ' frmMain's closing saves and stops its work; the process ends then, with any worker thread
+        ' still running, as the closing's End once did.
+        End
     End Sub
 End Module
