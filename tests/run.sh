@@ -9,9 +9,13 @@ out=tests/bin/Debug/net48
 # EldaRix.exe's files (vncscan.mdb.bak, the stubs/bin tools) as it does for the program.
 cp "$(dirname "$runner")"/xunit.* "$out/"
 rm -f "$out/results.xml"
+# A home of their own: the tests' settings roots, Mono's registry and the program's My Documents
+# start empty, whatever an earlier run or a user of this machine left in ~.
+home=$(mktemp -d)
 # Every start checks the maker's site for updates; the proxy on this machine's loopback (nothing
 # listens there) keeps that request, and its name lookup, off the network.
-(cd "$out" && PATH="$PWD:$PATH" MONO_IOMAP=all http_proxy=http://127.0.0.1:9 no_proxy=127.0.0.1,localhost xvfb-run -a -s "-screen 0 1280x1024x24" mono xunit.console.exe Tests.dll -noshadow -parallel none -xml results.xml)
+(cd "$out" && HOME="$home" PATH="$PWD:$PATH" MONO_IOMAP=all http_proxy=http://127.0.0.1:9 no_proxy=127.0.0.1,localhost timeout 1800 xvfb-run -a -s "-screen 0 1280x1024x24" mono xunit.console.exe Tests.dll -noshadow -parallel none -xml results.xml)
+rm -rf "$home"
 python3 - "$out/results.xml" <<'PY'
 import sys, xml.etree.ElementTree as ET
 try:
