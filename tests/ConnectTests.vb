@@ -15,53 +15,22 @@ Public Class ConnectTests
     Private ReadOnly ToolsLog As String
     Private ReadOnly Main As frmMain
     Private ReadOnly Prompts As New List(Of String)
-    Private WithEvents PromptWatch As New Timer With {.Interval = 200}
+    Private ReadOnly PromptWatch As Timer
 
     Public Sub New()
         Root = Path.Combine(Path.GetTempPath(), "eldarix-" & Guid.NewGuid().ToString("N"))
-        ToolsLog = Path.Combine(Root, "tools.log")
-        Environment.SetEnvironmentVariable("EldaRix_TOOLS_LOG", ToolsLog)
+        ToolsLog = NewToolsLog(Root)
         Main = StartMainWindow(Root)
-        PromptWatch.Start()
-    End Sub
-
-    ''' <summary>A message box would stop the test: its text is kept and it is closed.</summary>
-    Private Sub PromptWatch_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles PromptWatch.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-            If f.GetType().Name = "MessageBoxForm" Then
-                Prompts.Add(f.Text & ": " & String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
-                f.Close()
-            End If
-        Next
+        ' A message box would stop the test: its text is kept and it is closed.
+        PromptWatch = AnswerMessageBoxes(Sub(f)
+                                             Prompts.Add(f.Text & ": " & String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                                             f.Close()
+                                         End Sub)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         PromptWatch.Dispose()
         CloseMainWindow(Main)
-    End Sub
-
-    Private Shared Sub WaitFor(ByVal Condition As Func(Of Boolean))
-        Dim Until As Date = Now.AddSeconds(15)
-        While Not Condition() And Now < Until
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-    End Sub
-
-    Private Function LogText() As String
-        Return If(File.Exists(ToolsLog), File.ReadAllText(ToolsLog), "")
-    End Function
-
-    ''' <summary>Adds the computer at 127.0.0.1 to Default Group, refreshes the list and selects it.</summary>
-    Private Sub SelectNewComputer(ByVal Name As String)
-        gComputer.AddNewComputer(Name, "Default Group", "127.0.0.1")
-        ' "Connect by IP address", as the computer's properties set it.
-        gComputer.UseIP(Name, "Default Group") = True
-        Main.GroupsTree.SelectedNode = Main.GroupsTree.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Default Group")
-        Main.cmdRefresh.PerformClick()
-        Dim item As ListViewItem = Main.lstClients.Items.Cast(Of ListViewItem).First(Function(i) i.Text.ToUpper = Name.ToUpper)
-        Main.lstClients.SelectedItems.Clear()
-        item.Selected = True
     End Sub
 
     Private Function Connections(ByVal Name As String) As List(Of clsConnectionLogs.ConnectLog)
@@ -70,11 +39,11 @@ Public Class ConnectTests
 
     <Fact>
     Public Sub VNCConnectStartsTheViewerWithHostPortAndScale()
-        SelectNewComputer("vnchost")
+        SelectNewComputer(Main, "vnchost")
         Main.mnu12.PerformClick()
         Main.VNCToolStripMenuItem.PerformClick()
-        WaitFor(Function() LogText().Contains("ServerScale"))
-        Dim log As String = LogText()
+        WaitFor(Function() LogText(ToolsLog).Contains("ServerScale"))
+        Dim log As String = LogText(ToolsLog)
         Assert.Contains("vncviewer.exe", log)
         Assert.Contains("host=127.0.0.1", log)
         Assert.Contains("port=5900", log)
@@ -88,7 +57,7 @@ Public Class ConnectTests
         Dim server As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         server.Start()
         Try
-            SelectNewComputer("rdphost")
+            SelectNewComputer(Main, "rdphost")
             ' The computer's own RDP settings (the properties' Terminal Services page) name the port.
             gComputer.TS_Override("rdphost", "Default Group") = True
             gComputer.RDPPort("rdphost", "Default Group") = CStr(CType(server.LocalEndpoint, Net.IPEndPoint).Port)
@@ -114,15 +83,15 @@ Public Class ConnectTests
 
     <Fact>
     Public Sub SSHStartsPuttyWithTheHost()
-        SelectNewComputer("sshhost")
+        SelectNewComputer(Main, "sshhost")
         Main.SSHToolStripMenuItem.PerformClick()
-        WaitFor(Function() LogText().Contains("putty.exe"))
-        Assert.Equal("putty.exe 127.0.0.1", LogText().Trim())
+        WaitFor(Function() LogText(ToolsLog).Contains("putty.exe"))
+        Assert.Equal("putty.exe 127.0.0.1", LogText(ToolsLog).Trim())
     End Sub
 
     <Fact>
     Public Sub PingWindowRaisesTheRDPConnectWhenTheHostAnswers()
-        SelectNewComputer("pinghost")
+        SelectNewComputer(Main, "pinghost")
         Main.PingComputerToolStripMenuItem.PerformClick()
         Dim ping As frmPing = Application.OpenForms.OfType(Of frmPing)().Single()
         Dim asked As String = ""

@@ -85,7 +85,7 @@ Public Class DataTests
 
     <Fact>
     Public Sub MaintenanceEntryIsAddedEditedAndDeleted()
-        Dim log = CType(GetGlobal("MaintLog"), clsMaintLog)
+        Dim log = MaintLog
         Dim entry As New clsMaintLog.MaintLog With {.MaintDate = Now.ToString, .Subject = "Disk", .Data = "replaced", .User = "admin", .ComputerName = "PC-01", .Group = "Lab"}
         log.AddLog(entry)
         entry = log.GetLogs("PC-01", "Lab").Single()
@@ -145,7 +145,7 @@ Public Class DataTests
             PS.FromAddress = "monitor@example.com"
 
             ' As the background scan calls it when a computer comes up.
-            Dim result = CallGlobal("SendEmail", "PC-01", True, True, False, "Online", "", "", PS.SMTPSSL, PS.SMTPPort, False, False, False, "")
+            Dim result = SendEmail("PC-01", True, True, False, "Online", "", "", PS.SMTPSSL, PS.SMTPPort, False, False, False, "")
 
             Assert.Equal("", result)
             Assert.True(server.Wait(10000))

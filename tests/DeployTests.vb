@@ -21,21 +21,8 @@ Public Class DeployTests
         File.WriteAllText(Path.Combine(Push, "common", "machine.ini"), "\registry\machine\software\orl\winvnc3\default" & vbCrLf & "    MSLogonRequired = REG_DWORD 0x00000000" & vbCrLf)
         PS.PushPath = Path.Combine(Push, "vnc7.cmd")
         PS.ScriptEngine = "psexec.exe"
-        ToolsLog = Path.Combine(Root, "tools.log")
-        Environment.SetEnvironmentVariable("EldaRix_TOOLS_LOG", ToolsLog)
+        ToolsLog = NewToolsLog(Root)
     End Sub
-
-    Private Shared Sub WaitFor(ByVal Condition As Func(Of Boolean))
-        Dim Until As Date = Now.AddSeconds(15)
-        While Not Condition() And Now < Until
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-    End Sub
-
-    Private Function LogText() As String
-        Return If(File.Exists(ToolsLog), File.ReadAllText(ToolsLog), "")
-    End Function
 
     <Fact>
     Public Sub ProfileIsSavedAndReadBackByANewEditor()
@@ -48,18 +35,13 @@ Public Class DeployTests
         ed.txtACL.Text = "allow VNCAdmins"
         ed.sharing_chkNoSharedConnections.Checked = True
         ' The authorised host is entered in frmAuthHosts, which the Add button opens and waits for.
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f In Application.OpenForms.OfType(Of frmAuthHosts)().ToList()
-                                   t.Stop()
-                                   f.ipAddress.SetIP("127.0.0.1")
-                                   f.cmdOK.PerformClick()
-                               Next
-                           End Sub
-        t.Start()
-        ed.Tabs.SelectedTab = ed.tbConnectionSecurity
-        ed.connections_cmdAdd.PerformClick()
-        t.Dispose()
+        Using Answer(Of frmAuthHosts)(Sub(f)
+                                          f.ipAddress.SetIP("127.0.0.1")
+                                          f.cmdOK.PerformClick()
+                                      End Sub)
+            ed.Tabs.SelectedTab = ed.tbConnectionSecurity
+            ed.connections_cmdAdd.PerformClick()
+        End Using
         ed.Tabs.SelectedTab = ed.tbCustoms
         ed.cmbAddKey.Text = "ConnectPriority"
         ed.cmbRegType.SelectedItem = "REG_DWORD"
@@ -104,10 +86,10 @@ Public Class DeployTests
 
         ' The push batch ran through the command interpreter for the host. Here the host shows no
         ' Windows file sharing, so the batch stops before psexec (see README).
-        Dim log As String = LogText()
+        Dim log As String = LogText(ToolsLog)
         Assert.Matches("cmd\.exe /c .*push\.\d+\.cmd", log)
         Assert.Contains("Windows on 127.0.0.1", log)
-        Dim entry = CType(GetGlobal("MaintLog"), clsMaintLog).GetLogs("PC-01", "Office").Single()
+        Dim entry = MaintLog.GetLogs("PC-01", "Office").Single()
         Assert.Equal("VNC Installed", entry.Subject)
         Assert.Contains("Profile: Lab", entry.Data)
         For Each o In Application.OpenForms.OfType(Of frmOutput)().ToList()
@@ -121,9 +103,9 @@ Public Class DeployTests
         f.SetComputers({"127.0.0.1"})
         f.Show()
         f.Button1.PerformClick()
-        WaitFor(Function() LogText().Contains("/remove"))
+        WaitFor(Function() LogText(ToolsLog).Contains("/remove"))
 
-        Dim log As String = LogText()
+        Dim log As String = LogText(ToolsLog)
         Assert.Contains("psexec.exe"" \\127.0.0.1 c:\temp\remove.cmd", log)
         Assert.Contains("vnc7.cmd"" 127.0.0.1 /remove", log)
     End Sub

@@ -16,9 +16,8 @@ Public Class EventTests
     Private Main As frmMain
 
     Public Sub New()
-        ToolsLog = Path.Combine(Root, "tools.log")
+        ToolsLog = NewToolsLog(Root)
         Directory.CreateDirectory(Path.Combine(Root, "data"))
-        Environment.SetEnvironmentVariable("EldaRix_TOOLS_LOG", ToolsLog)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -33,16 +32,6 @@ Public Class EventTests
         Catch
         End Try
     End Sub
-
-    Private Shared Function WaitFor(ByVal Condition As Func(Of Boolean)) As Boolean
-        Dim Until As Date = Now.AddSeconds(15)
-        While Not Condition()
-            If Now > Until Then Return False
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-        Return True
-    End Function
 
     Private Shared Function Open(Of T As Form)() As T
         Dim f As T = Nothing
@@ -62,15 +51,6 @@ Public Class EventTests
         ' A WithEvents field is kept as _Name behind its property.
         Return GetType(frmMain).GetField("_" & Name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Main)
     End Function
-
-    ''' <summary>Adds a computer at 127.0.0.1 to Default Group, shows the group and selects it.</summary>
-    Private Sub SelectNewComputer(ByVal Name As String)
-        gComputer.AddNewComputer(Name, "Default Group", "127.0.0.1")
-        Main.GroupsTree.SelectedNode = Main.GroupsTree.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Default Group")
-        Main.cmdRefresh.PerformClick()
-        Main.lstClients.SelectedItems.Clear()
-        Main.lstClients.Items.Cast(Of ListViewItem).First(Function(i) i.Text.ToUpper = Name.ToUpper).Selected = True
-    End Sub
 
     <Fact>
     Public Sub EachImportOpensFromItsToolsItemAndRefillsTheGroupsWhenClosed()
@@ -126,8 +106,8 @@ Public Class EventTests
 
         ' Go to: the computer is selected in its group; Connect: the viewer runs at scale 1:3.
         Assert.Equal("srchost", Main.lstClients.SelectedItems(0).Text, ignoreCase:=True)
-        Assert.True(WaitFor(Function() IO.File.Exists(ToolsLog) AndAlso IO.File.ReadAllText(ToolsLog).Contains("ServerScale")))
-        Dim log As String = IO.File.ReadAllText(ToolsLog)
+        Assert.True(WaitFor(Function() LogText(ToolsLog).Contains("ServerScale")))
+        Dim log As String = LogText(ToolsLog)
         Assert.Contains("host=127.0.0.1", log)
         Assert.Contains("ServerScale=3", log)
     End Sub
@@ -163,7 +143,7 @@ Public Class EventTests
     Public Sub EachScreenJoinedHereOpensFromItsItem()
         Main = StartMainWindow(Root)
         PS.DisableServiceAccountPrompt = True
-        SelectNewComputer("pc-screens")
+        SelectNewComputer(Main, "pc-screens")
         Dim items As New Dictionary(Of ToolStripMenuItem, Type) From {
             {Main.Tools7, GetType(frmCompanyManager)}, {Main.Tools8, GetType(frmAuth)}, {Main.Tools11, GetType(frmLogViewer)},
             {Main.Help1, GetType(frmRegister)}, {Main.Clients1_6, GetType(frmVNCPasswordWizard)}, {Main.Clients1_7, GetType(frmDiags)},
@@ -195,8 +175,8 @@ Public Class EventTests
 
         props.cmdPrintList.PerformClick()
         Assert.Contains("Fan replaced", IO.File.ReadAllText(Path.Combine(Application.StartupPath, "report.txt")))
-        Assert.True(WaitFor(Function() IO.File.Exists(ToolsLog) AndAlso IO.File.ReadAllText(ToolsLog).Contains("report.txt")))
-        Assert.Contains("notepad", IO.File.ReadAllText(ToolsLog))
+        Assert.True(WaitFor(Function() LogText(ToolsLog).Contains("report.txt")))
+        Assert.Contains("notepad", LogText(ToolsLog))
 
         props.lstMaintLogs.Items(0).Selected = True
         props.cmdDeleteEntry.PerformClick()

@@ -1,7 +1,6 @@
 Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
-Imports System.Reflection
 Imports EldaRix
 Imports Xunit
 
@@ -28,49 +27,6 @@ Public Class FormTests
         Catch
         End Try
     End Sub
-
-    Private Shared Function WaitFor(ByVal condition As Func(Of Boolean)) As Boolean
-        Dim sw As Stopwatch = Stopwatch.StartNew()
-        Do Until condition()
-            If sw.ElapsedMilliseconds > 15000 Then Return False
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-        Return True
-    End Function
-
-    ''' <summary>Answers the modal dialog of type T, once it is open, with the given action.</summary>
-    Private Shared Function Answer(Of T As Form)(ByVal action As Action(Of T)) As Timer
-        Dim tm As New Timer With {.Interval = 100}
-        AddHandler tm.Tick, Sub()
-                                Dim dlg As T = Application.OpenForms.OfType(Of T)().FirstOrDefault()
-                                If dlg Is Nothing OrElse Not dlg.Visible Then Exit Sub
-                                tm.Stop()
-                                action(dlg)
-                            End Sub
-        tm.Start()
-        Return tm
-    End Function
-
-    Private Shared Function Decrypt(ByVal text As String, ByVal key As String) As String
-        Return CStr(CallGlobal("Decrypt", text, key))
-    End Function
-
-    ''' <summary>
-    ''' frmMain's own menu handlers without its start-up: the form object with the parts they read,
-    ''' the managed list and the status panel. Pinging first is off (it logs to the start-up's log).
-    ''' </summary>
-    Private Shared Function MainWindowWithList(ByVal ParamArray rows()() As String) As frmMain
-        Dim f As frmMain = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(frmMain)), frmMain)
-        f.lstClients = New ListViewEx.ListViewEx With {.View = View.Details}
-        f.lstClients.CreateControl()
-        GetType(frmMain).GetField("_sp1", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, New StatusBarPanel)
-        PS.PingFirst = False
-        For Each r As String() In rows
-            f.lstClients.Items.Add(New ListViewItem(r))
-        Next
-        Return f
-    End Function
 
     ' ---- Issue 6 ----
 
@@ -148,23 +104,24 @@ Public Class FormTests
 
     <Fact>
     Public Sub CommentReachesTheChosenComputers()
-        GroupSettings.AddGroup("Office")
-        For Each n As String In {"PC-01", "PC-02", "PC-03"}
-            gComputer.AddNewComputer(n, "Office", "127.0.0.1")
-        Next
-        SetGlobal("SelectedGroup", "Office")
-        Dim main As frmMain = MainWindowWithList({"PC-01", "127.0.0.1"}, {"PC-02", "127.0.0.1"}, {"PC-03", "127.0.0.1"})
-        main.lstClients.Items(0).Selected = True
-        main.lstClients.Items(2).Selected = True
-        Dim tm As Timer = Answer(Of frmComment)(Sub(d)
-                                                    d.txtComment.Text = "Printer room"
-                                                    d.cmdOK.PerformClick()
-                                                End Sub)
-        GetType(frmMain).GetMethod("SetComputerCommentToolStripMenuItem_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(main, {Nothing, EventArgs.Empty})
-        tm.Dispose()
-        Assert.Equal("Printer room", gComputer.Comments("PC-01", "Office"))
-        Assert.Equal("", gComputer.Comments("PC-02", "Office"))
-        Assert.Equal("Printer room", gComputer.Comments("PC-03", "Office"))
+        ' The computer menu's "Set computer comment" in the running main window, on two of three
+        ' computers of the list.
+        Dim main As frmMain = StartMainWindow(Path.Combine(Root, "main"))
+        Try
+            SelectNewComputer(main, "PC-02")
+            SelectNewComputer(main, "PC-01", "PC-03")
+            Using Answer(Of frmComment)(Sub(d)
+                                            d.txtComment.Text = "Printer room"
+                                            d.cmdOK.PerformClick()
+                                        End Sub)
+                main.SetComputerCommentToolStripMenuItem.PerformClick()
+            End Using
+            Assert.Equal("Printer room", gComputer.Comments("PC-01", "Default Group"))
+            Assert.Equal("", gComputer.Comments("PC-02", "Default Group"))
+            Assert.Equal("Printer room", gComputer.Comments("PC-03", "Default Group"))
+        Finally
+            CloseMainWindow(main)
+        End Try
     End Sub
 
     <Fact>
@@ -238,7 +195,7 @@ Public Class FormTests
 
     <Fact>
     Public Sub MaintenanceEntryAddedThenEditedIsInTheLog()
-        Dim log As clsMaintLog = CType(GetGlobal("MaintLog"), clsMaintLog)
+        Dim log As clsMaintLog = MaintLog
         Dim f As New frmNewEntry("PC-01", "Office")
         f.Show()
         f.txtSubject.Text = "New disk"
@@ -284,15 +241,15 @@ Public Class FormTests
         f.Show()
         f.lstCommands.Items(0).Selected = True
         Dim shown As String = ""
-        Dim tm As Timer = Answer(Of dlgNewCommand)(Sub(d)
-                                                       shown = String.Join("|", d.txtName.Text, d.txtCommand.Text, d.chkKeepOpen.Checked, d.txtSubfolder.Text)
-                                                       d.txtCommand.Text = "ping -n 2 %host%"
-                                                       d.OK_Button.PerformClick()
-                                                   End Sub)
-        f.EditToolStripMenuItem.PerformClick()
-        tm.Dispose()
+        Using Answer(Of dlgNewCommand)(Sub(d)
+                                           shown = String.Join("|", d.txtName.Text, d.txtCommand.Text, d.chkKeepOpen.Checked, d.txtSubfolder.Text)
+                                           d.txtCommand.Text = "ping -n 2 %host%"
+                                           d.OK_Button.PerformClick()
+                                       End Sub)
+            f.EditToolStripMenuItem.PerformClick()
+        End Using
         Assert.Equal("Ping it|ping %host%|True|Net", shown)
-        Dim cc As New clsXML.Settings("Commands", CStr(CallGlobal("GetCommandsPath")))
+        Dim cc As New clsXML.Settings("Commands", GetCommandsPath())
         Assert.Equal("ping -n 2 %host%", cc.GetSettingStr("Ping it", "Command", ""))
         Assert.Equal("Net", cc.GetSettingStr("Ping it", "Folder", ""))
         Assert.Equal("True", cc.GetSettingStr("Ping it", "commandwindowopen", ""))
@@ -377,8 +334,7 @@ Public Class FormTests
             editor.txtScript.Text = "echo hi"
             editor.cmdSave.PerformClick()
         End Using
-        Dim toolsLog As String = Path.Combine(Root, "tools.log")
-        Environment.SetEnvironmentVariable("EldaRix_TOOLS_LOG", toolsLog)
+        Dim toolsLog As String = NewToolsLog(Root)
         ' The script is copied to each host's admin share first, which Mono maps to /<host>/C$
         ' (only root may create it); what the run makes there is removed again.
         Dim shares As String() = {"/127.0.0.1", "/localhost"}

@@ -14,56 +14,6 @@ Public Class HelperClassTests
 
     Private Const Hidden As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
-    ''' <summary>A Friend control (WithEvents property) or field of a form.</summary>
-    Private Shared Function Part(ByVal owner As Object, ByVal name As String) As Object
-        Dim p As PropertyInfo = owner.GetType().GetProperty(name, Hidden)
-        If p IsNot Nothing Then Return p.GetValue(owner)
-        Return owner.GetType().GetField(name, Hidden).GetValue(owner)
-    End Function
-
-    ''' <summary>Calls a private Sub of a form by name and parameter types.</summary>
-    Private Shared Sub CallPrivate(ByVal owner As Object, ByVal name As String, ByVal types() As Type, ByVal ParamArray args() As Object)
-        Try
-            owner.GetType().GetMethod(name, Hidden, Nothing, types, Nothing).Invoke(owner, args)
-        Catch ex As TargetInvocationException
-            Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' frmMain's own code without its start-up (licence, registry, tray, background threads):
-    ''' the form object with only the parts the tested members read: the managed list, the status
-    ''' panel and the temp-file timer.
-    ''' </summary>
-    Private Shared Function MainWindowWithList() As frmMain
-        Dim f As frmMain = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(frmMain)), frmMain)
-        f.lstClients = New ListViewEx.ListViewEx With {.View = View.Details}
-        f.lstClients.CreateControl()
-        GetType(frmMain).GetField("_sp1", Hidden).SetValue(f, New StatusBarPanel)
-        GetType(frmMain).GetField("_CleanTempTimer", Hidden).SetValue(f, New Timers.Timer)
-        Return f
-    End Function
-
-    Private Shared Function WaitFor(ByVal condition As Func(Of Boolean)) As Boolean
-        Dim sw As Stopwatch = Stopwatch.StartNew()
-        Do Until condition()
-            If sw.ElapsedMilliseconds > 10000 Then Return False
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-        Return True
-    End Function
-
-    Private Shared Function NewToolsLog() As String
-        Dim log As String = Path.Combine(Path.GetTempPath(), "tools-" & Guid.NewGuid().ToString("N") & ".log")
-        Environment.SetEnvironmentVariable("EldaRix_TOOLS_LOG", log)
-        Return log
-    End Function
-
-    Private Shared Function LogText(ByVal log As String) As String
-        Return If(File.Exists(log), File.ReadAllText(log), "")
-    End Function
-
     <Fact>
     Public Sub PortProbeFindsListenerAndReportsClosedPortClosed()
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
@@ -80,32 +30,49 @@ Public Class HelperClassTests
 
     <Fact>
     Public Sub IPRangeYieldsItsHostAddressesInOrder()
-        ' .0 and .255 are not hosts; the walk crosses into the next /24.
-        Dim count As Integer = New vncscan.IPCalculator.IPCalc().CountRange("10.0.0.253", "10.0.1.2")
-        Assert.Equal(4, count)
-        Dim ips() As String = New vncscan.IPCalculator.IPCalc().GetIPs("10.0.0.253", "10.0.1.2", count)
-        Assert.Equal(New String() {"10.0.0.253", "10.0.0.254", "10.0.1.1", "10.0.1.2"}, ips)
+        ' Driven as IPCalc drives it: each FoundHost asks for the next address. .255 and .0 are not
+        ' hosts; the walk crosses into the next /24.
+        Dim range As New vncscan.IPCalculator.IPRangeCollection
+        Dim found As New List(Of String)
+        AddHandler range.FoundHost, Sub(ip)
+                                        found.Add(ip)
+                                        range.MoveNext()
+                                    End Sub
+        range.tStart = New vncscan.IPCalculator.IPCalc.IPAdd With {.IP1 = 10, .IP2 = 0, .IP3 = 0, .IP4 = 253}
+        range.tEnd = New vncscan.IPCalculator.IPCalc.IPAdd With {.IP1 = 10, .IP2 = 0, .IP3 = 1, .IP4 = 2}
+        range.MoveNext()
+        Assert.True(range.AtEnd)
+        Assert.Equal(New String() {"10.0.0.253", "10.0.0.254", "10.0.1.1", "10.0.1.2"}, found.ToArray())
     End Sub
 
     <Fact>
     Public Sub CustomCommandAddedIsRunByMainWindowOnTheSelectedComputer()
-        NewSettingsRoot()
-        ' As frmMain's "new command" link saves what dlgNewCommand returns.
-        Call New VNCScanSettings.CustomCommands().AddCommand("ping -n 1 %host%", "Ping it", "", False)
-        PS.PingFirst = False
-        Dim f As frmMain = MainWindowWithList()
-        Dim item As ListViewItem = f.lstClients.Items.Add("pc1")
-        item.SubItems.Add("127.0.0.1")
-        item.Selected = True
-        Dim log As String = NewToolsLog()
-        Dim batch As String = Path.Combine(Application.StartupPath, "tmpcmd.cmd")
+        Dim root As String = Path.Combine(Path.GetTempPath(), "eldarix-" & Guid.NewGuid().ToString("N"))
+        Dim log As String = NewToolsLog(root)
+        Dim main As frmMain = StartMainWindow(root)
         Try
-            CallPrivate(f, "RunCustomCommand", {GetType(String)}, "Ping it")
+            ' Tools > Edit Custom Commands > New, answered in dlgNewCommand; closing the editor
+            ' refills the main window's commands.
+            main.Tools10_2.PerformClick()
+            Dim editor As frmAddCommand = Application.OpenForms.OfType(Of frmAddCommand)().Single()
+            Using Answer(Of dlgNewCommand)(Sub(d)
+                                               d.txtName.Text = "Ping it"
+                                               d.txtCommand.Text = "ping -n 1 %host%"
+                                               d.OK_Button.PerformClick()
+                                           End Sub)
+                editor.NewToolStripMenuItem.PerformClick()
+            End Using
+            editor.cmdOK.PerformClick()
+            ' The computer menu's Custom Commands entry, made as the menu opens.
+            SelectNewComputer(main, "pc1")
+            main.ClientsMenu.Show(main.lstClients, New Point(10, 10))
+            Dim commands As ToolStripMenuItem = main.ClientsMenu.Items.OfType(Of ToolStripMenuItem)().Single(Function(i) i.Text = "Custom Commands")
+            commands.DropDownItems.Cast(Of ToolStripItem)().Single(Function(i) i.Text = "Ping it").PerformClick()
+            main.ClientsMenu.Close()
             Assert.True(WaitFor(Function() LogText(log).Contains("> del ")), LogText(log))
-            Assert.Contains("> ping -n 1 pc1", LogText(log))
+            Assert.Contains("> ping -n 1 127.0.0.1", LogText(log))
         Finally
-            CType(Part(f, "CleanTempTimer"), Timers.Timer).Stop()
-            File.Delete(batch)
+            CloseMainWindow(main)
         End Try
     End Sub
 
@@ -115,15 +82,15 @@ Public Class HelperClassTests
         PS.ScriptsRoot = root & "\jobs"
         PS.ScriptEngine = "psexec.exe"
         PS.WindowsUserName = "admin"
-        PS.WindowsPassword = CStr(CallGlobal("Encrypt", "s3cret", "admin"))
+        PS.WindowsPassword = Encrypt("s3cret", "admin")
         ' The job saved as the script editor saves it.
         Using editor As New frmRemoteScript(False)
-            CType(Part(editor, "txtJobName"), Control).Text = "Hello"
-            CType(Part(editor, "txtScript"), Control).Text = "echo hi"
-            CType(Part(editor, "cmdSave"), ToolStripButton).PerformClick()
+            editor.txtJobName.Text = "Hello"
+            editor.txtScript.Text = "echo hi"
+            editor.cmdSave.PerformClick()
         End Using
         Assert.True(File.Exists(root & "\jobs\Hello\script.xml"))
-        Dim log As String = NewToolsLog()
+        Dim log As String = NewToolsLog(root)
         Dim said As New List(Of String)
         Dim runner As New remoteExec
         AddHandler runner.OutPut, Sub(text) said.Add(text)
@@ -159,12 +126,11 @@ Public Class HelperClassTests
         Next
         Using f As New frmCompanyInfo("Acme")
             f.Show()
-            Dim list As ListView = CType(Part(f, "lstUsers"), ListView)
+            Dim list As ListView = f.lstUsers
             Dim names As Func(Of String) = Function() String.Join(",", list.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
             Assert.Equal("al,bo,cy", names())
             ' The user opens the Users tab and clicks the Title header twice.
-            Dim tabs As TabControl = CType(Part(f, "TabControl1"), TabControl)
-            tabs.SelectedTab = CType(Part(f, "TabPage3"), TabPage)
+            f.TabControl1.SelectedTab = f.TabPage3
             Dim click As MethodInfo = GetType(ListView).GetMethod("OnColumnClick", Hidden)
             click.Invoke(list, {New ColumnClickEventArgs(2)})
             Dim first As String = names()
@@ -179,24 +145,29 @@ Public Class HelperClassTests
 
     <Fact>
     Public Sub ManagedListLayoutSavedIsRestored()
-        Dim f As frmMain = MainWindowWithList()
-        Dim list As ListView = f.lstClients
-        For Each w As Integer In {50, 80, 120}
-            list.Columns.Add("c" & w, w)
-        Next
-        list.Columns(2).DisplayIndex = 0
+        ' View > Save Managed List Layout, then the next start of the main window.
+        Dim root As String = Path.Combine(Path.GetTempPath(), "eldarix-" & Guid.NewGuid().ToString("N"))
         Dim config As String = Path.Combine(Application.StartupPath, "ListViewSettings.config")
+        Dim main As frmMain = StartMainWindow(root)
         Try
-            CallPrivate(f, "SaveListViewSettings", Type.EmptyTypes)
-            Assert.True(File.Exists(config))
-            For Each c As ColumnHeader In list.Columns
-                c.Width = 10
+            Dim list As ListView = main.lstClients
+            For i As Integer = 0 To 2
+                list.Columns(i).Width = {50, 80, 120}(i)
             Next
-            list.Columns(0).DisplayIndex = 0
-            CallPrivate(f, "RestoreListViewSettings", Type.EmptyTypes)
-            Assert.Equal({50, 80, 120}, list.Columns.Cast(Of ColumnHeader).Select(Function(c) c.Width).ToArray())
+            list.Columns(2).DisplayIndex = 0
+            File.Delete(config)
+            main.SaveManagedListStateToolStripMenuItem.PerformClick()
+            Assert.True(File.Exists(config))
+        Finally
+            CloseMainWindow(main)
+        End Try
+        main = StartMainWindow(root)
+        Try
+            Dim list As ListView = main.lstClients
+            Assert.Equal({50, 80, 120}, list.Columns.Cast(Of ColumnHeader).Take(3).Select(Function(c) c.Width).ToArray())
             Assert.Equal(0, list.Columns(2).DisplayIndex)
         Finally
+            CloseMainWindow(main)
             File.Delete(config)
         End Try
     End Sub

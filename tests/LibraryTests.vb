@@ -9,32 +9,9 @@ Imports Xunit
 ''' </summary>
 Public Class LibraryTests
 
-    ''' <summary>Pumps the message loop (BeginInvoke needs it) until the condition holds or 15 s pass.</summary>
-    Private Shared Function WaitFor(ByVal condition As Func(Of Boolean)) As Boolean
-        Dim sw As Stopwatch = Stopwatch.StartNew()
-        Do Until condition()
-            If sw.ElapsedMilliseconds > 15000 Then Return False
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
-        Return True
-    End Function
-
-    ''' <summary>Answers Yes to the next message box the code shows.</summary>
+    ''' <summary>Answers Yes to the message boxes the code shows.</summary>
     Private Shared Function AnswerYes() As Timer
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   Dim yes = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
-                                   If yes IsNot Nothing Then
-                                       t.Stop()
-                                       yes.PerformClick()
-                                       Exit For
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Return t
+        Return AnswerMessageBoxes(Sub(f) f.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick())
     End Function
 
     Private Shared Function NewFolder() As String

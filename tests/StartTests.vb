@@ -1,5 +1,4 @@
 Imports System.IO
-Imports EldaRix.VNCScanSettings
 Imports Xunit
 
 ''' <summary>
@@ -30,7 +29,7 @@ Public Class StartTests
             Assert.Equal("Default Group", tree.Nodes(0).Nodes(0).Text)
             Assert.True(File.Exists(Path.Combine(Root, "data", "vncscan.mdb")))
             ' A computer added to the group is kept for the next start.
-            CType(GetGlobal("gComputer"), ClientSettings).AddNewComputer("PC-START", "Default Group", "127.0.0.1")
+            EldaRix.Module1.gComputer.AddNewComputer("PC-START", "Default Group", "127.0.0.1")
         Finally
             CloseMainWindow(f)
         End Try

@@ -1,34 +1,15 @@
 Imports System.IO
-Imports System.Reflection
+Imports EldaRix
 Imports EldaRix.VNCScanSettings
 
 ''' <summary>
-''' Shared setup for tests of 004: a fresh settings root in a temp folder and the program's globals
-''' (module EldaRix.Module1, Friend, so reached by reflection) set as frmMain's New and InitSettings
-''' set them: PS on the per-user settings file, its paths, the database copied from
-''' vncscan.mdb.bak, then GroupSettings, gComputer and MaintLog.
+''' What several test files share: a fresh settings root with the program's globals (module
+''' EldaRix.Module1) set as frmMain's New and InitSettings set them (PS on the per-user settings
+''' file, its paths, the database copied from vncscan.mdb.bak, then GroupSettings, gComputer and
+''' MaintLog); pumping the message loop; the tools log; answering windows the code shows; and
+''' choosing computers in the running main window.
 ''' </summary>
-Public Module TestEnvironment
-
-    Private ReadOnly Globals As Type = GetType(clsProgramSettings).Assembly.GetType("EldaRix.Module1")
-    Private Const AnyStatic As BindingFlags = BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
-
-    Public Function GetGlobal(ByVal name As String) As Object
-        Return Globals.GetField(name, AnyStatic).GetValue(Nothing)
-    End Function
-
-    Public Sub SetGlobal(ByVal name As String, ByVal value As Object)
-        Globals.GetField(name, AnyStatic).SetValue(Nothing, value)
-    End Sub
-
-    ''' <summary>Calls a Sub or Function of Module1; an exception it throws comes out unwrapped.</summary>
-    Public Function CallGlobal(ByVal name As String, ByVal ParamArray args() As Object) As Object
-        Try
-            Return Globals.GetMethod(name, AnyStatic).Invoke(Nothing, args)
-        Catch ex As TargetInvocationException
-            Throw ex.InnerException
-        End Try
-    End Function
+Friend Module TestEnvironment
 
     ''' <summary>Makes a new settings root with a fresh database and sets the globals; returns the root.</summary>
     Public Function NewSettingsRoot() As String
@@ -36,39 +17,82 @@ Public Module TestEnvironment
         For Each folder As String In {"data", "jobs", "profiles"}
             Directory.CreateDirectory(Path.Combine(root, folder))
         Next
-        SetGlobal("SettingsRoot", root)
-        SetGlobal("ShouldDebug", False)
-        Dim ps As New clsProgramSettings(root & "\data\" & Environment.MachineName & "-" & Environment.UserName & "-settings.xml")
-        SetGlobal("PS", ps)
-        ps.SettingsRoot = root
-        ps.databasepath = root & "\data\vncscan.mdb"
-        ps.DataPath = root & "\data"
-        ps.GroupsPath = root & "\data"
-        ps.ProfilePath = root & "\Profiles"
+        Module1.SettingsRoot = root
+        Module1.ShouldDebug = False
+        Module1.PS = New clsProgramSettings(root & "\data\" & Environment.MachineName & "-" & Environment.UserName & "-settings.xml")
+        Module1.PS.SettingsRoot = root
+        Module1.PS.databasepath = root & "\data\vncscan.mdb"
+        Module1.PS.DataPath = root & "\data"
+        Module1.PS.GroupsPath = root & "\data"
+        Module1.PS.ProfilePath = root & "\Profiles"
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "vncscan.mdb.bak"), Path.Combine(root, "data", "vncscan.mdb"))
-        SetGlobal("GroupSettings", New clsGroupSettings)
-        SetGlobal("gComputer", New ClientSettings)
-        SetGlobal("MaintLog", New EldaRix.clsMaintLog)
-        SetGlobal("SelectedGroup", "")
+        Module1.GroupSettings = New clsGroupSettings
+        Module1.gComputer = New ClientSettings
+        Module1.MaintLog = New clsMaintLog
+        Module1.SelectedGroup = ""
         Return root
     End Function
 
-    Public ReadOnly Property PS As clsProgramSettings
-        Get
-            Return CType(GetGlobal("PS"), clsProgramSettings)
-        End Get
-    End Property
+    ''' <summary>Pumps the message loop until Condition holds, for up to 15 s; False when it never did.</summary>
+    Public Function WaitFor(ByVal Condition As Func(Of Boolean)) As Boolean
+        Dim Until As Date = Now.AddSeconds(15)
+        While Not Condition()
+            If Now > Until Then Return False
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Return True
+    End Function
 
-    Public ReadOnly Property GroupSettings As clsGroupSettings
-        Get
-            Return CType(GetGlobal("GroupSettings"), clsGroupSettings)
-        End Get
-    End Property
+    ''' <summary>The tool stand-ins log to Folder\tools.log from now on; returns that path.</summary>
+    Public Function NewToolsLog(ByVal Folder As String) As String
+        Dim Log As String = Path.Combine(Folder, "tools.log")
+        Environment.SetEnvironmentVariable("EldaRix_TOOLS_LOG", Log)
+        Return Log
+    End Function
 
-    Public ReadOnly Property gComputer As ClientSettings
-        Get
-            Return CType(GetGlobal("gComputer"), ClientSettings)
-        End Get
-    End Property
+    ''' <summary>What the tool stand-ins logged so far ("" before the first line).</summary>
+    Public Function LogText(ByVal Log As String) As String
+        Return If(File.Exists(Log), File.ReadAllText(Log), "")
+    End Function
+
+    ''' <summary>Until the timer is disposed: Action on each shown window of type T (a modal dialog the code waits for).</summary>
+    Public Function Answer(Of T As Form)(ByVal Action As Action(Of T)) As Timer
+        Return Watch(Function(f) TypeOf f Is T, Sub(f) Action(CType(f, T)))
+    End Function
+
+    ''' <summary>Until the timer is disposed: Action on each message box shown (Mono's MessageBoxForm).</summary>
+    Public Function AnswerMessageBoxes(ByVal Action As Action(Of Form)) As Timer
+        Return Watch(Function(f) f.GetType().Name = "MessageBoxForm", Action)
+    End Function
+
+    Private Function Watch(ByVal Which As Func(Of Form, Boolean), ByVal Action As Action(Of Form)) As Timer
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                   If f.Visible AndAlso Which(f) Then Action(f)
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
+    ''' <summary>
+    ''' In the running main window: adds computers at 127.0.0.1 to Default Group as the add-computer
+    ''' path adds them ("connect by IP address" on, as their properties set it), shows the group and
+    ''' selects those computers alone.
+    ''' </summary>
+    Public Sub SelectNewComputer(ByVal Main As frmMain, ByVal ParamArray Names() As String)
+        For Each Name As String In Names
+            Module1.gComputer.AddNewComputer(Name, "Default Group", "127.0.0.1")
+            Module1.gComputer.UseIP(Name, "Default Group") = True
+        Next
+        Main.GroupsTree.SelectedNode = Main.GroupsTree.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Default Group")
+        Main.cmdRefresh.PerformClick()
+        Main.lstClients.SelectedItems.Clear()
+        For Each Name As String In Names
+            Main.lstClients.Items.Cast(Of ListViewItem).First(Function(i) i.Text.ToUpper = Name.ToUpper).Selected = True
+        Next
+    End Sub
 
 End Module
