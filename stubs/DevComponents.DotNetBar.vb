@@ -9,12 +9,12 @@ Namespace DevComponents.DotNetBar
 #Region "Tabs (frmMain.RightTab)"
 
     ''' <summary>A tab strip whose tabs (TabItem) each carry a TabControlPanel. The user closes a tab
-    ''' with a middle click on its header or the "Close Tab" item of its context menu.</summary>
+    ''' with a middle click on its header; a right click selects the tab under the mouse, so the
+    ''' form's context menu (frmMain's TabsMenuStrip) acts on that tab.</summary>
     Public Class TabControl
         Inherits System.Windows.Forms.TabControl
 
         Private ReadOnly _tabs As TabsCollection
-        Private _menuTab As TabItem
 
         Public Event SelectedTabChanged As EventHandler
         Public Event TabItemClose(ByVal sender As Object, ByVal e As TabStripActionEventArgs)
@@ -23,9 +23,6 @@ Namespace DevComponents.DotNetBar
         Public Sub New()
             MyBase.New()
             _tabs = New TabsCollection(Me)
-            Dim menu As New ContextMenuStrip()
-            menu.Items.Add("Close Tab", Nothing, AddressOf CloseMenu_Click)
-            Me.ContextMenuStrip = menu
         End Sub
 
         Public ReadOnly Property Tabs() As TabsCollection
@@ -73,18 +70,13 @@ Namespace DevComponents.DotNetBar
 
         Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
             MyBase.OnMouseDown(e)
-            If e.Button = MouseButtons.Right Then _menuTab = TabAt(e.Location)
+            Dim t As TabItem = TabAt(e.Location)
+            If e.Button = MouseButtons.Right AndAlso t IsNot Nothing Then MyBase.SelectedTab = t
         End Sub
 
         Protected Overrides Sub OnMouseUp(ByVal e As MouseEventArgs)
             MyBase.OnMouseUp(e)
             If e.Button = MouseButtons.Middle Then CloseTab(TabAt(e.Location))
-        End Sub
-
-        Private Sub CloseMenu_Click(ByVal sender As Object, ByVal e As EventArgs)
-            Dim t As TabItem = If(_menuTab, Me.SelectedTab)
-            _menuTab = Nothing
-            CloseTab(t)
         End Sub
 
         Private Function TabAt(ByVal p As Point) As TabItem

@@ -72,7 +72,7 @@ Public Class ConnectTests
             Dim tabs As String = Path.Combine(Root, "data", "tabs.xml")
             Assert.Contains("rdphost", File.ReadAllText(tabs), StringComparison.OrdinalIgnoreCase)
             ' The user closes the tab with the "Close Tab" item of the tab strip's menu.
-            Main.RightTab.ContextMenuStrip.Items(0).PerformClick()
+            Main.RightTab.ContextMenuStrip.Items("Tabs3").PerformClick()
             Assert.False(Main.RightTab.Tabs.Cast(Of DevComponents.DotNetBar.TabItem).Contains(tab))
             Assert.DoesNotContain("rdphost", File.ReadAllText(tabs), StringComparison.OrdinalIgnoreCase)
             Assert.Empty(Prompts)

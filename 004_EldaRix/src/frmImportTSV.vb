@@ -39,13 +39,8 @@ Public Class frmImportTSV
         End If
     End Sub
     Function GetScanNames() As String()
-        Dim s As String = GetGroupsPath()
-        Dim xmlfile As New clsXML.Settings("Groups", s)
-        xmlfile.XMLFileName = s
-        Try
-            GetScanNames = xmlfile.GetSectionNames
-        Catch ex As Exception
-        End Try
+        ' The groups are in the database, listed as frmImportCSV lists them.
+        Return CType(PS.GetGroupsSimpleAL().ToArray(GetType(String)), String())
     End Function
     Private Sub importfrom()
         Dim f As String = MyFile, D As String = cmbGroups.Text

@@ -184,7 +184,7 @@ Partial Public Class frmMain
 #End Region
 
 #Region "Thumbnail"
-    Private Sub mnuPing_Click(ByVal sender as system.object, ByVal e as system.eventargs)
+    Private Sub mnuPing_Click(ByVal sender as system.object, ByVal e as system.eventargs) Handles Clients13.Click
         Dim SelectedTab As Integer = RightTab.SelectedTabIndex
         If SelectedTab = 0 Then
             If Not lstClients.SelectedItems.Count > 0 Then Exit Sub
@@ -484,27 +484,22 @@ Partial Public Class frmMain
         StopBackgroundWork()
     End Sub
 
-    Private Sub mnuCloseTerminalSession_Click(ByVal sender as system.object, ByVal e as system.eventargs)
-        ' The index is captured before the selection moves to tab 0.
-        Dim nSelected As Integer = RightTab.SelectedTabIndex
-        ' The thumbnails tab is recognised by its Tag and is never closed.
-        If Not RightTab.Tabs(RightTab.SelectedTabIndex).Tag = "thumbnails" Then
-            RightTab.SuspendLayout()
-            ' Selection moves away first, so the tab being disposed is not the selected one.
-            RightTab.SelectedTabIndex = 0
-
-            RightTab.Tabs(nSelected).Dispose
-            RightTab.ResumeLayout(True)
-        End If
+    ''' <summary>
+    ''' The tab menu's Close Tab closes the selected tab as the tab strip's own close does:
+    ''' RightTab_TabItemClose closes a session (whose ShouldClose drops its tab and its entry in
+    ''' tabs.xml) or a thumbnails tab, and leaves the managed list tab open.
+    ''' </summary>
+    Private Sub mnuCloseTerminalSession_Click(ByVal sender as system.object, ByVal e as system.eventargs) Handles Tabs3.Click
+        RightTab_TabItemClose(RightTab, New DevComponents.DotNetBar.TabStripActionEventArgs)
     End Sub
 
-    Private Sub mnuFullScreen_Click(ByVal sender as system.object, ByVal e as system.eventargs)
+    Private Sub mnuFullScreen_Click(ByVal sender as system.object, ByVal e as system.eventargs) Handles Tabs1.Click
         ' Tab 0 is the thumbnails view, so full screen applies only to session tabs.
         If RightTab.SelectedTabIndex > 0 Then
-            ' SP() decides which RDP control type the tab hosts. The cast must match the control
-            ' placed at Controls(0).
+            ' SP() decides which RDP control type the tab hosts. With SP() the tab holds the
+            ' SelrolioRDP that Connect2RDP_New placed at Controls(0), and its RDP control.
             If SP() Then
-                CType(RightTab.Tabs(RightTab.SelectedTabIndex).AttachedControl.Controls(0), AxMsRdpClient6NotSafeForScripting).FullScreen = True
+                CType(RightTab.Tabs(RightTab.SelectedTabIndex).AttachedControl.Controls(0), RDPNew.SelrolioRDP).RDP.FullScreen = True
             Else
                 CType(RightTab.Tabs(RightTab.SelectedTabIndex).AttachedControl.Controls(0), AxMsRdpClient3).FullScreen = True
             End If
@@ -519,11 +514,12 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub mnuReconnect_Click(ByVal sender as system.object, ByVal e as system.eventargs)
+    Private Sub mnuReconnect_Click(ByVal sender as system.object, ByVal e as system.eventargs) Handles Tabs2.Click
         Try
             Dim currentTab As DevComponents.DotNetBar.TabItem = RightTab.Tabs(RightTab.SelectedTabIndex)
             If SP() Then
-                CType(RightTab.Tabs(RightTab.SelectedTabIndex).AttachedControl.Controls(0), AxMsRdpClient6NotSafeForScripting).Connect()
+                ' The session's own reconnect: it disconnects and connects again at the tab's size.
+                CType(RightTab.Tabs(RightTab.SelectedTabIndex).AttachedControl.Controls(0), RDPNew.SelrolioRDP).connect()
             Else
                 CType(RightTab.Tabs(RightTab.SelectedTabIndex).AttachedControl.Controls(0), AxMsRdpClient3).Connect()
             End If

@@ -171,15 +171,15 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub mnuSmartSizing_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuSmartSizing_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Tabs4.Click
         Try
-            ' Tab 0 holds the client list; remote session tabs start at index 1 and carry the RDP
-            ' control as their first child.
+            ' Tab 0 holds the client list; remote session tabs start at index 1 and carry the
+            ' SelrolioRDP, which holds the RDP control, as their first child.
             If RightTab.SelectedTabIndex > 0 Then
                 ' SP() decides which RDP control type the tab holds; a cast to the other type
                 ' throws and the toggle is silently skipped.
                 If SP() = True Then
-                    Dim TS As AxMSTSCLib.AxMsRdpClient6NotSafeForScripting = RightTab.Tabs(RightTab.SelectedTabIndex).AttachedControl.Controls(0)
+                    Dim TS As AxMSTSCLib.AxMsRdpClient6NotSafeForScripting = CType(RightTab.Tabs(RightTab.SelectedTabIndex).AttachedControl.Controls(0), RDPNew.SelrolioRDP).RDP
                     If TS.AdvancedSettings2.SmartSizing = True Then
                         TS.AdvancedSettings2.SmartSizing = False
                     Else
@@ -634,7 +634,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub mnuAddToIgnore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuAddToIgnore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Clients1_9.Click
         Try
             If lstClients.SelectedItems.Count > 0 Then
                 ' Entries stay Nothing for rows that lack a second column.

@@ -435,12 +435,12 @@ Partial Public Class frmMain
 
 
     ''' <summary>
-    ''' The tab's Tag decides which items show: none for "main", one for "thumbnails", all four
-    ''' otherwise.
+    ''' The tab's Tag decides which items show: none for "main" and the managed list tab (no Tag),
+    ''' one for "thumbnails", all four otherwise.
     ''' </summary>
     Private Sub TabsMenuStrip_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TabsMenuStrip.Opening
         Select Case Me.RightTab.Tabs.Item(Me.RightTab.SelectedTabIndex).Tag
-            Case "main"
+            Case "main", ""
                 Me.Tabs3.Visible = False
                 Me.Tabs2.Visible = False
                 Me.Tabs1.Visible = False
@@ -534,7 +534,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub ResolveMACToIPToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ResolveMACToIPToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tools5.Click
         Dim f As New frmResolveMac
         f.Show()
     End Sub

@@ -52,7 +52,7 @@ Partial Public Class frmMain
         AllSetUp = True
     End Sub
 
-    Private Sub GetComputersToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub GetComputersToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Domain1.Click
         'If no groups populated, stop
         Dim SelectedDomain As String
         If Not DomainSelected() Then
@@ -105,7 +105,7 @@ Partial Public Class frmMain
             ComputerPropertiesForm.init("", SelectedGroup)
         End If
     End Sub
-    Private Sub AddDomainToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub AddDomainToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Network3.Click
         Dim dlg As New dlgGetDomainName, d As String
         dlg.ShowDialog()
         ' A name matching an existing group reuses that group, and its domain, Active Directory
@@ -185,7 +185,7 @@ Partial Public Class frmMain
             Domain1.Visible = True
         End If
     End Sub
-    Private Sub StopImportToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub StopImportToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Domain2.Click
         ' Clearing EnumeratingDomain first makes any FoundOne events still in flight be ignored.
         ' Each step sits in its own Try so that one failure, such as no worker ever having been
         ' created, does not skip the rest.
@@ -208,7 +208,7 @@ Partial Public Class frmMain
 
         End Try
     End Sub
-    Private Sub DeleteDomainToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DeleteDomainToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Domain3.Click
         If Not DomainSelected() Then Return
         Dim SelectedDomain As String
 

@@ -164,7 +164,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub ActiveDirectorySearrchToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ActiveDirectorySearrchToolStripMenuItem.Click
+    Private Sub ActiveDirectorySearrchToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ActiveDirectorySearrchToolStripMenuItem.Click, Groups13_2.Click
         If GroupSelected() = False Then
             Exit Sub
         End If

@@ -109,6 +109,11 @@ Partial Public Class frmMain
 
     Private Sub LiveLog_LogChanged(ByVal ChangedLine As String) Handles LiveLog.LogChanged
         Try
+            ' Worker threads (remote runs, scans) log too; the text box is written on its own thread.
+            If txtLog.InvokeRequired Then
+                txtLog.BeginInvoke(New Action(Of String)(AddressOf LiveLog_LogChanged), ChangedLine)
+                Exit Sub
+            End If
             'Writes text to the live log text box inside the docking window.
             If txtLog.Lines.Length > 300 Then txtLog.Text = ""
             txtLog.Text += ChangedLine + vbNewLine

@@ -178,7 +178,7 @@ Partial Public Class frmMain
 
 
     End Sub
-    Private Sub BackupDatabase()
+    Private Sub BackupDatabase() Handles BackupTimer.Elapsed
         ' Month and day are not zero-padded, so month 3 and day 7 give ".3.7" rather than
         ' ".03.07".
         Dim backupFilename As String = SettingsRoot & "\data\vncscan." & (Now.Year.ToString & "." & Now.Month.ToString & "." & Now.Day.ToString & ".mdb")

@@ -1216,6 +1216,7 @@ Partial Class frmMain
         'RightTab
         '
         Me.RightTab.Controls.Add(Me.ManagedListTab)
+        Me.RightTab.ContextMenuStrip = Me.TabsMenuStrip
         Me.RightTab.Dock = System.Windows.Forms.DockStyle.Fill
         Me.RightTab.ImageList = Me.TabImages
         Me.RightTab.Location = New System.Drawing.Point(0, 0)

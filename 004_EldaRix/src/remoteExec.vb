@@ -16,6 +16,18 @@ Public Class remoteExec
     ''' is raised line by line. With Wait set, the call returns when the run has ended.
     ''' </summary>
     Public Sub StartScripting(ByVal Address As String, ByVal ScriptName As String, ByVal GroupName As String, ByVal ComputerName As String, ByVal Visible As Boolean, ByVal Wait As Boolean)
+        Dim Creds() As String = {"", ""}
+        Try
+            Creds = GetUserName(GroupName, ComputerName)
+        Catch ex As Exception
+            DW(ex.ToString)
+        End Try
+        ' The built-in job of frmMain's Remote Prompt buttons: cmd on the computer, in a console.
+        If ScriptName = "SelrolioRemoteCommandPrompt" Then
+            Say(ComputerName & ": opening a remote command prompt")
+            RunEngine(ComputerName, HostArgs(Address, Creds(0), Creds(1)) & " cmd", Visible, Wait)
+            Exit Sub
+        End If
         Dim JobDir As String = ScriptsRoot & "\" & ScriptName
         If Not File.Exists(JobDir & "\script.xml") Then
             Say(ComputerName & ": script " & ScriptName & " was not found in " & JobDir)
@@ -35,12 +47,6 @@ Public Class remoteExec
             Exit Sub
         End If
 
-        Dim Creds() As String = {"", ""}
-        Try
-            Creds = GetUserName(GroupName, ComputerName)
-        Catch ex As Exception
-            DW(ex.ToString)
-        End Try
         If Creds(0) <> "" Then AuthUser(Creds(0), Creds(1), Address)
 
         ' The system drive's admin share, as clsDeployVNC finds it.
@@ -63,8 +69,7 @@ Public Class remoteExec
             Exit Sub
         End Try
 
-        Dim Args As String = QuoteArgument("\\" & Address)
-        If Creds(0) <> "" Then Args &= " -u " & QuoteArgument(Creds(0)) & " -p " & QuoteArgument(Creds(1))
+        Dim Args As String = HostArgs(Address, Creds(0), Creds(1))
         If Flag(Job, "UseSystemAccount") Then Args &= " -s"
         If Flag(Job, "Interactive") Then Args &= " -i"
         Args &= " -h cmd /c " & Command
@@ -77,8 +82,7 @@ Public Class remoteExec
     ''' does not wait for it.
     ''' </summary>
     Public Sub Execute(ByVal Program As String, ByVal Address As String, ByVal User As String, ByVal Password As String)
-        Dim Args As String = QuoteArgument("\\" & Address)
-        If User <> "" Then Args &= " -u " & QuoteArgument(User) & " -p " & QuoteArgument(Password)
+        Dim Args As String = HostArgs(Address, User, Password)
         Args &= " -i -d " & QuoteArgument(Program)
         RunEngine(Address, Args, False, False)
     End Sub
@@ -111,6 +115,13 @@ Public Class remoteExec
             If v <> "" AndAlso LCase(v) = LCase(Arc) Then ProcOk = True
         Next
         Return OSOk And ProcOk
+    End Function
+
+    ''' <summary>The engine's target and, when a user is given, the credentials to run as.</summary>
+    Private Shared Function HostArgs(ByVal Address As String, ByVal User As String, ByVal Password As String) As String
+        Dim Args As String = QuoteArgument("\\" & Address)
+        If User <> "" Then Args &= " -u " & QuoteArgument(User) & " -p " & QuoteArgument(Password)
+        Return Args
     End Function
 
     Private Shared Function Flag(ByVal Job As clsXML.Settings, ByVal Key As String) As Boolean
