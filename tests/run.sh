@@ -1,10 +1,12 @@
 #!/usr/bin/env bash
 # Builds all four parts and runs every test under Mono and Xvfb; the last line is "N passed, N failed".
+# Arguments go to the xunit runner (e.g. -class Tests.ConnectTests); BUILDROOT moves the build (Directory.Build.props).
 set -o pipefail
 cd "$(dirname "$0")/.."
 dotnet build tests/Tests.vbproj -nologo -v q -clp:ErrorsOnly || exit 1
 runner=$(find "$(dotnet nuget locals global-packages --list | sed 's/^[^:]*: *//')"xunit.runner.console/2.9.3/tools/net472 -name xunit.console.exe | head -1)
-out=tests/bin/Debug/net48
+out=${BUILDROOT:+$BUILDROOT/Tests/bin/Debug/net48}
+out=${out:-tests/bin/Debug/net48}
 # The runner goes beside the tests, so that Application.StartupPath is the folder that holds
 # EldaRix.exe's files (vncscan.mdb.bak, the stubs/bin tools) as it does for the program.
 cp "$(dirname "$runner")"/xunit.* "$out/"
@@ -14,7 +16,7 @@ rm -f "$out/results.xml"
 home=$(mktemp -d)
 # Every start checks the maker's site for updates; the proxy on this machine's loopback (nothing
 # listens there) keeps that request, and its name lookup, off the network.
-(cd "$out" && HOME="$home" PATH="$PWD:$PATH" MONO_IOMAP=all http_proxy=http://127.0.0.1:9 no_proxy=127.0.0.1,localhost timeout 1800 xvfb-run -a -s "-screen 0 1280x1024x24" mono xunit.console.exe Tests.dll -noshadow -parallel none -xml results.xml)
+(cd "$out" && HOME="$home" PATH="$PWD:$PATH" MONO_IOMAP=all http_proxy=http://127.0.0.1:9 no_proxy=127.0.0.1,localhost timeout 1800 xvfb-run -a -s "-screen 0 1280x1024x24" mono xunit.console.exe Tests.dll -noshadow -parallel none -xml results.xml "$@")
 rm -rf "$home"
 python3 - "$out/results.xml" <<'PY'
 import sys, xml.etree.ElementTree as ET
