@@ -141,6 +141,7 @@ Public Class frmRemoteScript
             End Try
             Dim ScriptSettings As New clsXML.Settings("Jobs", XMLFile)
             Dim ScriptFile As String = ScriptSettings.GetSettingStr("Job", "ScriptPath", "")
+            txtNotes.Text = ScriptSettings.GetSettingStr("Job", "notes", "")
             ' Only the last four characters of ScriptPath, lowercased, are used. For example,
             ' "...\Backup\Script.VBS" gives ".vbs", index 1, and the script is read from
             ' JobDir\script.vbs. The stored folder part is ignored. An unknown extension leaves
@@ -359,6 +360,7 @@ Public Class frmRemoteScript
         End Try
         ScriptSettings.SaveSettingStr("Job", "Interactive", CStr(chkInteract.Checked))
         ScriptSettings.SaveSettingStr("Job", "copylocal", CStr(chkCopyLocal.Checked))
+        ScriptSettings.SaveSettingStr("Job", "notes", txtNotes.Text)
         Try
             ScriptSettings.SaveSettingStr("Job", "showwindow", chkShowWindow.Checked.ToString)
             ScriptSettings.SaveSettingStr("Job", "showeditor", chkShowEditor.Checked.ToString)
@@ -410,13 +412,13 @@ Public Class frmRemoteScript
                     Dim sFileDestination As String
                     Try
                         ' With copyLocal set, the file is copied into the job folder and
-                        ' overwrites any file of the same name. Two sources that share a name end
-                        ' up as one file, and both keys point to it.
+                        ' overwrites any file of the same name, unless it already is that copy. Two
+                        ' sources that share a name end up as one file, and both keys point to it.
                         If copyLocal = True Then
                             Dim fiX As New IO.FileInfo(CStr(lstFiles.Items(i)))
                             sFileDestination = ScriptDir & "\" & fiX.Name
                             Try
-                                System.IO.File.Copy(CStr(lstFiles.Items(i)), sFileDestination, True)
+                                If CStr(lstFiles.Items(i)) <> sFileDestination Then System.IO.File.Copy(CStr(lstFiles.Items(i)), sFileDestination, True)
                             Catch ex As Exception
                             End Try
                         Else
