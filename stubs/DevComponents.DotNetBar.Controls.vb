@@ -16,6 +16,14 @@ Namespace DevComponents.DotNetBar.Controls
         Inherits ComboBox
 
         Public Property Style As eDotNetBarStyle
+
+        ' Owner-drawn, the control draws each item's text itself; a form's DrawItem handler draws over it.
+        Protected Overrides Sub OnDrawItem(ByVal e As DrawItemEventArgs)
+            e.DrawBackground()
+            If e.Index >= 0 Then TextRenderer.DrawText(e.Graphics, GetItemText(Items(e.Index)), e.Font, e.Bounds, e.ForeColor, TextFormatFlags.VerticalCenter)
+            e.DrawFocusRectangle()
+            MyBase.OnDrawItem(e)
+        End Sub
     End Class
 
     Public Class GroupPanel
