@@ -101,10 +101,10 @@ Public Class CoolStuff
 
 
     Public Shared Sub EnableNLA()
+        Dim ShouldDebug As Boolean = Module1.ShouldDebug
         Try
-            Dim ShouldDebug As Boolean = Module1.ShouldDebug
             ' The caller's debug flag is saved first so DW output can be forced on and the flag
-            ' set back once the changes are done.
+            ' set back however this ends.
             Module1.ShouldDebug = True
 
             Const HKEY_LOCAL_MACHINE = &H80000002
@@ -199,9 +199,10 @@ Public Class CoolStuff
 
             objReg1 = Nothing
 
-            Module1.ShouldDebug = ShouldDebug
         Catch ex As Exception
 
+        Finally
+            Module1.ShouldDebug = ShouldDebug
         End Try
     End Sub
 End Class
