@@ -40,7 +40,7 @@ Public Class frmAuth
 
   End Sub
 
-  Private Sub cmdClose_Click(sender As Object, e As EventArgs)
+  Private Sub cmdClose_Click(sender As Object, e As EventArgs) Handles CloseToolStripMenuItem.Click
 
     If cmbAccounts.Items.Count < 1 Then
 
@@ -76,6 +76,23 @@ Public Class frmAuth
 
       ' Windows accounts are stored with type "SMB", and only when the dialog returns OK.
       cPB.AddAccount(objNewForm.txtName.Text, objNewForm.txtUserName.Text, objNewForm.txtPassword.Text, "SMB")
+
+      FillLabels()
+
+    End If
+
+  End Sub
+
+  Private Sub AddVNCAccountToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles AddVNCAccountToolStripMenuItem.Click
+
+    Dim objNewForm As New frmNewRunAs
+
+    If objNewForm.ShowDialog() = Windows.Forms.DialogResult.OK Then
+
+      Dim cPB As New clsPassBook
+
+      ' VNC accounts are stored with type "VNC", and only when the dialog returns OK.
+      cPB.AddAccount(objNewForm.txtName.Text, objNewForm.txtUserName.Text, objNewForm.txtPassword.Text, "VNC")
 
       FillLabels()
 
