@@ -287,7 +287,7 @@ Public Class Company
             Return GetSetting("City")
         End Get
         Set(ByVal value)
-            SetSetting("city", value)
+            SetSetting("City", value)
         End Set
     End Property
     Public Property State()
