@@ -11,12 +11,13 @@ Public Class frmDiags
 
 
     ''' <summary>
-    ''' Only stores the target host and group; nothing is checked until Start is pressed.
+    ''' Only stores and shows the target host and group; nothing is checked until Start is pressed.
     ''' </summary>
     Public Sub CheckComputer(ByVal _HostName As String, ByVal _GroupName As String)
         'This subroutine prepares to check a server and sets up the necessary variables
         HostName = _HostName
         GroupName = _GroupName
+        lblRunningOn.Text = HostName & " in the " & GroupName
     End Sub
 
     Private Sub cmdControl_Click(sender As System.Object, e As System.EventArgs) Handles cmdControl.Click
@@ -42,7 +43,15 @@ Public Class frmDiags
     End Sub
 
     Private Sub CheckProcess()
+        AppendOutput(PingHost())
+        txtOutput.Text = Output
+        lblStatus.Text = "Idle..."
+        Running = False
+        cmdControl.Text = "&Start"
+    End Sub
 
+    Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
+        Me.Close()
     End Sub
 
     Private Sub AppendOutput(ByVal Text As String)
