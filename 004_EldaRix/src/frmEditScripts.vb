@@ -135,10 +135,10 @@ Public Class frmEditScripts
 
             End Try
             Try
-                ' "e" extracts every file into one folder with no subfolders, and -y overwrites
+                ' "e" extracts every file into one folder (-o) with no subfolders, and -y overwrites
                 ' existing files without asking. The wait is True so script.xml exists before it
                 ' is read below.
-                zippaths = zippaths & " e -yo" & Chr(34) & ScriptsRoot & "\" & scriptn & Chr(34) & " " & Chr(34) & sFilePath & Chr(34)
+                zippaths = zippaths & " e -y -o" & Chr(34) & ScriptsRoot & "\" & scriptn & Chr(34) & " " & Chr(34) & sFilePath & Chr(34)
                 Shell(zippaths, AppWinStyle.Hide, True)
             Catch ex As Exception
             End Try
