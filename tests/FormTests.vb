@@ -360,7 +360,8 @@ Public Class FormTests
             Assert.Contains("127.0.0.1: running script Hello", output)
             Assert.Contains("127.0.0.1: finished, exit code 0", output)
             Assert.Contains("localhost: running script Hello", output)
-            Dim lines As String() = File.ReadAllLines(toolsLog)
+            ' The sc.exe stand-in logs each host's Remote Registry start before its run; psexec's lines are read.
+            Dim lines As String() = File.ReadAllLines(toolsLog).Where(Function(l) Not l.StartsWith("sc.exe ")).ToArray()
             Assert.Equal(2, lines.Length)
             Assert.Matches("^psexec\.exe \W*127\.0\.0\.1 ", lines(0))
             Assert.Matches("^psexec\.exe \W*localhost ", lines(1))

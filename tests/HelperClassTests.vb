@@ -103,7 +103,8 @@ Public Class HelperClassTests
         Finally
             If Not shareWasThere AndAlso Directory.Exists(share) Then Directory.Delete(share, True)
         End Try
-        Dim line As String = LogText(log)
+        ' The sc.exe stand-in logs the host's Remote Registry start before the run; psexec's line is read.
+        Dim line As String = String.Join(vbLf, LogText(log).Split({vbLf}, StringSplitOptions.None).Where(Function(l) Not l.StartsWith("sc.exe ")))
         If said.Exists(Function(t) t.Contains("copying Hello to \\127.0.0.1\C$\temp\vncscan failed")) Then
             ' No share to copy to: the run stops there and psexec is not started.
             Assert.Equal("", line)
