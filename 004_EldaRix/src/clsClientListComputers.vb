@@ -68,10 +68,12 @@ Public Class clsClientListComputers
         Dim alResults As New ArrayList
 
 
-        ' OleDb binds "?" by position, so the parameter name below is only a label.
-        Dim strSQL As String = "SELECT * FROM tblComputers" & " WHERE GroupName = ?"
+        ' OleDb binds "?" by position, so the parameter names below are only labels. An empty
+        ' filter matches every name.
+        Dim strSQL As String = "SELECT * FROM tblComputers" & " WHERE GroupName = ? AND HostName LIKE ?"
         Dim oAccessCommand As New System.Data.OleDb.OleDbCommand(strSQL, oAccessConn)
         oAccessCommand.Parameters.Add("@GroupName", OleDb.OleDbType.VarChar).Value = MyGroup
+        oAccessCommand.Parameters.Add("@FilterText", OleDb.OleDbType.VarChar).Value = "%" & FilterText & "%"
         oAccessCommand.Connection = oAccessConn
 
         Dim adapter As New System.Data.OleDb.OleDbDataAdapter

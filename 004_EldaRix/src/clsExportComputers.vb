@@ -45,19 +45,15 @@ Public Class ExportComputers
         Computers = _computers
         DestFolder = _destFolder
         GroupName = _GroupName
-        ' File.Exists is False for a folder or a new path, so only an existing file is kept.
-        ' Otherwise, e.g. group Lab writes to StartupPath\Lab ComputerExport.xml.
-        If Not File.Exists(DestFolder) Then DestFolder = Application.StartupPath & "\" & GroupName & " ComputerExport.xml"
     End Sub
     Public Function WriteFile() As String
-        Dim clientsFilePath = GetClientsPath()
-
         Dim xmlIn As New clsXML.Settings("vncscan", DestFolder)
-        Dim xmlClient As New clsXML.Settings("vncscan", clientsFilePath + "\" + GroupName + ".xml")
 
         Dim strGroup As String
         ' Add computers
         Try
+            ' The group's rows as the list shows them, one column a key.
+            Dim Rows As DataTable = New clsClientListComputers(GroupName).GetComputersDS().Tables(0)
             For i As Integer = 0 To Computers.Count - 1
                 Dim o = Computers.Item(i)
                 Dim value As New lComputer
@@ -66,12 +62,13 @@ Public Class ExportComputers
                     value = CType(o, lComputer)
                 End If
                 Dim cmp = value
-                Dim z As String(,) = xmlClient.GetSettingAll(cmp.HostName)
-                For e As Integer = 0 To UBound(z)
-                    ' A pair is copied only when both its key and its value are non-empty.
-                    If Not z(e, 0) = "" And Not z(e, 1) = "" Then
-                        xmlIn.SaveSettingStr(cmp.HostName, z(e, 0), z(e, 1))
-                    End If
+                For Each Row As DataRow In Rows.Rows
+                    For Each Column As DataColumn In Rows.Columns
+                        ' Of the computer's own row, only the non-empty columns are copied.
+                        If Row("HostName").ToString = cmp.HostName And Not Row(Column).ToString = "" Then
+                            xmlIn.SaveSettingStr(cmp.HostName, Column.ColumnName, Row(Column).ToString)
+                        End If
+                    Next
                 Next
             Next
         Catch ex As Exception
@@ -83,7 +80,6 @@ Public Class ExportComputers
         Try
             xmlIn.SaveDocument()
             xmlIn.Dispose()
-            xmlClient.Dispose()
         Catch ex As Exception
 
         End Try

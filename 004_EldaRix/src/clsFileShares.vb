@@ -15,7 +15,8 @@ Public Class clsFileShares
         Try
             Process.Start(Path, Args)
         Catch ex As Exception
-            MsgBox("Could not connect to: " & vbCrLf & Path & " " & Args)
+            ' Shown on the main window's thread, not this worker's.
+            Application.OpenForms.OfType(Of frmMain)().First().BeginInvoke(New Action(Sub() MsgBox("Could not connect to: " & vbCrLf & Path & " " & Args)))
         End Try
     End Sub
 

@@ -300,9 +300,9 @@ Partial Class frmGroupProperties
         '
         'cmdIgnoreList
         '
-        Me.cmdIgnoreList.Location = New System.Drawing.Point(250, 306)
+        Me.cmdIgnoreList.Location = New System.Drawing.Point(262, 70)
         Me.cmdIgnoreList.Name = "cmdIgnoreList"
-        Me.cmdIgnoreList.Size = New System.Drawing.Size(110, 24)
+        Me.cmdIgnoreList.Size = New System.Drawing.Size(98, 24)
         Me.cmdIgnoreList.Text = "Ignore list..."
         Me.cmdIgnoreList.UseVisualStyleBackColor = True
         '

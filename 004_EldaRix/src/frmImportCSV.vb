@@ -92,7 +92,7 @@ Public Class frmImportCSV
                         SB1.Text = "Resolving " & MyHost
                         Try
                             If chkResolve.Checked = True Then
-                                Selrolio.CoolStuff.ResolveToIP(TEmpS(0))
+                                MyIP = Selrolio.CoolStuff.ResolveToIP(TEmpS(0))
                             End If
                         Catch ex As Exception
                             DW(ex.ToString)

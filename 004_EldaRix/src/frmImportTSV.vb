@@ -49,8 +49,7 @@ Public Class frmImportTSV
             Try
                 Dim sr = New StreamReader(f)
                 If D <> "" Then
-                    Dim g As String = GetClientsPath() & "\" & D & ".xml"
-                    Dim XML As New clsXML.Settings("test", g)
+                    Dim HTI As New VNCScanSettings.ClientSettings
                     Try
                         While sr.BaseStream.CanRead
                             Dim t As String = sr.ReadLine()
@@ -87,14 +86,14 @@ Public Class frmImportTSV
                                     End If
 
                                     SB1.Text = "Adding " & arr(0)
-                                    XML.SaveSettingStr(arr(0), "IPAddress", IPAddy)
+                                    HTI.IPAddress(arr(0), D) = IPAddy
                                 Catch ex As Exception
                                 End Try
                             Else
                                 SB1.Text = "Adding " & arr(0)
-                                XML.SaveSettingStr(arr(0), "IPAddress", arr(1))
+                                HTI.IPAddress(arr(0), D) = arr(1)
                                 ' UseIP is written only when the address came from the file.
-                                XML.SaveSettingStr(arr(0), "UseIP", "True")
+                                HTI.UseIP(arr(0), D) = True
                             End If
 
                         End While

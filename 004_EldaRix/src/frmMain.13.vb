@@ -133,7 +133,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub mnuDelete_Click(ByVal sender as system.object, ByVal e as system.eventargs)
+    Private Sub mnuDelete_Click(ByVal sender as system.object, ByVal e as system.eventargs) Handles DeleteToolStripMenuItem1.Click
         Dim nItem As Integer
 
         Dim nSelected As Integer = lstClients.SelectedItems.Count
@@ -294,7 +294,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub mnuProperties_Click(ByVal sender as system.object, ByVal e as system.eventargs)
+    Private Sub mnuProperties_Click(ByVal sender as system.object, ByVal e as system.eventargs) Handles EditToolStripMenuItem1.Click
         ' Properties need both a selected item and a selected group.
         If lstClients.SelectedItems.Count > 0 And Not SelectedGroup = "" Then
             Dim nItem As Integer = lstClients.SelectedItems(0).Index

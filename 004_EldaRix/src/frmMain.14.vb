@@ -503,12 +503,12 @@ Partial Public Class frmMain
                         If gComputer.EmailOnDown(host, mGroupname) = True Then
                             If PS.SMTPUser <> "" And PS.SMTPPassword <> "" Then
                                 Try
-                                    SendEmail(host, VNC, True, RDP, "Online", PS.SMTPUser, Decrypt(PS.SMTPPassword, PS.SMTPUser), PS.SMTPSSL, PS.SMTPPort, ipExists, ipRDPExists, ipOnLine, "")
+                                    SendEmail(host, VNC, False, RDP, "Offline", PS.SMTPUser, Decrypt(PS.SMTPPassword, PS.SMTPUser), PS.SMTPSSL, PS.SMTPPort, ipExists, ipRDPExists, ipOnLine, "")
                                 Catch ex As Exception
 
                                 End Try
                             Else
-                                SendEmail(host, VNC, True, RDP, "Online", "", "", PS.SMTPSSL, PS.SMTPPort, ipExists, ipRDPExists, ipOnLine, "")
+                                SendEmail(host, VNC, False, RDP, "Offline", "", "", PS.SMTPSSL, PS.SMTPPort, ipExists, ipRDPExists, ipOnLine, "")
                             End If
                         End If
                         If gComputer.RunCommandOnDown(host, mGroupname) = True Then
@@ -521,12 +521,16 @@ Partial Public Class frmMain
                         If GroupSettings.EmailOnDown(mGroupname) = True Then
                             If PS.SMTPUser <> "" And PS.SMTPPassword <> "" Then
                                 Try
-                                    SendEmail(host, VNC, True, RDP, "Online", PS.SMTPUser, Decrypt(PS.SMTPPassword, PS.SMTPUser), PS.SMTPSSL, PS.SMTPPort, ipExists, ipRDPExists, ipOnLine, "")
+                                    SendEmail(host, VNC, False, RDP, "Offline", PS.SMTPUser, Decrypt(PS.SMTPPassword, PS.SMTPUser), PS.SMTPSSL, PS.SMTPPort, ipExists, ipRDPExists, ipOnLine, "")
                                 Catch
                                 End Try
                             Else
-                                SendEmail(host, VNC, True, RDP, "Online", "", "", PS.SMTPSSL, PS.SMTPPort, ipExists, ipRDPExists, ipOnLine, "")
+                                SendEmail(host, VNC, False, RDP, "Offline", "", "", PS.SMTPSSL, PS.SMTPPort, ipExists, ipRDPExists, ipOnLine, "")
                             End If
+                        End If
+                        ' The message is shown on the window's thread; the scan goes on meanwhile.
+                        If GroupSettings.PopupOnDown(mGroupname) = True Then
+                            Me.BeginInvoke(New Action(Sub() MsgBox(host & " is down!", MsgBoxStyle.Exclamation, "Background Scan: " & mGroupname)))
                         End If
                         If GroupSettings.RunCommandOnDown(mGroupname) = True Then
                             If GroupSettings.CommandToRun(mGroupname) <> "" Then

@@ -156,8 +156,9 @@ Partial Public Class frmMain
             SourceItem = CType(e.Data.GetData("System.Windows.Forms.ListViewItem"), ListViewItem)
             ' Dropping onto the group already shown does nothing.
             If DestinationGroup <> SelectedGroup Then
-                Dim GS As New VNCScanSettings.clsGroupSettings
-                GS.CopyComputerTo(strComputers, SelectedGroup, DestinationGroup, False) 'copy all items selected to the new group, not the same order as previous (dragged one may not be at the bottom)
+                For Each Computer As String In strComputers 'copy all items selected to the new group, not the same order as previous (dragged one may not be at the bottom)
+                    CopyComputerTo(Computer, SelectedGroup, DestinationGroup, False)
+                Next
                 ' Switching to the destination makes the copied computers visible at once.
                 SelectGroup(DestinationGroup)
             End If
@@ -214,8 +215,8 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Rebuilds the domain nodes under the second root only when at least one domain is stored. An
-    ''' empty list leaves the current nodes as they are.
+    ''' Rebuilds the domain nodes under the second root from the stored domains; with none stored
+    ''' the root is left empty.
     ''' </summary>
     Private Sub FillDomains()
 
@@ -223,8 +224,8 @@ Partial Public Class frmMain
         Dim i As Integer
         Dim domsArray As New ArrayList
         domsArray = PS.GetDomains()
+        Me.GroupsTree.Nodes.Item(1).Nodes.Clear()
         If domsArray.Count > 0 Then
-            Me.GroupsTree.Nodes.Item(1).Nodes.Clear()
             Try
 
                 For i = 0 To domsArray.Count - 1

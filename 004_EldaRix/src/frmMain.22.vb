@@ -538,8 +538,8 @@ Partial Public Class frmMain
                 Dim ClientSets As New ClientSettings
 
                 ' The directory description replaces the stored comment for each selected computer
-                ' in the current group.
-                ClientSets.Comments(it.Text, SelectedGroup) = comp
+                ' in the current group; a failed lookup ("") leaves the comment.
+                If comp <> "" Then ClientSets.Comments(it.Text, SelectedGroup) = comp
 
             Next
 

@@ -61,7 +61,7 @@ Partial Public Class frmMain
                                     Dim sName As String = result.Name
                                     Dns.GetHostName()
 
-                                    Dim thishostentry As System.Net.IPHostEntry
+                                    Dim thishostentry As System.Net.IPHostEntry = Nothing
                                     ' Each lookup step swallows its own failure. A name that does
                                     ' not resolve is still imported, just without a resolved
                                     ' address.
@@ -72,7 +72,7 @@ Partial Public Class frmMain
                                     End Try
 
 
-                                    Dim thIP As System.Net.IPAddress()
+                                    Dim thIP As System.Net.IPAddress() = Nothing
                                     Try
                                         thIP = thishostentry.AddressList
                                     Catch ex As Exception
@@ -80,7 +80,7 @@ Partial Public Class frmMain
                                     End Try
 
 
-                                    Dim sIPAddress As String
+                                    Dim sIPAddress As String = ""
                                     Try
                                         ' Only the first address in the host entry is kept.
                                         sIPAddress = thIP(0).ToString
@@ -177,7 +177,7 @@ Partial Public Class frmMain
         DeployText(Text)
     End Sub
 
-    Private Sub ManualEntryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ManualEntryToolStripMenuItem.Click
+    Private Sub ManualEntryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ManualEntryToolStripMenuItem.Click, NewToolStripMenuItem1.Click
         AddNewComputer()
     End Sub
 

@@ -19,7 +19,7 @@ Partial Public Class frmMain
         ImportTab.Show()
     End Sub
 
-    Private Sub Tools1_4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tools1_4.Click
+    Private Sub Tools1_4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tools1_4.Click, FromGroupsxmlFileToolStripMenuItem.Click
         ImportFromVNC = New frmImportWizard
         ImportFromVNC.Show()
     End Sub

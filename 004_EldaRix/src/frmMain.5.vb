@@ -152,6 +152,7 @@ Partial Public Class frmMain
 
         RefreshTimer = New System.Timers.Timer
         Me.RefreshTimer.Interval = 1000
+        Me.RefreshTimer.SynchronizingObject = Me
         Me.RefreshTimer.Start()
 
         tmScan = New System.Timers.Timer

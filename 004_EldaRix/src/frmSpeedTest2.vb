@@ -169,6 +169,11 @@ Public Class frmSpeedTest2
 
     Private Sub uLog(ByVal message As String)
         Try
+            ' The test's thread logs too; the text box is written on its own thread.
+            If txtlog.InvokeRequired Then
+                txtlog.BeginInvoke(New Action(Of String)(AddressOf uLog), message)
+                Exit Sub
+            End If
             Dim strmsg As String
 
             If message <> "" Then

@@ -69,8 +69,9 @@ Public Class frmVNCPasswordWizard
     End Sub
 
     Private Sub frmWindowsPasswordWizard_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        ' Lets the worker threads started from page 3 write to the status list, progress bar and
-        ' wizard buttons directly, without the cross-thread check raising.
+        ' Lets the worker threads started from page 3 write to the progress bar and wizard buttons
+        ' directly, without the cross-thread check raising; the status list is written on its own
+        ' thread (Status).
         Control.CheckForIllegalCrossThreadCalls = False
         Wizard1.HelpButtonEnabled = False
 
@@ -729,9 +730,14 @@ Public Class frmVNCPasswordWizard
 
     ''' <summary>
     ''' Level is the image index in ImageList2, which holds three images. Callers pass 0 for
-    ''' progress and 1 or 2 on failures. It is called from worker threads.
+    ''' progress and 1 or 2 on failures. It is called from worker threads, and the list is written
+    ''' on its own thread.
     ''' </summary>
     Private Sub Status(ByVal Message As String, ByVal Level As Integer)
+        If lstStatus.InvokeRequired Then
+            lstStatus.BeginInvoke(New Action(Of String, Integer)(AddressOf Status), Message, Level)
+            Exit Sub
+        End If
         Dim i As ListViewItem = New ListViewItem
         i.Text = Message
         i.ImageIndex = Level
@@ -905,13 +911,13 @@ Public Class frmVNCPasswordWizard
 
 
                 ' The password is masked in the debug log.
-                DW("Executing " & BE & Replace(CL, " -p " & QuoteArg(txtWinPassword.Text), " -p ****"))
+                DW("Executing " & Replace(CL, " -p " & QuoteArg(txtWinPassword.Text), " -p ****"))
                 If chkShowDebug.Checked Then
                     DW("Showing command window..")
-                    Shell(BE & CL, AppWinStyle.NormalFocus, True)
+                    Shell(CL, AppWinStyle.NormalFocus, True)
                 Else
                     DW("Hiding command window...")
-                    Shell(BE & CL, AppWinStyle.Hide, True)
+                    Shell(CL, AppWinStyle.Hide, True)
                 End If
 
                 Status(computername & ":Finished execution", 0)
