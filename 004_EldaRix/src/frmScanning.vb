@@ -98,12 +98,11 @@ Public Class frmScanning
                 Computers = GroupSettings.GetComputerNames_AL(GroupName)
             End If
             If Computers Is Nothing Then
-                ' The group's IP range, .0 and .255 left out.
-                Dim First As Long = IPToNumber(GroupSettings.StartIP(GroupName))
-                Dim Last As Long = IPToNumber(GroupSettings.EndIP(GroupName))
-                For n As Long = First To Last
-                    Dim ip As String = NumberToIP(n)
-                    If (n Mod 256) <> 0 And (n Mod 256) <> 255 And Not Ignored.Contains(ip) Then
+                ' The group's IP range, .0 and .255 left out by IPCalc; each count or walk takes an
+                ' IPCalc of its own.
+                Dim Num As Integer = New vncscan.IPCalculator.IPCalc().CountRange(GroupSettings.StartIP(GroupName), GroupSettings.EndIP(GroupName))
+                For Each ip As String In New vncscan.IPCalculator.IPCalc().GetIPs(GroupSettings.StartIP(GroupName), GroupSettings.EndIP(GroupName), Num)
+                    If Not Ignored.Contains(ip) Then
                         Dim t As New ScanTarget
                         t.IPAddress = ip
                         Targets.Add(t)
@@ -171,15 +170,6 @@ Public Class frmScanning
             DW("Could not read the computers of " & ADPath & ": " & ex.Message)
         End Try
     End Sub
-
-    Private Shared Function IPToNumber(ByVal IP As String) As Long
-        Dim b() As Byte = Net.IPAddress.Parse(IP).GetAddressBytes()
-        Return ((CLng(b(0)) * 256 + b(1)) * 256 + b(2)) * 256 + b(3)
-    End Function
-
-    Private Shared Function NumberToIP(ByVal n As Long) As String
-        Return (n >> 24 And 255) & "." & (n >> 16 And 255) & "." & (n >> 8 And 255) & "." & (n And 255)
-    End Function
 
     Private Sub Worker_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles Worker.DoWork
         Dim opts As New ParallelOptions
