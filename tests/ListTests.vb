@@ -32,6 +32,10 @@ Public Class ListTests
     Public Sub Dispose() Implements IDisposable.Dispose
         PromptWatch.Dispose()
         CloseMainWindow(Main)
+        Try
+            Directory.Delete(Root, True)
+        Catch
+        End Try
     End Sub
 
     Private Function Listed() As List(Of String)
@@ -55,6 +59,7 @@ Public Class ListTests
     <Fact>
     Public Sub ARefreshRequestRefillsTheListOnTheWindowsThread()
         SelectNewComputer(Main, "timerhost")
+        ' The refill (FillClientList) sets the window's wait cursor: the threads it ran on are kept.
         Dim threads As New List(Of Integer)
         AddHandler Main.CursorChanged, Sub()
                                            SyncLock threads
