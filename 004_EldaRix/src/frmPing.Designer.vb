@@ -49,7 +49,7 @@ Partial Class frmPing
         Me.chkOnUp.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.chkOnUp.Location = New System.Drawing.Point(12, 208)
         Me.chkOnUp.Name = "chkOnUp"
-        Me.chkOnUp.Size = New System.Drawing.Size(150, 21)
+        Me.chkOnUp.Size = New System.Drawing.Size(176, 21)
         Me.chkOnUp.Text = "When the host answers:"
         Me.chkOnUp.UseVisualStyleBackColor = True
         '
@@ -58,9 +58,9 @@ Partial Class frmPing
         Me.cmbAction.Anchor = CType(((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.cmbAction.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cmbAction.Location = New System.Drawing.Point(168, 208)
+        Me.cmbAction.Location = New System.Drawing.Point(194, 208)
         Me.cmbAction.Name = "cmbAction"
-        Me.cmbAction.Size = New System.Drawing.Size(204, 21)
+        Me.cmbAction.Size = New System.Drawing.Size(178, 21)
         '
         'lblStatus
         '
