@@ -82,6 +82,78 @@ Public Class ConnectTests
     End Sub
 
     <Fact>
+    Public Sub VNCRowKeepsItsDisconnectTimeOnceTheViewerHasEnded()
+        SelectNewComputer(Main, "vncend")
+        Main.VNCToolStripMenuItem.PerformClick()
+        WaitFor(Function() Connections("vncend").Single().DisconnectTime <> Nothing)
+        Dim ended As Date = Connections("vncend").Single().DisconnectTime
+        Assert.NotEqual(Nothing, ended)
+        ' The status window's 60 s ConnectionStatusTimer, shortened: a timer still running fires at once.
+        Dim status As Object = GetType(frmMain).GetField("_ConnectStatusOld", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Main)
+        Dim timer As Timers.Timer = CType(status.GetType().GetField("_ConnectionStatusTimer", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(status), Timers.Timer)
+        timer.Interval = 100
+        Threading.Thread.Sleep(1500)
+        Assert.Equal(ended, Connections("vncend").Single().DisconnectTime)
+    End Sub
+
+    ''' <summary>Opens RDP tabs of the selected computers, each with its RDP port at Server's.</summary>
+    Private Sub OpenRDPTabs(ByVal Server As Net.Sockets.TcpListener, ByVal ParamArray Names() As String)
+        SelectNewComputer(Main, Names)
+        For Each Name As String In Names
+            ' Looked up today already, so the connect asks no name server.
+            gComputer.LastDNSlookup(Name, "Default Group") = Now
+            gComputer.TS_Override(Name, "Default Group") = True
+            gComputer.RDPPort(Name, "Default Group") = CStr(CType(Server.LocalEndpoint, Net.IPEndPoint).Port)
+        Next
+        Main.RDPToolStripMenuItem.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub EachRDPTabsRowGetsItsDisconnectTimeWhenTheTabCloses()
+        Dim server As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        server.Start()
+        Try
+            OpenRDPTabs(server, "rdpone")
+            Dim first As DevComponents.DotNetBar.TabItem = Main.RightTab.SelectedTab
+            WaitFor(Function() CType(first.AttachedControl.Controls(0), RDPNew.SelrolioRDP).RDP.Connected = 1)
+            ' A second later: the next tab is the newest, and the close's time differs from the connect's.
+            Threading.Thread.Sleep(1100)
+            OpenRDPTabs(server, "rdptwo")
+            Main.RightTab.SelectedTab = first
+            Main.RightTab.ContextMenuStrip.Items("Tabs3").PerformClick()
+            Dim row As clsConnectionLogs.ConnectLog = Connections("rdpone").Single()
+            Assert.True(row.DisconnectTime > row.ConnectTime, row.ConnectTime & " - " & row.DisconnectTime)
+        Finally
+            server.Stop()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ClosingTheRDPTabOfADottedHostNameForgetsIt()
+        Dim server As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        server.Start()
+        Try
+            OpenRDPTabs(server, "pc01.lab.local")
+            Dim tabs As String = Path.Combine(Root, "data", "tabs.xml")
+            Assert.Contains("pc01.lab.local", File.ReadAllText(tabs), StringComparison.OrdinalIgnoreCase)
+            Main.RightTab.ContextMenuStrip.Items("Tabs3").PerformClick()
+            Assert.DoesNotContain("pc01.lab.local", File.ReadAllText(tabs), StringComparison.OrdinalIgnoreCase)
+        Finally
+            server.Stop()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WebBrowser443OpensHttpsOfTheHost()
+        SelectNewComputer(Main, "webhost")
+        Main.LoggingEnabledToolStripMenuItem.PerformClick()
+        Main.Clients3_8.PerformClick()
+        ' The URL's start ends at Mono (no desktop opener); the debug log tells what was opened.
+        Dim log As String = File.ReadAllText(Directory.GetFiles(Path.Combine(Root, "data"), Environment.MachineName & ".log.*").Single())
+        Assert.Contains("Opening https://127.0.0.1", log)
+    End Sub
+
+    <Fact>
     Public Sub SSHStartsPuttyWithTheHost()
         SelectNewComputer(Main, "sshhost")
         Main.SSHToolStripMenuItem.PerformClick()

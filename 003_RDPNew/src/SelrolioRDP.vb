@@ -55,13 +55,14 @@ Public Class SelrolioRDP
         ' Set before Disconnect so that OnDisconnected skips its status text and CredSSP retry,
         ' and the Closing handler does not disconnect and dispose a second time.
         ClosedExternally = True
-        RaiseEvent ShouldClose(MyName, HostName, GroupName)
         dw("Closing everything 1")
         ' Errors are ignored so that closing still reaches Dispose when no session is open.
+        ' Disconnect comes before ShouldClose, whose host disposes the tab and this control.
         Try
             RDP.Disconnect()
         Catch ex As Exception
         End Try
+        RaiseEvent ShouldClose(MyName, HostName, GroupName)
         dw("Closing everything 2")
 
         Try
@@ -519,7 +520,7 @@ Public Class SelrolioRDP
     End Sub
     Private Sub ToolStripDropDownButton2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripDropDownButton2.Click
         dw("close button clicked for " & HostName)
-        RaiseEvent ShouldClose(MyName, HostName, GroupName) 'Close Tabs
+        close() 'Close Tabs
     End Sub
     Private Sub cmdExecuteScript_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExecuteScript.Click
         ' The event carries computerName from the constructor, while the prompt shows HostName.

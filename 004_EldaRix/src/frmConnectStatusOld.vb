@@ -129,6 +129,7 @@ Public Class frmConnectStatusOld
                 Catch ex As Exception
                     DW("Deleting " & Application.UserAppDataPath & "\" & Address & ".cmd " & ex.ToString)
                 End Try
+                ConnectionStatusTimer.Stop()
                 cLog.DisconnectAction(HostName, GroupName, StartTime)
                 Try
                     Select Case AfterAction
@@ -157,6 +158,7 @@ Public Class frmConnectStatusOld
                 End Try
             Catch ex As Exception
                 MsgBox("Failed to connect.  Error: " & ex.Message)
+                ConnectionStatusTimer.Stop()
                 cLog.DisconnectAction(HostName, GroupName, StartTime)
                 Me.Close()
             End Try

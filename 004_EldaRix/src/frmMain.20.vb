@@ -435,9 +435,9 @@ Partial Public Class frmMain
         Dim cTab As DevComponents.DotNetBar.TabItem
         Try
             For Each cTab In RightTab.Tabs
-                ' Tabs are matched by Tag. LastTabs is keyed by tab caption plus group name.
+                ' Tabs are matched by Tag. LastTabs is keyed by host name plus group name.
                 If cTab.Tag = ID Then ' found the right tab
-                    LastTabs.RemoveComputer(cTab.Text, GroupName)
+                    LastTabs.RemoveComputer(HostName, GroupName)
                     LiveLog.WriteEntry("Closing tab: " & cTab.Text)
                     cTab.Visible = False
                     cTab.Dispose()

@@ -434,7 +434,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub TermTab_ConnectionUpdate(ByVal connected As Boolean, ByVal Address As String, ByVal Group As String, ByVal ConnectTime As String) Handles TermTab.ConnectionUpdate
+    Private Sub TermTab_ConnectionUpdate(ByVal connected As Boolean, ByVal Address As String, ByVal Group As String, ByVal ConnectTime As String)
         cLog.DisconnectAction(Address, Group, ConnectTime)
     End Sub
 

@@ -723,9 +723,10 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub cmdBrowserSSL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowserSSL.Click
+    Private Sub cmdBrowserSSL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowserSSL.Click, Clients3_8.Click
         Try
             Dim sClients() As String = GetSelectedComputers(False)
+            DW("Opening https://" & sClients(0))
             Process.Start("https://" & sClients(0))
 
         Catch ex As Exception

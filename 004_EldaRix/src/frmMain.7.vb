@@ -470,7 +470,9 @@ Partial Public Class frmMain
                     MsgBox(ex.ToString)
                 End Try
 
-                cLog.ConnectAction(sItemTake, SelectedGroup, Now().ToString, "Connecting to RDP (New)", 1)
+                Dim ConnectTime As String = Now().ToString
+                cLog.ConnectAction(sItemTake, SelectedGroup, ConnectTime, "Connecting to RDP (New)", 1)
+                AddHandler TermTab.ConnectionUpdate, Sub(up, host, grp, tabID) TermTab_ConnectionUpdate(up, host, grp, ConnectTime)
 
                 TermTab.Dock = DockStyle.Fill
                 ' PS.RDP_FullScreen is applied after Connect. It therefore replaces the

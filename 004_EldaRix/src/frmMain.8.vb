@@ -456,7 +456,9 @@ Partial Public Class frmMain
                 Catch ex As Exception : MsgBox(ex.ToString) : End Try
                 ' The access is logged before Connect, so an attempt is recorded even when
                 ' connecting fails.
-                cLog.ConnectAction(h, GroupName, Now.ToString, "Connecting to RDP (New)", 1)
+                Dim ConnectTime As String = Now.ToString
+                cLog.ConnectAction(h, GroupName, ConnectTime, "Connecting to RDP (New)", 1)
+                AddHandler TermTab.ConnectionUpdate, Sub(up, host, grp, tabID) TermTab_ConnectionUpdate(up, host, grp, ConnectTime)
 
                 ' All settings above must be in place first. Connect starts the connection without
                 ' waiting for the session to be established.
