@@ -1021,6 +1021,16 @@ Public Class clsGroupSettings
         End Try
 
     End Sub
+    Public Sub CopyComputerTo(ByVal ComputerName As String(), ByVal src As String, ByVal dst As String, ByVal Move As Boolean)
+        If ComputerName.GetLength(0) > 0 Then
+            Dim s As Integer
+            For s = 0 To UBound(ComputerName)
+
+                Dim gSettingsClient As New ClientSettings
+                gComputer.GroupName(ComputerName(s), src) = dst
+            Next
+        End If
+    End Sub
     Public Sub AddGroup(ByVal [Group] As String)
         If Group <> "" Then
 
