@@ -33,15 +33,6 @@ Public Class EventTests
         End Try
     End Sub
 
-    Private Shared Function Open(Of T As Form)() As T
-        Dim f As T = Nothing
-        WaitFor(Function()
-                    f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
-                    Return f IsNot Nothing
-                End Function)
-        Assert.NotNull(f)
-        Return f
-    End Function
 
     Private Function GroupNames() As List(Of String)
         Return Main.GroupsTree.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToList()

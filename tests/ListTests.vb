@@ -46,15 +46,6 @@ Public Class ListTests
         GetType(Control).GetMethod(Method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Target, {New KeyEventArgs(Key)})
     End Sub
 
-    Private Shared Function Open(Of T As Form)() As T
-        Dim f As T = Nothing
-        WaitFor(Function()
-                    f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
-                    Return f IsNot Nothing
-                End Function)
-        Assert.NotNull(f)
-        Return f
-    End Function
 
     <Fact>
     Public Sub ARefreshRequestRefillsTheListOnTheWindowsThread()

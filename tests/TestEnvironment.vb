@@ -44,6 +44,17 @@ Friend Module TestEnvironment
         Return True
     End Function
 
+    ''' <summary>The first shown window of type T, waited for as WaitFor waits (the test fails without one).</summary>
+    Public Function Open(Of T As Form)() As T
+        Dim f As T = Nothing
+        WaitFor(Function()
+                    f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                    Return f IsNot Nothing
+                End Function)
+        Xunit.Assert.NotNull(f)
+        Return f
+    End Function
+
     ''' <summary>The tool stand-ins log to Folder\tools.log from now on; returns that path.</summary>
     Public Function NewToolsLog(ByVal Folder As String) As String
         Dim Log As String = Path.Combine(Folder, "tools.log")

@@ -26,15 +26,6 @@ Public Class ToolsMenuTests
         End Try
     End Sub
 
-    Private Shared Function Open(Of T As Form)() As T
-        Dim f As T = Nothing
-        WaitFor(Function()
-                    f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
-                    Return f IsNot Nothing
-                End Function)
-        Assert.NotNull(f)
-        Return f
-    End Function
 
     <Fact>
     Public Sub ScriptNotesComeBackInTheEditorAndItsAttachedFileKeepsItsBytesWhenSavedAgain()
