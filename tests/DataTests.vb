@@ -157,36 +157,4 @@ Public Class DataTests
         End Try
     End Sub
 
-    ''' <summary>A minimal SMTP server: accepts one session and records what the client sent.</summary>
-    Private Shared Sub ServeOneMail(ByVal listener As TcpListener, ByVal mail As Text.StringBuilder)
-        Using client As TcpClient = listener.AcceptTcpClient()
-            Dim stream As NetworkStream = client.GetStream()
-            Dim reader As New StreamReader(stream)
-            Dim writer As New StreamWriter(stream) With {.AutoFlush = True, .NewLine = vbCrLf}
-            writer.WriteLine("220 localhost")
-            Dim inData As Boolean = False
-            Do
-                Dim line As String = reader.ReadLine()
-                If line Is Nothing Then Exit Do
-                SyncLock mail
-                    mail.AppendLine(line)
-                End SyncLock
-                If inData Then
-                    If line = "." Then
-                        inData = False
-                        writer.WriteLine("250 queued")
-                    End If
-                ElseIf line.StartsWith("DATA", StringComparison.OrdinalIgnoreCase) Then
-                    inData = True
-                    writer.WriteLine("354 go ahead")
-                ElseIf line.StartsWith("QUIT", StringComparison.OrdinalIgnoreCase) Then
-                    writer.WriteLine("221 bye")
-                    Exit Do
-                Else
-                    writer.WriteLine("250 OK")
-                End If
-            Loop
-        End Using
-    End Sub
-
 End Class

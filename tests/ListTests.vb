@@ -188,8 +188,7 @@ Public Class ListTests
         Dim mail As New Text.StringBuilder
         Dim server As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         server.Start()
-        Dim smtp As New Threading.Thread(Sub() Converse(server, mail)) With {.IsBackground = True}
-        smtp.Start()
+        Dim smtp = Threading.Tasks.Task.Run(Sub() ServeOneMail(server, mail))
         Try
             PS.SMTPServer = "127.0.0.1"
             PS.SMTPPort = CStr(CType(server.LocalEndpoint, Net.IPEndPoint).Port)
@@ -206,48 +205,13 @@ Public Class ListTests
             gComputer.AddNewComputer("localhost", "Watched", "127.0.0.1")
             gComputer.Online("localhost", "Watched") = True
             Press(Main.lstClients, "OnKeyUp", Keys.F9)
-            Assert.True(WaitFor(Function() smtp.ThreadState = Threading.ThreadState.Stopped And Prompts.Count > 0))
+            Assert.True(WaitFor(Function() smtp.IsCompleted And Prompts.Count > 0))
         Finally
             server.Stop()
         End Try
         Assert.Contains("Subject: Offline: localhost", mail.ToString)
         Assert.Contains("Responding: False", mail.ToString)
         Assert.Contains(Prompts, Function(p) p.Contains("localhost"))
-    End Sub
-
-    ''' <summary>One SMTP conversation on Server, as a mail server answers it; the message's lines go to Mail.</summary>
-    Private Shared Sub Converse(ByVal Server As Net.Sockets.TcpListener, ByVal Mail As Text.StringBuilder)
-        Try
-            Using client As Net.Sockets.TcpClient = Server.AcceptTcpClient()
-                Dim reader As New StreamReader(client.GetStream())
-                Dim writer As New StreamWriter(client.GetStream()) With {.AutoFlush = True, .NewLine = vbCrLf}
-                writer.WriteLine("220 127.0.0.1")
-                Dim data As Boolean = False
-                Do
-                    Dim line As String = reader.ReadLine()
-                    If line Is Nothing Then Exit Do
-                    If data Then
-                        If line = "." Then
-                            data = False
-                            writer.WriteLine("250 OK")
-                        Else
-                            SyncLock Mail
-                                Mail.AppendLine(line)
-                            End SyncLock
-                        End If
-                    ElseIf line.StartsWith("DATA") Then
-                        data = True
-                        writer.WriteLine("354 Go on")
-                    ElseIf line.StartsWith("QUIT") Then
-                        writer.WriteLine("221 Bye")
-                        Exit Do
-                    Else
-                        writer.WriteLine("250 OK")
-                    End If
-                Loop
-            End Using
-        Catch ex As Exception
-        End Try
     End Sub
 
     <Fact>

@@ -55,6 +55,38 @@ Friend Module TestEnvironment
         Return f
     End Function
 
+    ''' <summary>A minimal SMTP server: accepts one session and records what the client sent.</summary>
+    Public Sub ServeOneMail(ByVal listener As Net.Sockets.TcpListener, ByVal mail As Text.StringBuilder)
+        Using client As Net.Sockets.TcpClient = listener.AcceptTcpClient()
+            Dim stream As Net.Sockets.NetworkStream = client.GetStream()
+            Dim reader As New StreamReader(stream)
+            Dim writer As New StreamWriter(stream) With {.AutoFlush = True, .NewLine = vbCrLf}
+            writer.WriteLine("220 localhost")
+            Dim inData As Boolean = False
+            Do
+                Dim line As String = reader.ReadLine()
+                If line Is Nothing Then Exit Do
+                SyncLock mail
+                    mail.AppendLine(line)
+                End SyncLock
+                If inData Then
+                    If line = "." Then
+                        inData = False
+                        writer.WriteLine("250 queued")
+                    End If
+                ElseIf line.StartsWith("DATA", StringComparison.OrdinalIgnoreCase) Then
+                    inData = True
+                    writer.WriteLine("354 go ahead")
+                ElseIf line.StartsWith("QUIT", StringComparison.OrdinalIgnoreCase) Then
+                    writer.WriteLine("221 bye")
+                    Exit Do
+                Else
+                    writer.WriteLine("250 OK")
+                End If
+            Loop
+        End Using
+    End Sub
+
     ''' <summary>The tool stand-ins log to Folder\tools.log from now on; returns that path.</summary>
     Public Function NewToolsLog(ByVal Folder As String) As String
         Dim Log As String = Path.Combine(Folder, "tools.log")
