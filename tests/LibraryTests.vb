@@ -9,11 +9,6 @@ Imports Xunit
 ''' </summary>
 Public Class LibraryTests
 
-    ''' <summary>Answers Yes to the message boxes the code shows.</summary>
-    Private Shared Function AnswerYes() As Timer
-        Return AnswerMessageBoxes(Sub(f) f.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick())
-    End Function
-
     Private Shared Function NewFolder() As String
         Dim p As String = Path.Combine(Path.GetTempPath(), "libtests-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(p)

@@ -109,6 +109,11 @@ Friend Module TestEnvironment
         Return Watch(Function(f) f.GetType().Name = "MessageBoxForm", Action)
     End Function
 
+    ''' <summary>Until the timer is disposed: Yes to each message box shown.</summary>
+    Public Function AnswerYes() As Timer
+        Return AnswerMessageBoxes(Sub(f) f.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick())
+    End Function
+
     Private Function Watch(ByVal Which As Func(Of Form, Boolean), ByVal Action As Action(Of Form)) As Timer
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()

@@ -98,7 +98,7 @@ Public Class ToolTests
         o.Show()
         o.SettingsPane.SelectedPaneNode = o.SettingsPane.PaneNodes(0).PaneNodes(0)
         Using Choose(NewRoot)
-            Using AnswerMessageBoxes(Sub(f) f.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick())
+            Using AnswerYes()
                 o.cmdChangeRootPath.PerformClick()
             End Using
         End Using
