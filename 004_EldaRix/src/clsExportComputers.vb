@@ -63,12 +63,12 @@ Public Class ExportComputers
                 End If
                 Dim cmp = value
                 For Each Row As DataRow In Rows.Rows
-                    For Each Column As DataColumn In Rows.Columns
+                    If Row("HostName").ToString = cmp.HostName Then
                         ' Of the computer's own row, only the non-empty columns are copied.
-                        If Row("HostName").ToString = cmp.HostName And Not Row(Column).ToString = "" Then
-                            xmlIn.SaveSettingStr(cmp.HostName, Column.ColumnName, Row(Column).ToString)
-                        End If
-                    Next
+                        For Each Column As DataColumn In Rows.Columns
+                            If Not Row(Column).ToString = "" Then xmlIn.SaveSettingStr(cmp.HostName, Column.ColumnName, Row(Column).ToString)
+                        Next
+                    End If
                 Next
             Next
         Catch ex As Exception
