@@ -44,10 +44,14 @@ Public Class frmDiags
 
     Private Sub CheckProcess()
         AppendOutput(PingHost())
-        txtOutput.Text = Output
-        lblStatus.Text = "Idle..."
         Running = False
-        cmdControl.Text = "&Start"
+        Try
+            txtOutput.Text = Output
+            lblStatus.Text = "Idle..."
+            cmdControl.Text = "&Start"
+        Catch ex As ObjectDisposedException
+            ' The window was closed during the check.
+        End Try
     End Sub
 
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click

@@ -735,7 +735,11 @@ Public Class frmVNCPasswordWizard
     ''' </summary>
     Private Sub Status(ByVal Message As String, ByVal Level As Integer)
         If lstStatus.InvokeRequired Then
-            lstStatus.BeginInvoke(New Action(Of String, Integer)(AddressOf Status), Message, Level)
+            Try
+                lstStatus.BeginInvoke(New Action(Of String, Integer)(AddressOf Status), Message, Level)
+            Catch ex As InvalidOperationException
+                ' The wizard has closed while the workers still run: nobody reads the list now.
+            End Try
             Exit Sub
         End If
         Dim i As ListViewItem = New ListViewItem

@@ -175,6 +175,14 @@ Public Class frmWindowsPasswordWizard
     End Sub
     'Little sub to add to the status list
     Private Sub Status(ByVal Message As String, ByVal Level As Integer)
+        If lstStatus.InvokeRequired Then
+            Try
+                lstStatus.BeginInvoke(New Action(Of String, Integer)(AddressOf Status), Message, Level)
+            Catch ex As InvalidOperationException
+                ' The wizard has closed while the workers still run: nobody reads the list now.
+            End Try
+            Exit Sub
+        End If
         Dim lvi As New ListViewItem
         lvi.Text = Message
         ' Level is an index into ImageList2, and cmdPrint maps it back to a prefix: 0 is a
