@@ -26,10 +26,9 @@ Partial Public Class frmComputerProperties
             End If
             If NewComputer = False Then
                 Me.Text = _ComputerName & " properties (" & _ScanName & ")"
-                ' An existing host is loaded on a separate thread, so Show below can run before
-                ' its fields are filled.
-                Dim mythread As New Threading.Thread(AddressOf FillValues)
-                mythread.Start()
+                ' An existing host's fields are filled before Show, on the window's own thread: filled
+                ' from another thread while Show creates them, Mono's text boxes broke the window.
+                FillValues()
             Else
                 Me.Text = "New Computer for " & _ScanName
                 FillDefaultValues()

@@ -348,6 +348,7 @@ Public Class frmVNCPasswordWizard
         ' swallows everything.
         Try
             Status(ComputerName & ":Finished with " & ComputerName & "!", 0)
+            OnWizardThread(Sub()
             ' The guard keeps ProgressBar1.Value from exceeding Maximum.
             If Finished < Count Then
                 Finished += 1
@@ -364,8 +365,20 @@ Public Class frmVNCPasswordWizard
                 Me.UseWaitCursor = False
                 WizardPage4.FinishButtonEnabled = ActiproSoftware.Wizard.WizardButtonEnabledDefault.[Default]
             End If
+                           End Sub)
         Catch ex As Exception
 
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Runs a worker's change to the wizard (the count of finished computers, the progress bar, the
+    ''' cursor and Finish) on the wizard's thread, one after another; once the wizard has closed it is dropped.
+    ''' </summary>
+    Private Sub OnWizardThread(ByVal Change As MethodInvoker)
+        Try
+            Me.BeginInvoke(Change)
+        Catch ex As InvalidOperationException
         End Try
     End Sub
 
@@ -507,6 +520,7 @@ Public Class frmVNCPasswordWizard
             End Try
             ' Same completion accounting as in SetACL; it runs even after a swallowed failure
             ' above.
+            OnWizardThread(Sub()
             If Finished < Count Then
                 Finished += 1
                 Try
@@ -524,6 +538,7 @@ Public Class frmVNCPasswordWizard
                 Me.UseWaitCursor = False
                 WizardPage4.FinishButtonEnabled = ActiproSoftware.Wizard.WizardButtonEnabledDefault.[Default]
             End If
+                           End Sub)
         Catch ex As Exception
             ' Only exceptions escaping the inner handlers reach this message box, which is shown
             ' from the worker thread.
@@ -734,9 +749,9 @@ Public Class frmVNCPasswordWizard
     ''' on its own thread.
     ''' </summary>
     Private Sub Status(ByVal Message As String, ByVal Level As Integer)
-        If lstStatus.InvokeRequired Then
+        If Me.InvokeRequired Then
             Try
-                lstStatus.BeginInvoke(New Action(Of String, Integer)(AddressOf Status), Message, Level)
+                Me.BeginInvoke(New Action(Of String, Integer)(AddressOf Status), Message, Level)
             Catch ex As InvalidOperationException
                 ' The wizard has closed while the workers still run: nobody reads the list now.
             End Try

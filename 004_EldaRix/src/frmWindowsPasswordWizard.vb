@@ -163,6 +163,7 @@ Public Class frmWindowsPasswordWizard
         ' Finished counts the threads that have already passed this point, so the last one sees
         ' Count - 1. With 3 computers, the first two raise it to 1 and then 2, and the third sees
         ' 2 >= 2 and re-enables Finish.
+        OnWizardThread(Sub()
         If Finished >= Count - 1 Then
             Wizard1.Cursor = Cursors.Default
             Me.Cursor = Cursors.Default
@@ -172,12 +173,24 @@ Public Class frmWindowsPasswordWizard
         Else
             Finished += 1
         End If
+                       End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Runs a worker's change to the wizard (the count of finished computers, the progress bar, the
+    ''' cursor and Finish) on the wizard's thread, one after another; once the wizard has closed it is dropped.
+    ''' </summary>
+    Private Sub OnWizardThread(ByVal Change As MethodInvoker)
+        Try
+            Me.BeginInvoke(Change)
+        Catch ex As InvalidOperationException
+        End Try
     End Sub
     'Little sub to add to the status list
     Private Sub Status(ByVal Message As String, ByVal Level As Integer)
-        If lstStatus.InvokeRequired Then
+        If Me.InvokeRequired Then
             Try
-                lstStatus.BeginInvoke(New Action(Of String, Integer)(AddressOf Status), Message, Level)
+                Me.BeginInvoke(New Action(Of String, Integer)(AddressOf Status), Message, Level)
             Catch ex As InvalidOperationException
                 ' The wizard has closed while the workers still run: nobody reads the list now.
             End Try
