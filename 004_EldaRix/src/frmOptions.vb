@@ -225,8 +225,9 @@ Public Class frmOptions
         cmdCancel.Enabled = False
 
 
-        FillThread = New Threading.Thread(AddressOf FillValues)
-        FillThread.Start()
+        ' Filled on the window's own thread: filled from another thread while the window opened (or
+        ' after it had closed), Mono's controls broke and the runtime aborted.
+        FillValues()
 
         SettingsPane.PaneNodes(0).Expanded = True
         SettingsPane.SelectedPaneNode = SettingsPane.PaneNodes(0)
