@@ -18,7 +18,7 @@ home=$(mktemp -d)
 # listens there) keeps that request, and its name lookup, off the network. The tests' computer
 # names (rdphost, pc01.lab.local ...) are looked up too: with no attempts, the resolver asks no name
 # server and only /etc/hosts answers.
-(cd "$out" && HOME="$home" PATH="$PWD:$PATH" MONO_IOMAP=all RES_OPTIONS=attempts:0 http_proxy=http://127.0.0.1:9 no_proxy=127.0.0.1,localhost timeout 1800 xvfb-run -a -s "-screen 0 1280x1024x24" mono xunit.console.exe Tests.dll -noshadow -parallel none -xml results.xml "$@")
+(cd "$out" && HOME="$home" PATH="$PWD:$PATH" MONO_IOMAP=all RES_OPTIONS=attempts:0 http_proxy=http://127.0.0.1:9 no_proxy=127.0.0.1,localhost timeout 1800 xvfb-run -a -s "-screen 0 1280x1024x24" mono xunit.console.exe Tests.dll -noshadow -noappdomain -parallel none -xml results.xml "$@")
 rm -rf "$home"
 python3 - "$out/results.xml" <<'PY'
 import sys, xml.etree.ElementTree as ET

@@ -177,8 +177,8 @@ Public Class frmWindowsPasswordWizard
     End Sub
 
     ''' <summary>
-    ''' Runs a worker's change to the wizard (the count of finished computers, the progress bar, the
-    ''' cursor and Finish) on the wizard's thread, one after another; once the wizard has closed it is dropped.
+    ''' Runs a worker's change to the wizard (status lines, the count of finished computers, the cursors and Finish) on the
+    ''' wizard's thread, one after another; once the wizard has closed it is dropped.
     ''' </summary>
     Private Sub OnWizardThread(ByVal Change As MethodInvoker)
         Try
@@ -189,11 +189,7 @@ Public Class frmWindowsPasswordWizard
     'Little sub to add to the status list
     Private Sub Status(ByVal Message As String, ByVal Level As Integer)
         If Me.InvokeRequired Then
-            Try
-                Me.BeginInvoke(New Action(Of String, Integer)(AddressOf Status), Message, Level)
-            Catch ex As InvalidOperationException
-                ' The wizard has closed while the workers still run: nobody reads the list now.
-            End Try
+            OnWizardThread(Sub() Status(Message, Level))
             Exit Sub
         End If
         Dim lvi As New ListViewItem
