@@ -135,6 +135,17 @@ Module Module1
         Catch ex As Exception
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Runs a worker's change to a window (status lines, counts, progress, cursor, buttons) on the
+    ''' window's thread, in the order the workers asked; once the window has closed it is dropped.
+    ''' </summary>
+    Public Sub OnWindowThread(ByVal Window As Control, ByVal Change As MethodInvoker)
+        Try
+            Window.BeginInvoke(Change)
+        Catch ex As InvalidOperationException
+        End Try
+    End Sub
 #End Region
 
 #Region "Data paths"

@@ -348,7 +348,7 @@ Public Class frmVNCPasswordWizard
         ' swallows everything.
         Try
             Status(ComputerName & ":Finished with " & ComputerName & "!", 0)
-            OnWizardThread(Sub()
+            OnWindowThread(Me, Sub()
             ' The guard keeps ProgressBar1.Value from exceeding Maximum.
             If Finished < Count Then
                 Finished += 1
@@ -368,17 +368,6 @@ Public Class frmVNCPasswordWizard
                            End Sub)
         Catch ex As Exception
 
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' Runs a worker's change to the wizard (status lines, the count of finished computers, the progress bar, the cursor and Finish) on the
-    ''' wizard's thread, one after another; once the wizard has closed it is dropped.
-    ''' </summary>
-    Private Sub OnWizardThread(ByVal Change As MethodInvoker)
-        Try
-            Me.BeginInvoke(Change)
-        Catch ex As InvalidOperationException
         End Try
     End Sub
 
@@ -520,7 +509,7 @@ Public Class frmVNCPasswordWizard
             End Try
             ' Same completion accounting as in SetACL; it runs even after a swallowed failure
             ' above.
-            OnWizardThread(Sub()
+            OnWindowThread(Me, Sub()
             If Finished < Count Then
                 Finished += 1
                 Try
@@ -750,7 +739,7 @@ Public Class frmVNCPasswordWizard
     ''' </summary>
     Private Sub Status(ByVal Message As String, ByVal Level As Integer)
         If Me.InvokeRequired Then
-            OnWizardThread(Sub() Status(Message, Level))
+            OnWindowThread(Me, Sub() Status(Message, Level))
             Exit Sub
         End If
         Dim i As ListViewItem = New ListViewItem

@@ -163,7 +163,7 @@ Public Class frmWindowsPasswordWizard
         ' Finished counts the threads that have already passed this point, so the last one sees
         ' Count - 1. With 3 computers, the first two raise it to 1 and then 2, and the third sees
         ' 2 >= 2 and re-enables Finish.
-        OnWizardThread(Sub()
+        OnWindowThread(Me, Sub()
         If Finished >= Count - 1 Then
             Wizard1.Cursor = Cursors.Default
             Me.Cursor = Cursors.Default
@@ -175,21 +175,10 @@ Public Class frmWindowsPasswordWizard
         End If
                        End Sub)
     End Sub
-
-    ''' <summary>
-    ''' Runs a worker's change to the wizard (status lines, the count of finished computers, the cursors and Finish) on the
-    ''' wizard's thread, one after another; once the wizard has closed it is dropped.
-    ''' </summary>
-    Private Sub OnWizardThread(ByVal Change As MethodInvoker)
-        Try
-            Me.BeginInvoke(Change)
-        Catch ex As InvalidOperationException
-        End Try
-    End Sub
     'Little sub to add to the status list
     Private Sub Status(ByVal Message As String, ByVal Level As Integer)
         If Me.InvokeRequired Then
-            OnWizardThread(Sub() Status(Message, Level))
+            OnWindowThread(Me, Sub() Status(Message, Level))
             Exit Sub
         End If
         Dim lvi As New ListViewItem
