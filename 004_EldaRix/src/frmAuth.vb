@@ -68,31 +68,28 @@ Public Class frmAuth
 
   Private Sub AddWindowsAccountToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles AddWindowsAccountToolStripMenuItem.Click
 
-    Dim objNewForm As New frmNewRunAs
-
-    If objNewForm.ShowDialog() = Windows.Forms.DialogResult.OK Then
-
-      Dim cPB As New clsPassBook
-
-      ' Windows accounts are stored with type "SMB", and only when the dialog returns OK.
-      cPB.AddAccount(objNewForm.txtName.Text, objNewForm.txtUserName.Text, objNewForm.txtPassword.Text, "SMB")
-
-      FillLabels()
-
-    End If
+    ' Windows accounts are stored with type "SMB".
+    AddAccount("SMB")
 
   End Sub
 
   Private Sub AddVNCAccountToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles AddVNCAccountToolStripMenuItem.Click
 
+    ' VNC accounts are stored with type "VNC".
+    AddAccount("VNC")
+
+  End Sub
+
+  ''' <summary>Asks for an account and stores it with its type, only when the dialog returns OK.</summary>
+  Private Sub AddAccount(ByVal AccountType As String)
+
     Dim objNewForm As New frmNewRunAs
 
     If objNewForm.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
       Dim cPB As New clsPassBook
 
-      ' VNC accounts are stored with type "VNC", and only when the dialog returns OK.
-      cPB.AddAccount(objNewForm.txtName.Text, objNewForm.txtUserName.Text, objNewForm.txtPassword.Text, "VNC")
+      cPB.AddAccount(objNewForm.txtName.Text, objNewForm.txtUserName.Text, objNewForm.txtPassword.Text, AccountType)
 
       FillLabels()
 
