@@ -389,17 +389,4 @@ Public Class FormTests
         Assert.Equal("UltraVNC", ed.cmbVNCVersion.SelectedItem)
     End Sub
 
-    <Fact>
-    Public Sub SnapshotShownIsSaved()
-        Dim f As New frmSnapShot("PC-01", "Office")
-        f.Show()
-        Assert.True(WaitFor(Function() f.picSnapshot.Image IsNot Nothing))
-        Dim file As String = Path.Combine(Root, "snap.png")
-        f.SaveSnapshot(file)
-        Using saved As New Bitmap(file)
-            Assert.Equal(f.picSnapshot.Image.Size, saved.Size)
-            Assert.Equal(CType(f.picSnapshot.Image, Bitmap).GetPixel(0, 0), saved.GetPixel(0, 0))
-        End Using
-    End Sub
-
 End Class

@@ -3,9 +3,10 @@ Imports EldaRix
 Imports Xunit
 
 ''' <summary>
-''' Issue 21: jobs of the Tools and computer menus driven through the running main window as a
-''' user drives them (item clicked, window filled in, saved, opened again), then what the job
-''' kept read back: the script editor, the passbook, the company editor, the diagnostics window.
+''' Issues 21 and 24: jobs of the Tools and computer menus driven through the running main window
+''' as a user drives them (item clicked, window filled in, saved, opened again), then what the job
+''' kept read back: the script editor, the passbook, the company editor, the diagnostics window,
+''' the maintenance log viewer, the snapshot.
 ''' </summary>
 Public Class ToolsMenuTests
     Implements IDisposable
@@ -88,8 +89,10 @@ Public Class ToolsMenuTests
     End Sub
 
     <Fact>
-    Public Sub DiagnosticsOnLoopbackShowTheComputerAndItsPingReply()
-        SelectNewComputer(Main, "127.0.0.1")
+    Public Sub DiagnosticsPingTheAddressOfAComputerKeptByIPAndEndAPingThatThrowsAsAFailedCheck()
+        ' A label longer than 63 characters can't be asked of a name server: it fails here.
+        Dim unknown As String = New String("x"c, 70)
+        SelectNewComputer(Main, unknown)
         Main.Clients1_7.PerformClick()
         Dim diags As frmDiags = Open(Of frmDiags)()
         Assert.Equal("127.0.0.1 in the Default Group", diags.lblRunningOn.Text)
@@ -97,8 +100,68 @@ Public Class ToolsMenuTests
         Assert.True(WaitFor(Function() diags.cmdControl.Text = "&Start"))
         Assert.Contains("127.0.0.1 replied to the PING", diags.txtOutput.Text)
         Assert.Equal("Idle...", diags.lblStatus.Text)
+
+        diags.CheckComputer(unknown, "Default Group")
+        diags.cmdControl.PerformClick()
+        Assert.True(WaitFor(Function() diags.txtOutput.Text.Contains(unknown & " PING failed")), diags.txtOutput.Text)
+        Assert.True(WaitFor(Function() diags.cmdControl.Text = "&Start"))
+        Assert.Equal("Idle...", diags.lblStatus.Text)
         diags.Button2.PerformClick()
         Assert.True(diags.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub AnEntryAddedThroughTheLogViewerIsListedAndOpensWithItsSubject()
+        ' Entries are keyed by the second they were made in; the viewer's entry comes in a later one.
+        Dim made As String = Now.ToString
+        Call New VNCScanSettings.MaintenanceLogs("PC-01").AddLog("PC-01", "Installed VNC", "")
+        Assert.True(WaitFor(Function() Now.ToString <> made))
+        Main.Tools11.PerformClick()
+        Dim viewer As frmLogViewer = Open(Of frmLogViewer)()
+        viewer.NewEntryToolStripMenuItem.PerformClick()
+        Dim entry As frmNewEntry = Open(Of frmNewEntry)()
+        entry.txtSubject.Text = "Replaced the disk"
+        entry.cmdOK.PerformClick()
+        Assert.True(WaitFor(Function() viewer.lstLogs.Items.Count = 2))
+        viewer.lstLogs.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(2).Text = "Replaced the disk").Selected = True
+        viewer.OpenLogEntryToolStripMenuItem.PerformClick()
+        Assert.Equal("Replaced the disk", Open(Of frmNewEntry)().txtSubject.Text)
+    End Sub
+
+    <Fact>
+    Public Sub SnapshotIsTakenOnlyWhereAVNCServerGreetsAndIsSaved()
+        PS.DisableServiceAccountPrompt = True
+        SelectNewComputer(Main, "127.0.0.1")
+        Dim vnc As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        vnc.Start()
+        gComputer.PortNum("127.0.0.1", "Default Group") = CStr(CType(vnc.LocalEndpoint, Net.IPEndPoint).Port)
+        vnc.Stop()
+        Main.cmdSnapshot.PerformClick()
+        Dim snap As frmSnapShot = Open(Of frmSnapShot)()
+        Assert.True(WaitFor(Function() snap.lblStatus.Text.StartsWith("Could not capture 127.0.0.1")), snap.lblStatus.Text)
+        Assert.False(snap.cmdSave.Enabled)
+        snap.Close()
+
+        vnc = New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        vnc.Start()
+        Try
+            gComputer.PortNum("127.0.0.1", "Default Group") = CStr(CType(vnc.LocalEndpoint, Net.IPEndPoint).Port)
+            Threading.Tasks.Task.Run(Sub()
+                                         Using c As Net.Sockets.TcpClient = vnc.AcceptTcpClient()
+                                             c.GetStream().Write(Text.Encoding.ASCII.GetBytes("RFB 003.008" & vbLf), 0, 12)
+                                         End Using
+                                     End Sub)
+            Main.cmdSnapshot.PerformClick()
+            snap = Open(Of frmSnapShot)()
+            Assert.True(WaitFor(Function() snap.lblStatus.Text.StartsWith("Snapshot of 127.0.0.1 taken")), snap.lblStatus.Text)
+            Dim file As String = Path.Combine(Root, "snap.png")
+            snap.SaveSnapshot(file)
+            Using saved As New Bitmap(file)
+                Assert.Equal(snap.picSnapshot.Image.Size, saved.Size)
+            End Using
+        Finally
+            vnc.Stop()
+        End Try
     End Sub
 
     <Fact>

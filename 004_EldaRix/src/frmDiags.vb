@@ -75,13 +75,18 @@ Public Class frmDiags
         _PingBack = ""
         lblStatus.Text = "Pinging " & HostName
 
-        If My.Computer.Network.Ping(HostName, 1000) = True Then
-            'The Ping Was successful
-            _PingBack = HostName & " replied to the PING"
-        Else
-            'The ping failed
-            _PingBack = HostName & " PING failed after 1000ms.  Please make sure that the firewall is turned off."
-        End If
+        Try
+            If My.Computer.Network.Ping(HostName, 1000) = True Then
+                'The Ping Was successful
+                _PingBack = HostName & " replied to the PING"
+            Else
+                'The ping failed
+                _PingBack = HostName & " PING failed after 1000ms.  Please make sure that the firewall is turned off."
+            End If
+        Catch ex As Exception
+            ' A name that resolves nowhere throws; the check ends as failed instead of the program.
+            _PingBack = HostName & " PING failed: " & ex.Message
+        End Try
         Return _PingBack
     End Function
 End Class

@@ -6,7 +6,7 @@ Public Class frmLogViewer
     Dim SelComputer As String
     Dim MyGroup As String
     Private Sub lstLogs_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstLogs.DoubleClick
-
+        OpenLogEntryToolStripMenuItem_Click(sender, e)
     End Sub
 
     Private Sub frmLogViewer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -81,6 +81,18 @@ Public Class frmLogViewer
 
     Private Sub OpenLogEntryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenLogEntryToolStripMenuItem.Click
         Dim i = lstLogs.SelectedItems.Count
+        If i > 0 Then ShowEntry(lstLogs.SelectedItems(0).Text)
+    End Sub
+
+    ''' <summary>
+    ''' Opens frmNewEntry on SelComputer's _maint.xml log (its XML branch): a new entry, or the one
+    ''' whose section is ID. EntryDone reloads the list when it closes.
+    ''' </summary>
+    Private Sub ShowEntry(ByVal ID As String)
+        NewEntry = New frmNewEntry(SelComputer, MyGroup)
+        NewEntry.UseDb = False
+        If ID <> "" Then NewEntry.EditEntry(ID)
+        NewEntry.Show()
     End Sub
 
 
@@ -118,6 +130,9 @@ Public Class frmLogViewer
 
     Private Sub NewEntryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewEntryToolStripMenuItem.Click
         Dim i = lstComputers.SelectedItems.Count
+        If i = 0 Then Exit Sub
+        SelComputer = lstComputers.SelectedItems(0).Text
+        ShowEntry("")
     End Sub
     Private Sub CreateMaintPrintText(ByVal ComputerName As String)
         Dim ML As New VNCScanSettings.MaintenanceLogs(ComputerName)

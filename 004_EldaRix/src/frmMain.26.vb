@@ -78,12 +78,13 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Diagnostics of the first selected computer; the checks start from the form's own button.
+    ''' Diagnostics of the first selected computer, by its stored address where it or its group
+    ''' connects by IP, as GetSelectedComputers gives it; the checks start from the form's own button.
     ''' </summary>
     Private Sub Clients1_7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Clients1_7.Click
         If lstClients.SelectedItems.Count < 1 Then Exit Sub
         Dim Diags As New frmDiags
-        Diags.CheckComputer(lstClients.SelectedItems(0).Text, SelectedGroup)
+        Diags.CheckComputer(GetSelectedComputers(False)(0), SelectedGroup)
         Diags.Show()
     End Sub
 

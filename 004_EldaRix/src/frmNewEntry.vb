@@ -1,8 +1,8 @@
 ''' <summary>
 ''' Adds a maintenance-log entry for one or more computers of a group, or edits one entry
-''' (EditEntry). With AccessDb the entries are tblMaintenance rows through MaintLog (clsMaintLog);
-''' otherwise sections of &lt;computer&gt;_maint.xml through VNCScanSettings.MaintenanceLogs, as
-''' frmComputerProperties lists them.
+''' (EditEntry). With UseDb (AccessDb, unless the caller turns it off) the entries are
+''' tblMaintenance rows through MaintLog (clsMaintLog); otherwise sections of
+''' &lt;computer&gt;_maint.xml through VNCScanSettings.MaintenanceLogs, as frmLogViewer lists them.
 ''' </summary>
 Public Class frmNewEntry
 
@@ -10,6 +10,7 @@ Public Class frmNewEntry
     Private MyGroup As String
     ' The entry being edited: a tblMaintenance ID, or the section name in the XML file; "" for new.
     Private EntryID As String = ""
+    Friend UseDb As Boolean = AccessDb
 
     Public Sub New(ByVal ComputerName As String, ByVal GroupName As String)
         InitializeComponent()
@@ -47,7 +48,7 @@ Public Class frmNewEntry
         EntryID = ID
         Me.Text = "Edit Maintenance Entry"
         Try
-            If AccessDb Then
+            If UseDb Then
                 Dim ml As clsMaintLog.MaintLog = Log.GetLog(ID)
                 txtDate.Text = ml.MaintDate
                 txtUser.Text = ml.User
@@ -71,7 +72,7 @@ Public Class frmNewEntry
 
     Private Sub SaveEntry()
         For Each Computer As String In Computers
-            If AccessDb Then
+            If UseDb Then
                 Dim ml As New clsMaintLog.MaintLog
                 ml.ID = EntryID
                 ml.MaintDate = If(EntryID = "", Now.ToString, txtDate.Text)

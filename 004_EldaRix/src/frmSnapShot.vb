@@ -48,16 +48,11 @@ Public Class frmSnapShot
     End Sub
 
     ''' <summary>
-    ''' The VNC frame is drawn by the thumbnail renderer (clsThumbNail), which this build only
-    ''' has as a stand-in that renders no screens; its picture is a blank one of the screen's size.
+    ''' The VNC frame renderer reads the screen from the computer's VNC server; it throws when no
+    ''' VNC server answers there.
     ''' </summary>
     Private Function CaptureScreen(ByVal Address As String, ByVal Port As String) As Bitmap
-        Dim ScreenSize As Size = Screen.PrimaryScreen.Bounds.Size
-        Dim Picture As New Bitmap(ScreenSize.Width, ScreenSize.Height)
-        Using g As Graphics = Graphics.FromImage(Picture)
-            g.Clear(Color.Black)
-        End Using
-        Return Picture
+        Return clsThumbNail.VncFrame.Capture(Address, CInt(Port))
     End Function
 
     ''' <summary>
