@@ -28,6 +28,16 @@ Public Class LibraryTests
         Dim flat(,) As Integer = {{3, 1}, {2, 5}, {0, 4}}
         valdeRa.MDAs.Sorting.Sort(flat, valdeRa.MDAs.MultiDimensionalSortType.Flat)
         Assert.Equal(New Integer(,) {{0, 1}, {2, 3}, {4, 5}}, flat)
+
+        ' Bottom-up on rank three: rows run along dimension 0 and are ordered by the last dimension.
+        Dim cube(,,) As Integer = {{{8, 7}, {6, 5}}, {{4, 3}, {2, 1}}}
+        valdeRa.MDAs.Sorting.Sort(cube, valdeRa.MDAs.MultiDimensionalSortType.Full, True)
+        Assert.Equal(New Integer(,,) {{{3, 4}, {1, 2}}, {{7, 8}, {5, 6}}}, cube)
+
+        ' Elements that are not IComparable are ordered by the comparer given.
+        Dim points(,) As Object = {{New Point(3, 0), New Point(1, 0)}, {New Point(0, 0), New Point(2, 0)}}
+        valdeRa.MDAs.Sorting.Sort(points, Comparer(Of Point).Create(Function(p, q) p.X.CompareTo(q.X)))
+        Assert.Equal(New Object(,) {{New Point(0, 0), New Point(2, 0)}, {New Point(1, 0), New Point(3, 0)}}, points)
     End Sub
 
     <Fact>

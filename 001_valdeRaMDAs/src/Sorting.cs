@@ -76,16 +76,15 @@ namespace valdeRa.MDAs
 
                 System.IComparable a, b;
 
-                a = (System.IComparable)x;
-                b = (System.IComparable)y;
-
                 if (InternalComparer == null)
                 {
+                    a = (System.IComparable)x;
+                    b = (System.IComparable)y;
                     result = a.CompareTo(b);
                 }
                 else
                 {
-                    result = InternalComparer.Compare(a, b);
+                    result = InternalComparer.Compare(x, y);
                 }
             }
             return result;
@@ -264,13 +263,14 @@ namespace valdeRa.MDAs
 
                 // Worked example for rank 3. Top-down, pushes i0 then i1 give [i1,i0]; reversed
                 // and widened this is [i0,i1,0], and idx 2 walks the last dimension. Bottom-up,
-                // pushes j2 then j1 give [j1,j2]; widened to [j1,j2,0] and reversed this is
-                // [0,j2,j1], and idx 0 walks dimension 0.
+                // pushes j2 then j1 give [j1,j2]; shifted right by one slot this is
+                // [0,j1,j2], and idx 0 walks dimension 0.
                 if (bottomUp)
                 {
                     idx = 0;
-                    arrSource = (int[])Utils.CopyArray(arrSource, new int[unchecked(arrSource.Length) + 1]);
-                    Array.Reverse(arrSource);
+                    int[] arrShifted = new int[unchecked(arrSource.Length) + 1];
+                    Array.Copy(arrSource, 0, arrShifted, 1, arrSource.Length);
+                    arrSource = arrShifted;
                 }
                 else
                 {
