@@ -4,7 +4,7 @@ Imports EldaRix
 Imports Xunit
 
 ''' <summary>
-''' Issue 11: menu items and events of the main window joined to their jobs, driven through the
+''' Menu items and events of the main window joined to their jobs, driven through the
 ''' running frmMain as a user drives it (menu items clicked, screens filled in and closed), then
 ''' what the job did read back: the groups tree, the open screens, the tools log, the settings file.
 ''' </summary>

@@ -5,7 +5,7 @@ Imports EldaRix
 Imports Xunit
 
 ''' <summary>
-''' The forms of issues 6, 7 and 8, one test a job: each form opened as its caller opens it,
+''' The program's forms, one test a job: each form opened as its caller opens it,
 ''' driven as a user drives it (text typed, buttons clicked, modal dialogs answered by a timer),
 ''' and what it did read back from the program's stores, the tools log or the files it wrote.
 ''' </summary>
@@ -28,7 +28,7 @@ Public Class FormTests
         End Try
     End Sub
 
-    ' ---- Issue 6 ----
+    ' ---- Groups, scanning and the computer list ----
 
     <Fact>
     Public Sub GroupCreatedAndEditedKeepsWhatWasTyped()
@@ -175,7 +175,7 @@ Public Class FormTests
         Assert.True(GroupSettings.UseAD("Sales"))
     End Sub
 
-    ' ---- Issue 7 ----
+    ' ---- Ping, logs, users, commands, passwords and wizards ----
 
     <Fact>
     Public Sub PingRaisesTheConnectAskedForWhenTheHostAnswers()
@@ -321,7 +321,7 @@ Public Class FormTests
         Assert.Equal("Lab bench", gComputer.Comments("PC-07", "Lab"))
     End Sub
 
-    ' ---- Issue 8 ----
+    ' ---- Remote administration screens and script runs ----
 
     <Fact>
     Public Sub ScriptRunsOnTwoComputersAndShowsEachOnesOutput()

@@ -4,7 +4,7 @@ Imports EldaRix
 Imports Xunit
 
 ''' <summary>
-''' Issue 18: the computer list and groups of the main window, one test a job, driven through the
+''' The computer list and groups of the main window, one test a job, driven through the
 ''' running frmMain as a user drives it (menu items clicked, the filter box, a drop on the groups
 ''' tree, the imports and the export, F9's background scan, the domain tree), then what the job
 ''' did read back: the list, the database rows, the written file, the mail, the shown message.

@@ -3,7 +3,7 @@ Imports EldaRix
 Imports Xunit
 
 ''' <summary>
-''' Issues 11 and 12: the main window's tab menu on an RDP session tab, the remote command prompt,
+''' The main window's tab menu on an RDP session tab, the remote command prompt,
 ''' and menu items joined to their handlers, driven through the running frmMain on computers at
 ''' 127.0.0.1; then what the job did is read back (the session, the tabs, the tools log, the
 ''' screens it opened).

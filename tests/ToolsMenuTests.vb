@@ -3,7 +3,7 @@ Imports EldaRix
 Imports Xunit
 
 ''' <summary>
-''' Issues 21 and 24: jobs of the Tools and computer menus driven through the running main window
+''' Jobs of the Tools and computer menus driven through the running main window
 ''' as a user drives them (item clicked, window filled in, saved, opened again), then what the job
 ''' kept read back: the script editor, the passbook, the company editor, the diagnostics window,
 ''' the maintenance log viewer, the snapshot.
