@@ -88,7 +88,7 @@ Namespace DevComponents.DotNetBar
 
         ''' <summary>Selects the tab, raises TabItemClose and removes the tab unless the handler
         ''' cancelled or already removed it. A tab without a Tag (the managed list tab, which the
-        ''' code never closes) has no close button.</summary>
+        ''' code never closes) is left open.</summary>
         Private Sub CloseTab(ByVal t As TabItem)
             If t Is Nothing OrElse Not Me.TabPages.Contains(t) Then Exit Sub
             If t.Tag Is Nothing OrElse t.Tag.ToString() = "" Then Exit Sub
