@@ -53,7 +53,7 @@ Public Class ExportComputers
         ' Add computers
         Try
             ' The group's rows as the list shows them, one column a key.
-            Dim Rows As DataTable = New clsClientListComputers(GroupName).GetComputersDS().Tables(0)
+            Dim GroupTable As DataTable = New clsClientListComputers(GroupName).GetComputersDS().Tables(0)
             For i As Integer = 0 To Computers.Count - 1
                 Dim o = Computers.Item(i)
                 Dim value As New lComputer
@@ -62,10 +62,10 @@ Public Class ExportComputers
                     value = CType(o, lComputer)
                 End If
                 Dim cmp = value
-                For Each Row As DataRow In Rows.Rows
+                For Each Row As DataRow In GroupTable.Rows
                     If Row("HostName").ToString = cmp.HostName Then
                         ' Of the computer's own row, only the non-empty columns are copied.
-                        For Each Column As DataColumn In Rows.Columns
+                        For Each Column As DataColumn In GroupTable.Columns
                             If Not Row(Column).ToString = "" Then xmlIn.SaveSettingStr(cmp.HostName, Column.ColumnName, Row(Column).ToString)
                         Next
                     End If

@@ -69,9 +69,9 @@ Public Class frmVNCPasswordWizard
     End Sub
 
     Private Sub frmWindowsPasswordWizard_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        ' Lets the worker threads started from page 3 write to the progress bar and wizard buttons
-        ' directly, without the cross-thread check raising; the status list is written on its own
-        ' thread (Status).
+        ' Lets the worker threads started from page 3 read the wizard's boxes (and set txtDomain for
+        ' %HOST%) without the cross-thread check raising; the status list, progress bar, cursor and
+        ' Finish button are changed on the wizard's thread (Status, OnWindowThread).
         Control.CheckForIllegalCrossThreadCalls = False
         Wizard1.HelpButtonEnabled = False
 
