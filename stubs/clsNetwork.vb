@@ -104,7 +104,7 @@ Namespace clsNetwork
 
 End Namespace
 
-' The same two helpers under the name some files import (frmMain.21.vb:
+' The same two helpers under the name some files import (frmMain.DesktopShortcuts.vb:
 ' `Imports clsSelrolioNetworking.clsNetwork`, then bare LanWaker / clsStuff).
 Namespace clsSelrolioNetworking.clsNetwork
 
