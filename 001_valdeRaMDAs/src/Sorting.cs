@@ -268,15 +268,15 @@ namespace valdeRa.MDAs
                 if (bottomUp)
                 {
                     idx = 0;
-                    int[] arrShifted = new int[unchecked(arrSource.Length) + 1];
+                    int[] arrShifted = new int[arrSource.Length + 1];
                     Array.Copy(arrSource, 0, arrShifted, 1, arrSource.Length);
                     arrSource = arrShifted;
                 }
                 else
                 {
                     Array.Reverse(arrSource);
-                    arrSource = (int[])Utils.CopyArray(arrSource, new int[unchecked(arrSource.Length) + 1]);
-                    idx = unchecked(arrSource.Length) - 1;
+                    arrSource = (int[])Utils.CopyArray(arrSource, new int[arrSource.Length + 1]);
+                    idx = arrSource.Length - 1;
                 }
 
                 for (int i = 0; i <= arrLowestArray.Length - 1; i++)
@@ -292,9 +292,7 @@ namespace valdeRa.MDAs
             }
             else
             {
-                Object[] arrTemp = {
-				};
-                arrTemp = (Object[])Utils.CopyArray(arrTemp, new Object[srcArray.GetLength(currentDim) - 1 + 1]);
+                Object[] arrTemp = new Object[srcArray.GetLength(currentDim)];
                 for (int i = 0; i <= srcArray.GetLength(currentDim) - 1; i++)
                 {
                     vectorStack.Push(i);
@@ -397,12 +395,12 @@ namespace valdeRa.MDAs
             if (bottomUp)
             {
                 intStart = 0;
-                intEnd = unchecked(aryIndexes.Length) - 1;
+                intEnd = aryIndexes.Length - 1;
                 intStep = 1;
             }
             else
             {
-                intStart = unchecked(aryIndexes.Length) - 1;
+                intStart = aryIndexes.Length - 1;
                 intEnd = 0;
                 intStep = -1;
             }
@@ -431,7 +429,7 @@ namespace valdeRa.MDAs
 
         private static int[] GetDimensionArray(System.Array arr)
         {
-            int[] aryOut = new int[arr.Rank - 1 + 1];
+            int[] aryOut = new int[arr.Rank];
             for (int i = 0; i <= arr.Rank - 1; i++)
             {
                 aryOut[i] = arr.GetLength(i);
