@@ -35,6 +35,7 @@ Namespace AxSHDocVw
 
     Public Delegate Sub DWebBrowserEvents2_BeforeNavigate2EventHandler(ByVal sender As Object, ByVal e As DWebBrowserEvents2_BeforeNavigate2Event)
     Public Delegate Sub DWebBrowserEvents2_DocumentCompleteEventHandler(ByVal sender As Object, ByVal e As DWebBrowserEvents2_DocumentCompleteEvent)
+    Public Delegate Sub DWebBrowserEvents2_WindowClosingEventHandler(ByVal sender As Object, ByVal e As DWebBrowserEvents2_WindowClosingEvent)
 
     Public Class AxWebBrowser
         Inherits Control
@@ -45,6 +46,8 @@ Namespace AxSHDocVw
 
         Public Event BeforeNavigate2 As DWebBrowserEvents2_BeforeNavigate2EventHandler
         Public Event DocumentComplete As DWebBrowserEvents2_DocumentCompleteEventHandler
+        ' No page script runs here, so nothing raises WindowClosing.
+        Public Event WindowClosing As DWebBrowserEvents2_WindowClosingEventHandler
 
         Public Property OcxState As AxHost.State
         Public Property Silent As Boolean

@@ -69,8 +69,12 @@ Public Class LibraryTests
             bar.Items("cmdBack").PerformClick()
             bar.Items("ToolStripButton3").PerformClick()
             Assert.True(WaitFor(Function() pages.Count = 6))
+            ' Refresh reloads the page shown, here the one Back went to.
+            bar.Items("cmdBack").PerformClick()
+            bar.Items("ToolStripButton1").PerformClick()
+            Assert.True(WaitFor(Function() pages.Count = 8))
 
-            Assert.Equal({"http://127.0.0.1/a", "http://127.0.0.1/b", "http://127.0.0.1/a", "http://127.0.0.1/b", "http://127.0.0.1/a", "http://127.0.0.1/b"}, pages)
+            Assert.Equal({"http://127.0.0.1/a", "http://127.0.0.1/b", "http://127.0.0.1/a", "http://127.0.0.1/b", "http://127.0.0.1/a", "http://127.0.0.1/b", "http://127.0.0.1/a", "http://127.0.0.1/a"}, pages)
             Assert.Equal("http://127.0.0.1/b", browser.HomePage)
         End Using
     End Sub

@@ -67,7 +67,7 @@ Public Class SelrolioBrowser
         End Set
     End Property
 
-    Private Sub Browser_BeforeNavigate2(ByVal sender As System.Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_BeforeNavigate2Event)
+    Private Sub Browser_BeforeNavigate2(ByVal sender As System.Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_BeforeNavigate2Event) Handles Browser.BeforeNavigate2
         CurrAddress = e.uRL
     End Sub
 
@@ -190,7 +190,7 @@ Public Class SelrolioBrowser
     Private Sub Browser_NewWindow3(ByVal sender As System.Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_NewWindow3Event)
     End Sub
 
-    Private Sub Browser_WindowClosing(ByVal sender As System.Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_WindowClosingEvent)
+    Private Sub Browser_WindowClosing(ByVal sender As System.Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_WindowClosingEvent) Handles Browser.WindowClosing
         'We must control Closing Actions and avoid special sites tricks!
         Try
             ' Cancelling stops page script such as window.close from closing the hosted control.
@@ -223,8 +223,8 @@ Public Class SelrolioBrowser
     End Function
 
     Public Sub New()
-        ' This is set before any worker thread starts. NavCurrent then calls Browser from those
-        ' threads without the cross-thread check throwing.
+        ' This is set before any worker thread starts. NavCurrent marshals its Browser call
+        ' back to the UI thread.
         Form.CheckForIllegalCrossThreadCalls = False
 
 
@@ -238,6 +238,7 @@ Public Class SelrolioBrowser
             RKY1.SetValue("vncscan.exe", 11001, Microsoft.Win32.RegistryValueKind.DWord)
             RKY1.SetValue("venm.exe", 11001, Microsoft.Win32.RegistryValueKind.DWord)
             RKY1.Flush()
+            RKY1.Close()
         Catch ex As Exception
             'Fail silently as we are running in a restrictive enviroment
         End Try
@@ -262,6 +263,13 @@ Public Class SelrolioBrowser
 
     End Sub
 
+    Private Sub SelrolioBrowser_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        If tm_refresh IsNot Nothing Then
+            tm_refresh.Stop()
+            tm_refresh.Dispose()
+        End If
+    End Sub
+
     Private Sub Brs2_BeforeNavigate2(sender As System.Object, e As AxSHDocVw.DWebBrowserEvents2_BeforeNavigate2Event) Handles Brs2.BeforeNavigate2
 
 
@@ -278,7 +286,9 @@ Public Class SelrolioBrowser
             ' Refreshing is on unless the Refresh value under HKCU\SOFTWARE\VNCScan holds text.
             ' CreateSubKey creates the key if it is absent, and a missing value comes back as
             ' Nothing, which VB compares equal to "".
-            ShouldRefresh = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("SOFTWARE\VNCScan").GetValue("Refresh")
+            Using RKR As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("SOFTWARE\VNCScan")
+                ShouldRefresh = RKR.GetValue("Refresh")
+            End Using
             If ShouldRefresh = "" Then
                 ' The timer only reloads while the current address is the blog page. Other pages
                 ' are left alone.
@@ -299,8 +309,13 @@ Public Class SelrolioBrowser
 
 
         Try
+            If Me.InvokeRequired Then
+                Me.BeginInvoke(New MethodInvoker(AddressOf NavCurrent))
+                Return
+            End If
             Browser.Navigate(CurrAddress)
         Catch ex As Exception
+            DW("NavCurrent failed: " & ex.Message)
         End Try
 
     End Sub
