@@ -144,6 +144,7 @@ Public Class SelrolioRDP
                 End With
             Catch ex As Exception
                 'none set
+                diJobs = New System.IO.DirectoryInfo() {}
             End Try
 
             If diJobs.GetLength(0) > 0 Then
@@ -191,7 +192,8 @@ Public Class SelrolioRDP
             End If
 
         Catch ex As Exception
-
+            lblstatus.Text = ex.Message
+            lblstatus.Visible = True
         End Try
     End Sub
     ''' <summary>
@@ -236,8 +238,8 @@ Public Class SelrolioRDP
                 End If
 
             Catch ex As Exception
-                cmdReconnect.Text = "Disconnect Session"
-                lblstatus.Visible = False
+                cmdReconnect.Text = "Reconnect Session"
+                lblstatus.Visible = True
                 RDP.AdvancedSettings3.SmartSizing = True
 
             End Try
@@ -283,10 +285,10 @@ Public Class SelrolioRDP
             ' not at the panel size.
             RDP.DesktopHeight = My.Computer.Screen.Bounds.Height
             RDP.DesktopWidth = My.Computer.Screen.Bounds.Width
-            ' RDP.FullScreen is always set True here. Only the flag passed to the event
-            ' alternates.
+            ' RDP.FullScreen is always set True here, and the flag passed to the event matches
+            ' it.
             If IsFullScreen Then
-                IsFullScreen = False
+                IsFullScreen = True
                 RaiseEvent FullScreen(IsFullScreen, HostName, GroupName, MyName)
             Else
                 IsFullScreen = True
@@ -338,16 +340,15 @@ Public Class SelrolioRDP
     End Property
     Private Sub tmr_Elapsed(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs) Handles tmr.Elapsed
         Try
-            If My.Computer.Network.Ping(HostName) Then
-                cmdOnline.Visible = True
-                cmdOffline.Visible = False
-            Else
-                cmdOffline.Visible = True
-                cmdOnline.Visible = False
-            End If
+            Dim online As Boolean = My.Computer.Network.Ping(HostName)
+            Me.BeginInvoke(New Action(Of Boolean)(AddressOf ShowOnline), online)
         Catch ex As Exception
 
         End Try
+    End Sub
+    Private Sub ShowOnline(ByVal online As Boolean)
+        cmdOnline.Visible = online
+        cmdOffline.Visible = Not online
     End Sub
     Public Sub connect()
         ' Waits until Load has cleared Loading, so a call made straight after construction blocks
@@ -398,6 +399,7 @@ Public Class SelrolioRDP
     ''' size.
     ''' </summary>
     Private Sub RDP_OnLeaveFullScreenMode(ByVal sender As Object, ByVal e As System.EventArgs) Handles RDP.OnLeaveFullScreenMode
+        IsFullScreen = False
 
         RDP.Disconnect()
 
@@ -497,7 +499,7 @@ Public Class SelrolioRDP
         Dim SID As String
 
         For Each ExplorerManagementObject In ProcessSearcher.Get()
-            If InStr(ExplorerManagementObject.Properties("ProcessId").Value.ToString, "explorer") <> 0 Then
+            If InStr(ExplorerManagementObject.Properties("Name").Value.ToString, "explorer") <> 0 Then
                 SID = ExplorerManagementObject.Properties("SessionId").Value.ToString
 
             End If
@@ -574,6 +576,8 @@ Public Class SelrolioRDP
     End Sub
 
     Private Sub SelrolioRDP_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        tmr.Stop()
+        tmr.Dispose()
         dw("rdp disposed")
     End Sub
     ''' <summary>
