@@ -61,7 +61,8 @@ Public Class SelrolioRDP_old
                 RDP.Connect()
             End If
         Catch ex As Exception
-
+            lblStatus.Text = ex.Message
+            lblStatus.Visible = True
         End Try
 
 
