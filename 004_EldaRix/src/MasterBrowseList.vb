@@ -150,7 +150,7 @@ Public Class MasterBrowseList
         Marshal.FreeBSTR(pDomain)
 
 
-        Dim stringArray(0 To 30) As String
+        Dim stringArray(0 To inum - 1) As String
 
         Try
             If rv = NERR_SUCCESS Then
