@@ -14,10 +14,11 @@ Public Class MaintenanceLogs
         Dim objsettings As New clsXML.Settings("Maint", GetClientsPath & "\" & HostName & "_maint.xml")
         ' Each field is saved under a section named by the current time. GetLogs reads that
         ' section name back as CreatedDate, and DeleteEntry uses it as the key.
-        objsettings.SaveSettingStr(Now, "Subject", MakeNice(Subject))
-        objsettings.SaveSettingStr(Now, "Data", Data)
-        objsettings.SaveSettingStr(Now, "User", Environment.UserName)
-        objsettings.SaveSettingStr(Now, "srcComputer", Environment.MachineName)
+        Dim dtNow As Date = Now
+        objsettings.SaveSettingStr(dtNow, "Subject", MakeNice(Subject))
+        objsettings.SaveSettingStr(dtNow, "Data", Data)
+        objsettings.SaveSettingStr(dtNow, "User", Environment.UserName)
+        objsettings.SaveSettingStr(dtNow, "srcComputer", Environment.MachineName)
     End Sub
 
     Public Structure HostRecordType
@@ -222,7 +223,8 @@ Public Class ConnectionLogs
                 For CNT As Integer = 0 To ds.GetUpperBound(0)
                     If InStr(ds(CNT, 1), "START CONNECT") Then
                         Dim parts() As String = Split(ds(CNT, 1), "|")
-                        Dim sDate As DateTime = DateTime.Parse(parts(1))
+                        Dim sDate As DateTime
+                        If Not DateTime.TryParse(parts(1), sDate) Then Continue For
                         Try
                             Dim strConnectType As String = parts(3)
                             Select Case strConnectType
@@ -258,7 +260,7 @@ Public Class ConnectionLogs
                             returnlogs(CNT).User = parts(2)
                             returnlogs(CNT).Duration = mintMinutes
                             returnlogs(CNT).HostName = mIP
-                            returnlogs(CNT).Type = parts(3)
+                            If UBound(parts) >= 3 Then returnlogs(CNT).Type = parts(3)
                         End If
                     End If
                 Next
