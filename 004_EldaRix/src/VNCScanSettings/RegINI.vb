@@ -72,9 +72,9 @@ Public Class RegINI
         ConvertToini(MyfileName)
         Select Case LCase(Type)
             Case "binary"
-                Value = "REG_DWORD " & Value
-            Case "dword"
                 Value = "REG_BINARY " & Value
+            Case "dword"
+                Value = "REG_DWORD " & Value
             Case "string"
                 'no need to convert
             Case "password"
@@ -150,6 +150,7 @@ Public Class RegINI
             objWriter.Close()
         Catch ex As Exception
             MsgBox(ex.Message)
+            Exit Sub
         End Try
         ' The original is deleted only after the converted text has been written to FileName.tmp,
         ' which then takes its name.
@@ -191,6 +192,7 @@ Public Class RegINI
             objWriter.Close()
         Catch ex As Exception
             MsgBox(ex.Message)
+            Exit Sub
         End Try
         Try
             File.Delete(FileName)
