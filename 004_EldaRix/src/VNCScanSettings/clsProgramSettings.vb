@@ -11,8 +11,8 @@ Public Class clsProgramSettings
 
     ''' <summary>
     ''' Cache for MinimizeToTray, filled only by its setter. Once set, the getter returns this value
-    ''' and stops reading the file. Refresh and ChangeSettingsPath do not clear it, so it carries
-    ''' over to a newly loaded file.
+    ''' and stops reading the file. Refresh and ChangeSettingsPath clear it, so a newly loaded
+    ''' file is read again.
     ''' </summary>
     Dim _minimizetotray As String = ""
 
@@ -96,6 +96,7 @@ Public Class clsProgramSettings
         ' Builds a new settings object on MyPath, so later reads and writes go to that file.
         ' Change MyPath before calling this; the SettingsPath setter depends on that order.
         _settings = New clsXML.Settings("Settings", MyPath)
+        _minimizetotray = ""
         _settings.XMLFileName = MyPath
     End Sub
 
@@ -107,10 +108,11 @@ Public Class clsProgramSettings
 
     End Sub
     ''' <summary>
-    ''' Same steps as Refresh but takes the new path. MinimizeToTray's cached value is kept.
+    ''' Same steps as Refresh but takes the new path. MinimizeToTray's cached value is cleared.
     ''' </summary>
     Public Sub ChangeSettingsPath(ByVal NewPath As String)
         MyPath = NewPath
+        _minimizetotray = ""
         _settings = New clsXML.Settings("Settings", MyPath)
         _settings.XMLFileName = MyPath
     End Sub
@@ -1740,6 +1742,8 @@ Public Class clsProgramSettings
 
             Catch
                 Return isDisabled
+            Finally
+                regkey.Close()
             End Try
             Return isDisabled
 
@@ -1868,6 +1872,7 @@ Public Class clsProgramSettings
 
             End If
             drProd2.Close()
+            cnProd.Close()
 
         End If
 
