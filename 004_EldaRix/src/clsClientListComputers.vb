@@ -132,6 +132,7 @@ Public Class clsClientListComputers
                         ReDim Preserve arrHostNames(rowcounter)
                     End If
                     arrHostNames(rowcounter) = objRS.Item("HostName").ToString
+                    alComputers.Add(objRS.Item("HostName").ToString)
                     ' In the Access source the HostName column fills ComputerName, and
                     ' Entry.HostName is left unset.
                     oResult.ComputerName = objRS.Item("HostName").ToString
@@ -230,6 +231,8 @@ Public Class clsClientListComputers
 
                 Me.Hosts = CType(alComputers.ToArray(GetType(String)), String())
             End If
+            objRS.Close()
+            oAccessConn.Close()
 
 
 
@@ -281,7 +284,7 @@ Public Class clsClientListComputers
                             oResult.Online = CType(strOnline, Boolean)
                         End If
                     Catch ex As Exception
-                        MsgBox(ex)
+                        MsgBox(ex.Message)
                     End Try
 
                     alResults.Add(oResult)
@@ -337,6 +340,7 @@ Public Class clsClientListComputers
                         ReDim Preserve arrHostNames(rowcounter)
                     End If
                     arrHostNames(rowcounter) = objRS.Item("HostName").ToString
+                    alComputers.Add(objRS.Item("HostName").ToString)
                     oResult.ComputerName = objRS.Item("HostName").ToString
 
                     oResult.ComputerName = objRS.Item("HostName").ToString
@@ -429,6 +433,8 @@ Public Class clsClientListComputers
 
                 Me.Hosts = CType(alComputers.ToArray(GetType(String)), String())
             End If
+            objRS.Close()
+            oAccessConn.Close()
 
 
         Else
@@ -469,7 +475,7 @@ Public Class clsClientListComputers
                             oResult.Online = CType(strOnline, Boolean)
                         End If
                     Catch ex As Exception
-                        MsgBox(ex)
+                        MsgBox(ex.Message)
                     End Try
 
                     alResults.Add(oResult)
@@ -489,8 +495,9 @@ Public Class clsClientListComputers
     ''' then seeds an ApplicationSettings root. Errors only go to debug output.
     ''' </summary>
     Private Sub _OpenXMLFile()
+        Dim xmlTextReader As System.Xml.XmlTextReader = Nothing
         Try
-            Dim xmlTextReader As New System.Xml.XmlTextReader(XMLFileName)
+            xmlTextReader = New System.Xml.XmlTextReader(XMLFileName)
             ' With no resolver, external DTDs and entities referenced by the file are not fetched.
             xmlTextReader.XmlResolver = Nothing
             m_xmlDocument = New System.Xml.XmlDocument
@@ -499,6 +506,10 @@ Public Class clsClientListComputers
             xmlTextReader = Nothing
         Catch ex As Exception
             System.Diagnostics.Debug.WriteLine("Settings Constructor Error: " & ex.ToString)
+        Finally
+            If xmlTextReader IsNot Nothing Then
+                xmlTextReader.Close()
+            End If
         End Try
     End Sub
 
@@ -530,9 +541,9 @@ Public Class clsClientListComputers
     End Function
 
     ''' <summary>
-    ''' Returns one slot per Section node. Sections with an empty Name are skipped, which leaves
-    ''' trailing slots as Nothing. For example, 3 sections with one unnamed give 3 slots, and the
-    ''' last one is Nothing. With no sections the array is empty and UBound is -1.
+    ''' Returns one slot per named Section node. Sections with an empty Name are skipped and the
+    ''' array is trimmed to the named ones. For example, 3 sections with one unnamed give 2 slots.
+    ''' With no sections the array is empty and UBound is -1.
     ''' </summary>
     Public Function GetSectionNames() As String()
         Dim arrResults() As String
@@ -547,6 +558,7 @@ Public Class clsClientListComputers
                     i += 1
                 End If
             Next
+            ReDim Preserve arrResults(i - 1)
         End If
         nodChild = Nothing
         nodes = Nothing
