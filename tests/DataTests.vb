@@ -105,6 +105,9 @@ Public Class DataTests
         Dim started As String = Now.AddMinutes(-5).ToString
         cLog.ConnectAction("PC-01", "Lab", started, "Connecting to VNC", 0)
         Assert.Equal(1, cLog.GetLogs("PC-01", "Lab").Single().DisconnectTime.Year)
+        ' The type (1 for RDP) comes back: the computer properties show it as the entry's icon.
+        cLog.ConnectAction("PC-02", "Lab", started, "Connecting to RDP", 1)
+        Assert.Equal(1, cLog.GetLogs("PC-02", "Lab").Single().ConnectType)
 
         cLog.DisconnectAction("PC-01", "Lab", started)
 

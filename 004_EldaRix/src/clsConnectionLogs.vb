@@ -144,10 +144,11 @@ Public Class clsConnectionLogs
     Public Function GetLogs(ByVal ComputerName As String, ByVal GroupName As String) As List(Of ConnectLog)
         Dim Logs As List(Of ConnectLog) = New List(Of ConnectLog)
         Dim oAcessCmd As OleDbCommand
-        Dim oAccessRdr As OleDbDataReader
+        Dim oAccessRdr As OleDbDataReader = Nothing
         oAcessCmd = New OleDbCommand("SELECT * FROM tblConnectionLogs WHERE GroupName = @GroupName AND ComputerName = @ComputerName ORDER BY [ConnectTime]", Me.oAccessConn)
         oAcessCmd.Parameters.AddWithValue("@GroupName", If(GroupName, ""))
         oAcessCmd.Parameters.AddWithValue("@ComputerName", If(ComputerName, ""))
+        Try
         If Me.oAccessConn.State <> ConnectionState.Open Then
             Me.oAccessConn.Open()
         End If
@@ -160,7 +161,7 @@ Public Class clsConnectionLogs
                 CL.GroupName = GroupName
                 Try
                     CL.ConnectTime = DateTime.Parse(oAccessRdr("ConnectTime").ToString)
-                Catch ex As System.Data.OleDb.OleDbException
+                Catch ex As FormatException
                     DW(ex.ToString)
                 End Try
                 Try
@@ -174,13 +175,17 @@ Public Class clsConnectionLogs
                     DW(ex.ToString)
                 End Try
                 CL.ID = oAccessRdr("ID").ToString
+                CL.ConnectType = If(IsDBNull(oAccessRdr("ConnectType")), 0, CInt(oAccessRdr("ConnectType")))
                 CL.Message = oAccessRdr("Message").ToString
                 CL.UserName = oAccessRdr("UserName").ToString
                 CL.srcComputer = oAccessRdr("srcComputer").ToString
                 Logs.Add(CL)
             End While
         End If        ' Close it   
-        oAccessRdr.Close()
+        Finally
+            If oAccessRdr IsNot Nothing Then oAccessRdr.Close()
+            Me.oAccessConn.Close()
+        End Try
 
         Return Logs
     End Function
