@@ -61,7 +61,7 @@ Public Class clsDeployVNC
             Return OnlySettings
         End Get
         Set(ByVal value As Boolean)
-            OnlySettings = False
+            OnlySettings = value
         End Set
     End Property
     Public Property PushIcons() As Boolean
@@ -100,11 +100,11 @@ Public Class clsDeployVNC
         Dim IsUAC As Boolean = False
         ProfilePath = PS.ProfilePath & "\" & DeployProfile
 
-        If Not IO.File.Exists(FastPushPath) Then MsgBox("Can not locate " & FastPushPath) : Exit Sub
+        If Not IO.File.Exists(FastPushPath) Then MsgBox("Can not locate " & FastPushPath) : RaiseEvent EndWait() : Exit Sub
 
         'Test paths first
         SetupProfilePath()
-        If Not Directory.Exists(ProfilePath) Then MsgBox("Can not locate " & ProfilePath) : Exit Sub
+        If Not Directory.Exists(ProfilePath) Then MsgBox("Can not locate " & ProfilePath) : RaiseEvent EndWait() : Exit Sub
 
         Dim fir As StreamReader = New StreamReader(ProfilePath & "\flavor.txt")
         Dim Flavor As String = LCase("/" & fir.ReadLine)
@@ -160,7 +160,7 @@ Public Class clsDeployVNC
         Replace(FastPushPath, "\vnc7.cmd", "")
         Replace(FastPushPath, "\vnc7.noicons.cmd", "")
         Dim mTemp As String = System.IO.Path.GetDirectoryName(FastPushPath) & "\push." & Now.Ticks & ".cmd"
-        If Computers.Count <= 0 Then Exit Sub
+        If Computers.Count <= 0 Then RaiseEvent EndWait() : Exit Sub
         Dim subp As DirectoryInfo = New DirectoryInfo(ProfilePath)
         Dim i As Integer
         Dim sFiles() As FileInfo
@@ -228,7 +228,7 @@ Public Class clsDeployVNC
                         RaiseEvent ScriptText("Using Profile: " & ProfilePath)
                         RaiseEvent ScriptText("******************************************")
                         RaiseEvent ScriptText(" ")
-                        If InStr(UserName, " ") Then UserName = Chr(34) & UserName & Chr(34)
+                        If InStr(UserName, " ") AndAlso Left(UserName, 1) <> Chr(34) Then UserName = Chr(34) & UserName & Chr(34)
                         RaiseEvent ScriptText("Authorizing user: " & UserName & " ...")
                         Dim Authorized As Boolean = AuthUser(UserName, OrigPassword, Computers(i))
                         If Authorized = False Then
@@ -240,13 +240,13 @@ Public Class clsDeployVNC
                             Try
                                 Dim prox = New Process
                                 Dim pro As New System.Diagnostics.ProcessStartInfo
-                                Dim sw1 As StreamWriter = New StreamWriter(Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\sc.cmd", True)
+                                Dim sw1 As StreamWriter = New StreamWriter(Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\sc.cmd", False)
                                 sw1.WriteLine("sc.exe \\" & Computers(i) & " start RemoteRegistry > NUL 2>NUL")
-                                sw1.WriteLine("del /y " & Chr(34) & Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\sc.cmd" & Chr(34))
+                                sw1.WriteLine("del /q " & Chr(34) & Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\sc.cmd" & Chr(34))
                                 sw1.Flush()
                                 sw1.Close()
-                                Shell(Environment.GetFolderPath(Environment.SpecialFolder.Personal), vbHide, True)
-                                pro.FileName = Environment.SpecialFolder.Personal & "\sc.cmd"
+                                Shell(Chr(34) & Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\sc.cmd" & Chr(34), vbHide, True)
+                                pro.FileName = Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\sc.cmd"
                                 pro.WindowStyle = ProcessWindowStyle.Hidden
                                 pro.CreateNoWindow = True
                                 prox.StartInfo = pro
@@ -262,8 +262,11 @@ Public Class clsDeployVNC
                             Win8 = ss.Win8
 
                             If Vista7 = True Or Win8 = True Then
+                                Dim rbk As RegistryKey = Nothing
+                                Dim ztz As RegistryKey = Nothing
                                 Try
-                                    Dim ztz As RegistryKey = RegistryKey.OpenRemoteBaseKey(RegistryHive.LocalMachine, Computers(i)).OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\System", True)
+                                    rbk = RegistryKey.OpenRemoteBaseKey(RegistryHive.LocalMachine, Computers(i))
+                                    ztz = rbk.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\System", True)
                                     Dim ntz As String = ztz.GetValue("EnableLUA")
                                     DW("EnableLUA = " & ntz)
                                     If ntz = "1" Then
@@ -275,6 +278,9 @@ Public Class clsDeployVNC
                                     End If
                                 Catch ex As Exception
                                     DW("Error setting UAC Stuff: " & ex.ToString)
+                                Finally
+                                    If ztz IsNot Nothing Then ztz.Close()
+                                    If rbk IsNot Nothing Then rbk.Close()
                                 End Try
 
                             End If
@@ -312,7 +318,7 @@ Public Class clsDeployVNC
                 RaiseEvent StatusText("")
             Next
             sw.WriteLine("pause")
-            sw.WriteLine("del " & mTemp)
+            sw.WriteLine("del " & Chr(34) & mTemp & Chr(34))
             sw.Flush()
             sw.Close()
         Catch ex As Exception
@@ -322,6 +328,7 @@ Public Class clsDeployVNC
             Catch ex1 As Exception
 
             End Try
+            RaiseEvent EndWait()
             Exit Sub
         End Try
         RaiseEvent EndWait()
