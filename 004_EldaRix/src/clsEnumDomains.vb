@@ -6,18 +6,18 @@ Public Class clsEnumDomains
 #Region "Declarations"
 
     Private Declare Function WNetOpenEnum Lib "mpr.dll" Alias _
-                "WNetOpenEnumA" (ByVal dwScope As Long, _
-                ByVal dwType As Long, _
-                ByVal dwUsage As Long, _
-                ByVal lpNetResource As NETRESOURCE, _
-                ByVal lppEnumHwnd As Long) As Long
+                "WNetOpenEnumA" (ByVal dwScope As Integer, _
+                ByVal dwType As Integer, _
+                ByVal dwUsage As Integer, _
+                ByVal lpNetResource As IntPtr, _
+                ByRef lppEnumHwnd As IntPtr) As Integer
     Private Declare Function WNetEnumResource Lib "mpr.dll" Alias _
-                "WNetEnumResourceA" (ByVal pEnumHwnd As Long, _
-                ByVal lpcCount As Long, _
-                ByVal lpBuffer As NETRESOURCE, _
-                ByVal lpBufferSize As Long) As Long
+                "WNetEnumResourceA" (ByVal pEnumHwnd As IntPtr, _
+                ByRef lpcCount As Integer, _
+                ByRef lpBuffer As NETRESOURCE, _
+                ByRef lpBufferSize As Integer) As Integer
     Private Declare Function WNetCloseEnum Lib "mpr.dll" _
-                (ByVal p_lngEnumHwnd As Long) As Long
+                (ByVal p_lngEnumHwnd As IntPtr) As Integer
     Private Declare Function StrLenA Lib "kernel32" Alias "lstrlenA" _
                 (ByVal Ptr As Long) As Long
     Private Declare Function StrCopyA Lib "kernel32" Alias "lstrcpyA" _
@@ -39,14 +39,14 @@ Public Class clsEnumDomains
     Private Const MAX_RESOURCES As Long = &H100&
 
     Private Structure NETRESOURCE
-        Dim dwScope As Long
-        Dim dwType As Long
-        Dim dwDisplayType As Long
-        Dim dwUsage As Long
-        Dim pLocalName As Long
-        Dim pRemoteName As Long
-        Dim pComment As Long
-        Dim pProvider As Long
+        Dim dwScope As Integer
+        Dim dwType As Integer
+        Dim dwDisplayType As Integer
+        Dim dwUsage As Integer
+        Dim pLocalName As IntPtr
+        Dim pRemoteName As IntPtr
+        Dim pComment As IntPtr
+        Dim pProvider As IntPtr
     End Structure
     Private cDomains As New Collection
 
@@ -71,9 +71,9 @@ Public Class clsEnumDomains
 
     Public Sub Refresh()
         Dim lpNetResources(0 To MAX_RESOURCES) As NETRESOURCE
-        Dim lpcCount As Long
-        Dim lpBufferSize As Long
-        Dim lngEnumHwnd As Long
+        Dim lpcCount As Integer
+        Dim lpBufferSize As Integer
+        Dim lngEnumHwnd As IntPtr
         Dim lngRes As Long
 
         With (Me)
@@ -82,24 +82,27 @@ Public Class clsEnumDomains
             End While
 
             lngRes = WNetOpenEnum(RESOURCE_GLOBALNET, RESOURCETYPE_ANY, _
-                                  RESOURCEUSAGE_ALL, lpNetResources(0), _
+                                  RESOURCEUSAGE_ALL, IntPtr.Zero, _
                                   lngEnumHwnd)
 
-            lpcCount = RESOURCE_ENUM_ALL
-            lpBufferSize = UBound(lpNetResources) * Len(lpNetResources(0))
-            lngRes = WNetEnumResource(lngEnumHwnd, lpcCount, _
-                                      lpNetResources(0), lpBufferSize)
+            If (lngRes = NO_ERROR) Then
+                lpcCount = RESOURCE_ENUM_ALL
+                lpBufferSize = UBound(lpNetResources) * _
+                    System.Runtime.InteropServices.Marshal.SizeOf(lpNetResources(0))
+                lngRes = WNetEnumResource(lngEnumHwnd, lpcCount, _
+                                          lpNetResources(0), lpBufferSize)
+            End If
 
-            If (lpcCount > 0) Then
+            If (lngRes = NO_ERROR And lpcCount > 0) Then
                 ' Display the netresource names
                 Dim i As Long
                 For i = 0 To lpcCount - 1
                     cDomains.Add(PointerToAsciiStr _
-                        (lpNetResources(i).pRemoteName))
+                        (lpNetResources(i).pRemoteName.ToInt64()))
                 Next
             End If
 
-            If (lngEnumHwnd <> NO_ERROR) Then
+            If (lngEnumHwnd <> IntPtr.Zero) Then
                 lngRes = WNetCloseEnum(lngEnumHwnd)
             End If
         End With
