@@ -124,7 +124,11 @@ Public Class clsGeneral
         Dim myValues() As String
         myValues = GetUserName(GroupName, MyComputer)
         Dim logdinUser As String
-        If myValues(0) <> "" And myValues(1) <> "" Then
+        If Not String.IsNullOrEmpty(UserName) Then
+            myConnection.Username = UserName
+            myConnection.Password = Password
+            myScope = New Management.ManagementScope(thePath, myConnection)
+        ElseIf myValues(0) <> "" And myValues(1) <> "" Then
             myConnection.Username = myValues(0)
             myConnection.Password = myValues(1)
             myScope = New Management.ManagementScope(thePath, myConnection)
