@@ -70,6 +70,9 @@ Public Class clsMaintLog
             End While
         End If
 
+        oAccessRdr.Close()
+        oAcessCmd.Dispose()
+        Me.oAccessConn.Close()
         Return Logs
     End Function
     ''' <summary>
@@ -135,6 +138,9 @@ Public Class clsMaintLog
             End While
         End If
 
+        oAccessRdr.Close()
+        oAcessCmd.Dispose()
+        Me.oAccessConn.Close()
         Return ml
     End Function
     ''' <summary>
