@@ -35,7 +35,11 @@ Public Class clsFindUser
             objRegKey = Microsoft.Win32.RegistryKey.OpenRemoteBaseKey(Microsoft.Win32.RegistryHive.Users, Computer)
             myNames = New String(200) {}
 
-            myNames = objRegKey.GetSubKeyNames
+            Try
+                myNames = objRegKey.GetSubKeyNames
+            Finally
+                objRegKey.Close()
+            End Try
 
             For i = 0 To UBound(myNames)
                 ' Compared in lower case: skips empty names, any key containing "classes", and
