@@ -12,6 +12,9 @@ Public Class clsNetworkManagement
     Private Force As Boolean
     Private WaitTime As Integer
     Private WithEvents WaitTimer As New Timers.Timer
+    Private WaitCredentials As Boolean
+    Private WaitUser As String
+    Private WaitPassword As String
 
 #End Region
 
@@ -78,6 +81,7 @@ Public Class clsNetworkManagement
 
     Public Sub Reboot()
         If WaitTime > 0 Then
+            WaitCredentials = False
             WaitTimer.Interval = WaitTime
             WaitTimer.Start()
         Else
@@ -114,6 +118,8 @@ Public Class clsNetworkManagement
                     'force value (not supported by all versions of windows)
                     '0 - Does not over-ride programs accessing various saved files
                     InP(1) = "0"
+                Else
+                    InP(0) = "2"
                 End If
 
                 myManagementObject.InvokeMethod("Win32Shutdown", InP)
@@ -134,6 +140,9 @@ Public Class clsNetworkManagement
 
     Public Sub Reboot(ByVal username As String, ByVal password As String)
         If WaitTime > 0 Then
+            WaitCredentials = True
+            WaitUser = username
+            WaitPassword = password
             WaitTimer.Interval = WaitTime
             WaitTimer.Start()
         Else
@@ -146,7 +155,11 @@ Public Class clsNetworkManagement
         Dim myScope As ManagementScope
         Dim thePath As String = "\\" & ComputerName & "\root\cimv2"
         Dim myValues() As String
-        myValues = GetUserName(SelectedGroup, ComputerName)
+        If Username <> "" And Password <> "" Then
+            myValues = New String() {Username, Password}
+        Else
+            myValues = GetUserName(SelectedGroup, ComputerName)
+        End If
         If myValues(0) <> "" And myValues(1) <> "" Then
             myConnection.Username = myValues(0)
             myConnection.Password = myValues(1)
@@ -183,7 +196,7 @@ Public Class clsNetworkManagement
                 '12 - Force Power off (Shutdown the computer and turn off the power with no window action)
             Next
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -194,7 +207,11 @@ Public Class clsNetworkManagement
 
     Private Sub TimerTicked(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles WaitTimer.Elapsed
         WaitTimer.Stop()
-        Reboot2()
+        If WaitCredentials Then
+            Reboot2(WaitUser, WaitPassword)
+        Else
+            Reboot2()
+        End If
     End Sub
 
 #End Region
