@@ -56,6 +56,7 @@ Public Class clsNewRemoteInfo
             ' it exits.
             Shell("sc.exe \\" & Address & " config RemoteRegistry start= auto", vbHide, True)
             Shell("sc.exe \\" & Address & " start RemoteRegistry", vbHide, True)
+            StartRemoteReg = True
 
         Catch ex As Exception
             DW(ex.ToString)
@@ -93,6 +94,7 @@ Public Class clsNewRemoteInfo
             'Get UAC
             Dim rk As RegistryKey = RegistryKey.OpenRemoteBaseKey(RegistryHive.LocalMachine, hostName)
             Dim rRoot As RegistryKey = rk.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\System", False)
+            If rRoot Is Nothing Then rk.Close()
             ' If the Policies\System key is missing, OpenSubKey returns Nothing and GetValue
             ' throws. The Catch logs it, and UAC keeps its previous value (0 on a new instance).
             UAC = Val(rRoot.GetValue("EnableLUA"))
@@ -140,10 +142,12 @@ Public Class clsNewRemoteInfo
             WindowsDirectory = rRoot.GetValue("SystemRoot")
 
             ' ComputerName
+            rRoot.Close()
             rRoot = rk.OpenSubKey("SYSTEM\CurrentControlSet\Control\ComputerName", False)
             GetInfo.ComputerName = rRoot.GetValue("ComputerName")
 
             ' Platform : 64 bit or 32 bit
+            rRoot.Close()
             rRoot = rk.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion", False)
 
             Try
@@ -201,6 +205,7 @@ Public Class clsNewRemoteInfo
         Dim rk2 As RegistryKey = key.OpenSubKey("Software\Microsoft\Windows NT\currentVersion")
         GetOSVer = rk2.GetValue("ProductName")
         rk2.Close()
+        key.Close()
 
     End Function
 
