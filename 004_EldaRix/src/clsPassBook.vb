@@ -161,6 +161,8 @@ Public Class clsPassBook
 
         ListAccounts = New ArrayList
 
+        Dim oAccessReader As OleDbDataReader = Nothing
+
         Try
             Dim SQL As String
 
@@ -180,7 +182,6 @@ Public Class clsPassBook
                 If Not .State = ConnectionState.Open Then .Open()
             End With
 
-            Dim oAccessReader As OleDbDataReader
             oAccessReader = oAccessCommand.ExecuteReader()
 
             If oAccessReader.HasRows = True Then
@@ -193,6 +194,9 @@ Public Class clsPassBook
             oAccessReader.Close()
 
         Catch ex As OleDbException
+            DW(ex.ToString)
+            If oAccessReader IsNot Nothing Then oAccessReader.Close()
+            Throw
         End Try
 
 
@@ -241,7 +245,8 @@ Public Class clsPassBook
             If Not oAccessConn.State = ConnectionState.Open Then oAccessConn.Open()
             cmd3.ExecuteNonQuery()
         Catch ex As OleDbException
-
+            DW(ex.ToString)
+            Throw
         End Try
 
     End Sub
@@ -317,8 +322,11 @@ Public Class clsPassBook
                     If Not oAccessConn.State = ConnectionState.Open Then oAccessConn.Open()
                     cmd3.ExecuteNonQuery()
                 Catch ex As OleDbException
-
+                    DW(ex.ToString)
+                    Throw
                 End Try
+            Catch ex As OleDbException
+                Throw
             Catch ex As Exception
 
             End Try
@@ -396,9 +404,12 @@ Public Class clsPassBook
                     If Not oAccessConn.State = ConnectionState.Open Then oAccessConn.Open()
                     cmd3.ExecuteNonQuery()
                 Catch ex As OleDbException
-
+                    DW(ex.ToString)
+                    Throw
                 End Try
 
+            Catch ex As OleDbException
+                Throw
             Catch ex As Exception
 
             End Try
