@@ -34,7 +34,7 @@ Public Class clsRegFile
     Function GetValue(ByVal SectionName As String, ByVal ValueName As String) As RegEntry
         Dim RT As String = INIRead(FileName, SectionName, ValueName, "")
         Dim Ret As RegEntry
-        Dim V() As String = Split(RT, ":")
+        Dim V() As String = Split(RT, ":", 2)
         ' Text before the first colon is the type and text after it is the value. With no colon,
         ' the whole text is the value and the type is empty. A missing key gives both empty.
         If UBound(V) > 0 Then
