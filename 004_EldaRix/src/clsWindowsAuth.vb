@@ -37,6 +37,9 @@ Public Class clsWindowsAuth
         Dim strCommand As String = ""
         Dim RndFile As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\" & "auth" & DateAndTime.Now.Ticks & ".cmd"
         timedOut = False
+        If TimeoutTimer IsNot Nothing Then
+            TimeoutTimer.Dispose()
+        End If
         TimeoutTimer = New System.Timers.Timer
         If TimeOut < 8000 Then
             TimeOut = 8000
@@ -75,15 +78,17 @@ Public Class clsWindowsAuth
                     prc.StartInfo = psi
                     TimeoutTimer.Start()
                     prc.Start()
-                    While prc.HasExited = False And timedOut = False
+                    While prc.HasExited = False
                         If Not prc.HasExited And timedOut Then
                             prc.Kill()
+                            prc.WaitForExit()
+                            ecode = prc.ExitCode
                             Try
                                 prc.Dispose()
                             Catch ex As Exception
 
                             End Try
-                            ecode = prc.ExitCode
+                            System.IO.File.Delete(RndFile)
                             DW("Timed Out on auth")
                             Return False
                         End If
@@ -92,6 +97,8 @@ Public Class clsWindowsAuth
 
                     ecode = prc.ExitCode
                     DW("Net Use Err: " & ecode)
+                Else
+                    objWriter.Close()
                 End If
             Catch ex As Exception
 
