@@ -254,6 +254,15 @@ Public Class FormTests
         Assert.Equal("Net", cc.GetSettingStr("Ping it", "Folder", ""))
         Assert.Equal("True", cc.GetSettingStr("Ping it", "commandwindowopen", ""))
         Assert.Equal({"Ping it ping -n 2 %host%"}, f.lstCommands.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text & " " & i.SubItems(1).Text).ToArray())
+        ' A renamed command is listed once, under its new name.
+        f.lstCommands.Items(0).Selected = True
+        Using Answer(Of dlgNewCommand)(Sub(d)
+                                           d.txtName.Text = "Ping twice"
+                                           d.OK_Button.PerformClick()
+                                       End Sub)
+            f.EditToolStripMenuItem.PerformClick()
+        End Using
+        Assert.Equal({"Ping twice ping -n 2 %host%"}, f.lstCommands.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text & " " & i.SubItems(1).Text).ToArray())
     End Sub
 
     <Fact>

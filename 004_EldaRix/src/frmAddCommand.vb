@@ -61,7 +61,7 @@ Public Class frmAddCommand
                 ' KeepOpen is stored as "True" or "False", the form CBool reads back in Edit.
                 CC.SaveSettingStr(f.CommandName, "commandwindowopen", f.KeepOpen.ToString)
             Catch ex As Exception
-
+                MessageBox.Show("The command could not be saved: " & ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
         FillCommands()
@@ -84,12 +84,14 @@ Public Class frmAddCommand
             Dim r = f.ShowDialog
             If r = Windows.Forms.DialogResult.OK Then
                 Try
+                    ' A renamed command leaves its old section, so its Name key is removed to hide it.
+                    If f.CommandName <> path Then CC.DeleteKey(path, "Name")
                     CC.SaveSettingStr(f.CommandName, "Name", f.CommandName)
                     CC.SaveSettingStr(f.CommandName, "Command", f.CommandLine)
                     CC.SaveSettingStr(f.CommandName, "Folder", f.Subfolder)
                     CC.SaveSettingStr(f.CommandName, "commandwindowopen", f.KeepOpen.ToString)
                 Catch ex As Exception
-
+                    MessageBox.Show("The command could not be saved: " & ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             End If
             FillCommands()
