@@ -62,8 +62,9 @@ Public Class frmCompanyManager
     ''' The editor may have changed the saved companies, so the list is reloaded after it closes.
     ''' </summary>
     Private Sub InfoClosed(ByVal sender As Object, ByVal e As EventArgs) Handles cInfo.Closed
+        Dim LastCompany As String = MyCompany
         FillCompanies()
-        SelectCompany(MyCompany)
+        SelectCompany(LastCompany)
     End Sub
 
     Private Sub cmbCompany_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cmbCompany.SelectedIndexChanged
@@ -187,7 +188,7 @@ Public Class frmCompanyManager
     Private Sub cmdRemove_Click(sender As System.Object, e As System.EventArgs) Handles cmdRemove.Click
         Try
             Dim u As New VNCScanSettings.Users(lstUsers.SelectedItems(0).Text, MyCompany)
-            For i = 0 To lstUsers.SelectedItems.Count
+            For i = 0 To lstUsers.SelectedItems.Count - 1
                 u.DeleteUser(lstUsers.SelectedItems(i).Text)
             Next
         Catch ex As Exception
@@ -255,7 +256,8 @@ Public Class frmCompanyManager
         Search.PropertiesToLoad.Add("userPrincipalName")
         Dim sResults As SearchResult
         Dim u As New VNCScanSettings.Users("", MyCompany)
-        For Each sResults In Search.FindAll
+        Dim Results As SearchResultCollection = Search.FindAll
+        For Each sResults In Results
             If sResults.Properties("sAMAccountName")(0) <> "" Then
                 u.UserName = sResults.Properties("sAMAccountName")(0)
                 With u
@@ -279,6 +281,9 @@ Public Class frmCompanyManager
                 End With
             End If
         Next
+        Results.Dispose()
+        Search.Dispose()
+        Domain.Dispose()
 
     End Sub
 
