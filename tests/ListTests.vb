@@ -68,11 +68,16 @@ Public Class ListTests
     Public Sub TheComputerMenusItemsReachTheirJobs()
         SelectNewComputer(Main, "prophost")
         gComputer.Comments("prophost", Group) = "by the window"
-        Call New clsConnectionLogs().ConnectAction("prophost", Group, Now.ToString, "Connecting to VNC", 0)
+        Dim started As String = Now.AddMinutes(-125).ToString
+        Dim cLog As New clsConnectionLogs
+        cLog.ConnectAction("prophost", Group, started, "Connecting to VNC", 0)
+        cLog.DisconnectAction("prophost", Group, started)
 
         Main.EditToolStripMenuItem1.PerformClick()
         Dim props As frmComputerProperties = Open(Of frmComputerProperties)()
         Assert.True(WaitFor(Function() props.lstLog.Items.Count = 1))
+        ' A session of two hours and five minutes lasted 125 minutes.
+        Assert.Equal("125", props.lstLog.Items(0).SubItems(3).Text)
         Assert.Equal("by the window", props.txtComment.Text)
         Assert.Equal("127.0.0.1", props.IP1.Value)
         props.Close()

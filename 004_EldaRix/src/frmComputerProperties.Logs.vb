@@ -59,7 +59,7 @@ Partial Public Class frmComputerProperties
                 ' A disconnect year earlier than the connect year, such as an unset default date,
                 ' shows "n/a" instead of a duration.
                 If log.DisconnectTime.Year >= log.ConnectTime.Year Then
-                    item.SubItems.Add(log.DisconnectTime.Subtract(log.ConnectTime).Minutes)
+                    item.SubItems.Add(CInt(Math.Floor(log.DisconnectTime.Subtract(log.ConnectTime).TotalMinutes)))
                 Else
                     item.SubItems.Add("n/a")
                 End If
@@ -95,7 +95,7 @@ Partial Public Class frmComputerProperties
                             ary = Split(arySettings(ctr, 1), "|")
 
                             CurName = ary(2)
-                            CurDay = DateTime.Parse(ary(1))
+                            If Not DateTime.TryParse(ary(1), CurDay) Then Continue For
 
                             ' If the entry has no type field, the error is swallowed and CurType
                             ' keeps the previous entry's value, which is 0 for the first entry.
@@ -117,7 +117,7 @@ Partial Public Class frmComputerProperties
                             ' entry exists or reading fails, so sessions that never closed are
                             ' left out of the list.
                             If tempDate.Year <> "0001" Then
-                                Avg = tempDate.Subtract(CurDay).Minutes
+                                Avg = CInt(Math.Floor(tempDate.Subtract(CurDay).TotalMinutes))
                                 ' A session shorter than a whole minute counts as 1, so no row
                                 ' shows 0.
                                 If Avg = 0 Then Avg = 1
@@ -220,6 +220,7 @@ Partial Public Class frmComputerProperties
                         ' Section names are the entry keys shown in the first column, and editing
                         ' and deleting look entries up by that text.
                         Dim t As String = UsersXml.GetSettingStr(aryTimes(ctr), "User", "")
+                        item.SubItems.Add(aryTimes(ctr))
                         item.SubItems.Add(UsersXml.GetSettingStr(aryTimes(ctr), "User", ""))
                         item.SubItems.Add(UsersXml.GetSettingStr(aryTimes(ctr), "Subject", ""))
                         item.ImageIndex = 0
@@ -370,10 +371,12 @@ Partial Public Class frmComputerProperties
             reg.SetValue("fDenyTSConnections", 0)
 
             reg.Flush()
+            reg.Close()
+            regConnect.Close()
             lstEnableStatus.Items.Add("Terminal Server Enabled")
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
     Private Sub DisableTS()
@@ -393,7 +396,7 @@ Partial Public Class frmComputerProperties
             lstEnableStatus.Items.Add("Terminal Server Disabled")
 
         Catch ex As Exception
-
+            lstEnableStatus.Items.Add(ex.Message)
         End Try
         Try
             Dim regConnect As RegistryKey
@@ -406,6 +409,7 @@ Partial Public Class frmComputerProperties
 
             reg.Flush()
             reg.Close()
+            regConnect.Close()
 
         Catch ex As Exception
 
@@ -414,9 +418,9 @@ Partial Public Class frmComputerProperties
         Try
             Dim connection As ConnectionOptions = New ConnectionOptions
             Dim strComp As String
-            ' WMI addresses the machine by host name, while the registry and service calls use the
-            ' IP.
-            strComp = "\\" & txtHostName.Text & "\root\cimv2"
+            ' WMI addresses the machine by host name, or by the IP when the host name box is blank,
+            ' while the registry and service calls use the IP.
+            strComp = "\\" & If(txtHostName.Text = "", IP1.Value, txtHostName.Text) & "\root\cimv2"
             Dim userCreds() As String
             Dim scope As System.Management.ManagementScope
             ' Element 0 is the user name and element 1 the password. If either is empty, WMI
@@ -465,7 +469,9 @@ Partial Public Class frmComputerProperties
                 ' Stop TermService.
                 s.Stop()
                 ' Wait for service to stop.
+                Dim deadline As DateTime = DateTime.Now.AddSeconds(60)
                 Do While s.Status <> ServiceControllerStatus.Stopped
+                    If DateTime.Now > deadline Then Throw New System.ServiceProcess.TimeoutException("Timed out waiting for the service to stop.")
                     s.Refresh()
                     ' DoEvents keeps the dialog painting and the status list updating while the
                     ' remote service changes state.
@@ -481,7 +487,9 @@ Partial Public Class frmComputerProperties
                 ' Start TermService.
                 s.Start()
                 ' Wait for service to start.
+                Dim deadline As DateTime = DateTime.Now.AddSeconds(60)
                 Do While s.Status <> ServiceControllerStatus.Running
+                    If DateTime.Now > deadline Then Throw New System.ServiceProcess.TimeoutException("Timed out waiting for the service to start.")
                     s.Refresh()
                     Application.DoEvents()
                     Thread.Sleep(50)
@@ -490,6 +498,7 @@ Partial Public Class frmComputerProperties
             Catch ex As Exception
                 lstEnableStatus.Items.Add(ex.Message)
             End Try
+            s.Close()
         Catch ex As Exception
             lstEnableStatus.Items.Add(ex.Message)
         End Try
@@ -503,7 +512,9 @@ Partial Public Class frmComputerProperties
                 ' Stop TermService.
                 s.Stop()
                 ' Wait for service to stop.
+                Dim deadline As DateTime = DateTime.Now.AddSeconds(60)
                 Do While s.Status <> ServiceControllerStatus.Stopped
+                    If DateTime.Now > deadline Then Throw New System.ServiceProcess.TimeoutException("Timed out waiting for the service to stop.")
                     s.Refresh()
                     Application.DoEvents()
                     Thread.Sleep(50)
@@ -517,7 +528,9 @@ Partial Public Class frmComputerProperties
                 ' Start TermService.
                 s.Start()
                 ' Wait for service to start.
+                Dim deadline As DateTime = DateTime.Now.AddSeconds(60)
                 Do While s.Status <> ServiceControllerStatus.Running
+                    If DateTime.Now > deadline Then Throw New System.ServiceProcess.TimeoutException("Timed out waiting for the service to start.")
                     s.Refresh()
                     Application.DoEvents()
                     Thread.Sleep(50)
@@ -526,6 +539,7 @@ Partial Public Class frmComputerProperties
             Catch ex As Exception
                 lstEnableStatus.Items.Add(ex.Message)
             End Try
+            s.Close()
         Catch ex As Exception
 
         End Try
@@ -740,7 +754,7 @@ Partial Public Class frmComputerProperties
             End Try
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
