@@ -14,7 +14,7 @@ Partial Public Class frmComputerProperties
             Output = Logs.GetLogsText(ComputerName, m_CurrScanName)
             Try
                 ' report.txt in the startup folder is overwritten on each call. If writing fails,
-                ' Notepad is not launched, and errors are swallowed silently.
+                ' Notepad is not launched, and the error message is shown.
                 Dim SW As New System.IO.StreamWriter(Application.StartupPath & "\report.txt")
                 SW.Write(Output)
                 SW.Close()
@@ -24,7 +24,7 @@ Partial Public Class frmComputerProperties
 
                 End Try
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
         Else
             Dim HostName As String = IP1.Value
@@ -42,7 +42,7 @@ Partial Public Class frmComputerProperties
 
                 End Try
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
         End If
     End Sub
@@ -50,10 +50,14 @@ Partial Public Class frmComputerProperties
         If AccessDb Then
             Try
 
-                ' Selected entries are deleted by their item text. The first exception stops the
-                ' remaining deletions.
+                ' Selected entries are deleted by their item text. A failed deletion is shown and
+                ' the remaining deletions still run.
                 For i As Integer = 0 To lstMaintLogs.SelectedItems.Count - 1
-                    MaintLog.DeleteLog(lstMaintLogs.SelectedItems(i).Text)
+                    Try
+                        MaintLog.DeleteLog(lstMaintLogs.SelectedItems(i).Text)
+                    Catch ex As Exception
+                        MsgBox(ex.Message)
+                    End Try
                 Next
             Catch ex As Exception
 
@@ -123,8 +127,8 @@ Partial Public Class frmComputerProperties
             ShouldRefresh = True
             Exit Sub
         End If
-        ' An address of "..." is treated as no address entered.
-        If IP1.Value <> "..." Then
+        ' An address of "" or "..." is treated as no address entered.
+        If IP1.Value <> "" And IP1.Value <> "..." Then
             Try
                 Dim Entry As System.Net.IPHostEntry
                 Entry = System.Net.Dns.Resolve(IP1.Value)
@@ -167,7 +171,7 @@ Partial Public Class frmComputerProperties
             ShouldRefresh = True
             Exit Sub
         End If
-        If IP1.Value <> "..." Then
+        If IP1.Value <> "" And IP1.Value <> "..." Then
             Try
                 Dim Entry As System.Net.IPHostEntry
                 Entry = System.Net.Dns.Resolve(IP1.Value)
@@ -184,7 +188,7 @@ Partial Public Class frmComputerProperties
     Private Sub cmdResolveMac_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdResolveMac.Click
         Dim MAC As String
         Dim NetStuff As New clsNetwork.clsStuff
-        If IP1.Value <> "..." Then
+        If IP1.Value <> "" And IP1.Value <> "..." Then
             MAC = clsNetwork.clsStuff.GetMac(IP1.Value)
             ' The all-zero MAC is the not-found result. WMI is offered only as a fallback after
             ' that and only runs if the user confirms.
@@ -212,9 +216,11 @@ Partial Public Class frmComputerProperties
 
             Dim connOptions As New ConnectionOptions
             Dim Scope As ManagementScope
-            ' The WMI path is built from the host name box, not from IPAdd, so this lookup reaches
-            ' the machine only when a host name is filled in.
-            Dim Path As String = "\\" & txtHostName.Text & "\root\cimv2"
+            ' The WMI path is built from the host name box, or from IPAdd when the host name box
+            ' is blank.
+            Dim Target As String = txtHostName.Text
+            If Target = "" Then Target = IPAdd
+            Dim Path As String = "\\" & Target & "\root\cimv2"
 
 
             Dim AdminAccount() As String = GetUserName(m_CurrScanName, txtHostName.Text)
@@ -338,8 +344,8 @@ Partial Public Class frmComputerProperties
 
         FlushDNS()
 
-        ' Unlike the other lookups, this checks for an empty string rather than "...".
-        If IP1.Value <> "" Then
+        ' An address of "" or "..." is treated as no address entered.
+        If IP1.Value <> "" And IP1.Value <> "..." Then
             Me.UseWaitCursor = True
 
             Try
