@@ -61,6 +61,8 @@ Public Class frmConnectAction
 
     Private Sub cmdSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSet.Click
 
+        If cmbLaunchAction.SelectedItem Is Nothing Then Exit Sub
+
         Dim VNCSETTINGS As New VNCScanSettings.ClientSettings
 
         For Each li As ListViewItem In lstComputers.Items
