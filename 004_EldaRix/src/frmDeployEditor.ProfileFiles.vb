@@ -21,7 +21,7 @@ Partial Public Class frmDeployEditor
                 Module1.DW("Creating " & MyProfileFolder)
             End If
         Catch ex As Exception
-
+            Throw
         End Try
         ' WriteIniFiles reads this same <name>.reg file, so it must be written first.
         WriteFinalRegfile(MyProfileRegFile)
@@ -102,7 +102,7 @@ Partial Public Class frmDeployEditor
                         ' The original content is kept and the plugin block is appended after it.
                         RegFile = data & vbCrLf
 
-                        RegFile = RegFile & "[HKEY__CURRENT_USER\SOFTWARE\orl\winvnc3\default]" & vbCrLf
+                        RegFile = RegFile & "[HKEY_CURRENT_USER\SOFTWARE\orl\winvnc3\default]" & vbCrLf
                         RegFile = RegFile & """DSMPlugin""=hex:6d,73,72,63,34,70,6c,75,67,69,6e,5f,6e,6f,72,65,67,2e,64,73,6d,\" & vbCrLf
                         RegFile = RegFile & "   00,00,00,00,00,00,00,00,b0,fd,7f,fc,07,30,c0,14,9c,6c,f7,cf,cb,44,80,00,a0,\" & vbCrLf
                         RegFile = RegFile & "   fd,7f,00,00,00,00,00,00,00,00,00,a0,fd,7f,88,81,14,fd,01,51,a7,fd,00,00,00,\" & vbCrLf
@@ -128,7 +128,7 @@ Partial Public Class frmDeployEditor
 
                 Dim RegFile As String = "REGEDIT4" & vbCrLf & vbCrLf
 
-                RegFile = RegFile & "[HKEY__CURRENT_USER\SOFTWARE\orl\winvnc3\default]" & vbCrLf
+                RegFile = RegFile & "[HKEY_CURRENT_USER\SOFTWARE\orl\winvnc3\default]" & vbCrLf
                 RegFile = RegFile & """DSMPlugin""=hex:6d,73,72,63,34,70,6c,75,67,69,6e,5f,6e,6f,72,65,67,2e,64,73,6d,\" & vbCrLf
                 RegFile = RegFile & "   00,00,00,00,00,00,00,00,b0,fd,7f,fc,07,30,c0,14,9c,6c,f7,cf,cb,44,80,00,a0,\" & vbCrLf
                 RegFile = RegFile & "   fd,7f,00,00,00,00,00,00,00,00,00,a0,fd,7f,88,81,14,fd,01,51,a7,fd,00,00,00,\" & vbCrLf
@@ -239,6 +239,7 @@ Partial Public Class frmDeployEditor
 
         End Try
 
+        If aKey IsNot Nothing Then aKey.Close()
         ToPathFolder = PushPathFolder
         DW("FastPushDir: " & ToPathFolder)
 
@@ -292,8 +293,8 @@ Partial Public Class frmDeployEditor
         Temp2.Close()
         MsgBox("You may be prompted for authentication from UAC so that the registry access can happen", MsgBoxStyle.Information)
         Try
-            ' Without the Wait argument, Shell returns right away.
-            Shell(My.Computer.FileSystem.SpecialDirectories.Temp & "\vncscan.cmd", AppWinStyle.Hide)
+            ' Wait = True blocks until the script ends, before the script is rewritten below.
+            Shell(My.Computer.FileSystem.SpecialDirectories.Temp & "\vncscan.cmd", AppWinStyle.Hide, True)
         Catch ex As Exception
 
         End Try
