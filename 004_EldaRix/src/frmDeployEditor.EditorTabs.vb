@@ -19,8 +19,8 @@ Partial Public Class frmDeployEditor
             Dim SettingsBat As String
             Dim tmpPath As String
 
-            ' Without regdir.exe no export runs. The steps below still delete the INI files and
-            ' move whatever tmp files already exist.
+            ' Without regdir.exe no export runs. The steps below then keep the INI files, so the
+            ' move of any tmp files fails.
             If File.Exists(RegDir) Then 'We can export our library
                 Dim Ret As String
                 Dim CMDLine As String
@@ -46,7 +46,7 @@ Partial Public Class frmDeployEditor
 
                     ' pushvnc4 goes to a separate file, tmp2.tmp, which becomes vnc4.ini. The
                     ' other three keys end up in machine.ini.
-                    CMDLine = """" & RegDir & """" & " \registry\machine\software\vncscan\pushvnc4 >> """ & Application.UserAppDataPath & "\tmp2.tmp" & """"
+                    CMDLine = """" & RegDir & """" & " \registry\machine\software\vncscan\pushvnc4 > """ & Application.UserAppDataPath & "\tmp2.tmp" & """"
                     SW.WriteLine(CMDLine)
 
                     SW.Flush()
@@ -79,8 +79,10 @@ Partial Public Class frmDeployEditor
                 ' File.Delete does not throw for a missing file. The old INI files must be gone
                 ' because File.Move below fails if the target exists. If the first delete throws,
                 ' vnc4.ini is not deleted either.
-                File.Delete(PushPathFolder & "\common\machine.ini")
-                File.Delete(PushPathFolder & "\common\vnc4.ini")
+                If File.Exists(RegDir) Then
+                    File.Delete(PushPathFolder & "\common\machine.ini")
+                    File.Delete(PushPathFolder & "\common\vnc4.ini")
+                End If
             Catch ex As Exception
                 DW("Could not delete existing INI files at " & PushPath & "\common - " & ex.ToString)
             End Try
