@@ -32,6 +32,7 @@ Public Class frmDownloadNewVersion
     Private Sub client_ProgressChanged(ByVal sender As Object, ByVal e As System.Net.DownloadProgressChangedEventArgs)
         Dim bytesIn = Double.Parse(e.BytesReceived.ToString())
         Dim totalBytes = Double.Parse(e.TotalBytesToReceive.ToString())
+        If totalBytes <= 0 Then Return
         Dim percentage = bytesIn / totalBytes * 100
         Me.DownloadProgress.Value = Int32.Parse(Math.Truncate(percentage).ToString())
     End Sub
@@ -39,6 +40,8 @@ Public Class frmDownloadNewVersion
     Private Sub client_DownloadCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
         If e.Error Is Nothing AndAlso Not e.Cancelled Then
             Process.Start(Me.DownloadPath)
+        ElseIf e.Error IsNot Nothing Then
+            MessageBox.Show("The new version could not be downloaded: " & e.Error.Message)
         End If
         Close()
     End Sub
