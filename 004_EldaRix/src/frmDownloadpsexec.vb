@@ -20,7 +20,22 @@ Public Class frmDownloadpsexec
     End Sub
 
     Private Sub DownloadProgress(ByVal bytesRead As Integer, ByVal totalBytes As Integer)
+        If lststatus.InvokeRequired Then
+            lststatus.Invoke(New DownloadProgressHandler(AddressOf DownloadProgress), bytesRead, totalBytes)
+            Return
+        End If
         lststatus.Items.Item(4) = "Downloading: " & bytesRead & " bytes..."
+    End Sub
+    Private Sub AddStatus(ByVal text As String)
+        If lststatus.InvokeRequired Then
+            lststatus.Invoke(New Action(Of String)(AddressOf AddStatus), text)
+        Else
+            lststatus.Items.Add(text)
+        End If
+    End Sub
+    Private Sub ShowFinished()
+        WizardPage2.FinishButtonEnabled = 0
+        WizardPage2.CancelButtonEnabled = 1
     End Sub
     Private Sub DownloadCompleted(ByVal dataDownloaded() As Byte)
 
@@ -34,31 +49,33 @@ Public Class frmDownloadpsexec
 
         Try
 
-            lststatus.Items.Add("Notice: this process will not complete if you are")
-            lststatus.Items.Add("behind a proxy server.  If so, please download")
-            lststatus.Items.Add("it from http://www.selrolio.com/venm")
-            lststatus.Items.Add("Downloading file...")
+            AddStatus("Notice: this process will not complete if you are")
+            AddStatus("behind a proxy server.  If so, please download")
+            AddStatus("it from http://www.selrolio.com/venm")
+            AddStatus("Downloading file...")
             wd = New WebDownload
 
             progress = New DownloadProgressHandler(AddressOf DownloadProgress)
-            lststatus.Items.Add("Downloading: ")
+            AddStatus("Downloading: ")
             result = wd.Download("http://www.selrolio.com/psexec.exe", progress)
             fStream = New FileStream(Application.StartupPath & "\psexec.exe", IO.FileMode.Create)
-            fStream.Write(result, 0, result.Length)
-            fStream.Close()
-            lststatus.Items.Add("Download completed!")
+            Try
+                fStream.Write(result, 0, result.Length)
+            Finally
+                fStream.Close()
+            End Try
+            AddStatus("Download completed!")
             Try
                 Dim destrootpath As String = Replace(PS.PushPath, "vnc7.cmd", "")
-                lststatus.Items.Add("Placing files...")
+                AddStatus("Placing files...")
 
                 File.Copy(Application.StartupPath & "\psexec.exe", destrootpath & "utils\psexec.exe", True)
 
             Catch ex As Exception
-                lststatus.Items.Add(ex.Message)
+                AddStatus(ex.Message)
             End Try
-            lststatus.Items.Add("Finished!")
-            WizardPage2.FinishButtonEnabled = 0
-            WizardPage2.CancelButtonEnabled = 1
+            AddStatus("Finished!")
+            Me.Invoke(New MethodInvoker(AddressOf ShowFinished))
 
         Catch ex As Exception
 
