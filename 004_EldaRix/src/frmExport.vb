@@ -47,6 +47,10 @@ Public Class frmExport
     Public Sub Start(ByVal ScanName As String)
         MyScanName = ScanName
         SelectFile()
+        If Dest = "" Then
+            Me.Close()
+            Exit Sub
+        End If
         ' Runs after SelectFile because it writes to the path that SelectFile stores in Dest.
         ToHTML(ScanName)
         Try
@@ -66,8 +70,11 @@ Public Class frmExport
         dlg1.Filter = "HTML Files|*.htm"
         dlg1.Title = "Saving to HTML"
 
-        dlg1.ShowDialog()
-        Dest = dlg1.FileName
+        If dlg1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            Dest = dlg1.FileName
+        Else
+            Dest = ""
+        End If
         aKey.Flush()
     End Sub
 
