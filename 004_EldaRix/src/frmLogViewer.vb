@@ -42,6 +42,7 @@ Public Class frmLogViewer
         ' This is set before the file is read, so delete and the new-entry reload act on this
         ' computer even if reading fails.
         SelComputer = ComputerName
+        lstLogs.Items.Clear()
         Dim st As New clsXML.Settings("Maint", GetClientsPath & "\" & ComputerName & "_maint.xml")
         Try
             Dim MySections() As String = st.GetSectionNames
@@ -62,10 +63,11 @@ Public Class frmLogViewer
                     lstLogs.Items.Add(lstI)
                 Next
             Catch ex As Exception
-                ex.ToString()
+                MsgBox("Could not read the logs for " & ComputerName & ": " & ex.Message, MsgBoxStyle.Exclamation, "Error")
 
             End Try
-        Catch
+        Catch ex As Exception
+            MsgBox("Could not read the logs for " & ComputerName & ": " & ex.Message, MsgBoxStyle.Exclamation, "Error")
         End Try
     End Sub
 
@@ -182,12 +184,17 @@ Public Class frmLogViewer
                     If IO.File.Exists(fname) Then
                         Try
                             File.Delete(fname)
-                        Catch
+                        Catch ex As Exception
+                            MsgBox("Could not clear the logs for " & lstComputers.SelectedItems(i).Text & ": " & ex.Message, MsgBoxStyle.Exclamation, "Error")
                         End Try
                     End If
                 Next
-                ' This rebuilds the list without the deleted computers. The log list is not
-                ' cleared here.
+                ' This rebuilds the list without the deleted computers. The log list is
+                ' cleared only when the shown computer's file is gone.
+                If Not File.Exists(GetClientsPath() & "\" & SelComputer & "_maint.xml") Then
+                    lstLogs.Items.Clear()
+                    SelComputer = ""
+                End If
                 FillComputers()
             End If
         End If
