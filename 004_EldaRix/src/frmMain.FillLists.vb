@@ -253,7 +253,8 @@ Partial Public Class frmMain
                     sp4.Text = (MyGroup & " - " & .Rows.Count & " computers")
                 End With
             Catch ex As Exception
-                ex.ToString()
+                lstClients.Items.Clear()
+                DW("Error listing " & MyGroup & " ordered by " & OrderBy & " - " & ex.ToString)
             End Try
 
             ' An empty list gets the blank-list menu, so item actions are offered only when there
@@ -380,38 +381,39 @@ Partial Public Class frmMain
             ' later lookups are skipped.
             If SvcVersion <> "Access Denied" Then
                 Try
-                    ImagePath = clientkey.CreateSubKey("SYSTEM\CurrentControlSet\Services\WinVNC").GetValue("ImagePath", Nothing)
+                    ImagePath = ReadServiceImagePath(clientkey, "WinVNC")
                 Catch ex As Exception
                     ex.ToString()
                 End Try
                 If ImagePath = "" Then
                     Try
-                        ImagePath = clientkey.CreateSubKey("SYSTEM\CurrentControlSet\Services\tvnservice").GetValue("ImagePath", Nothing)
+                        ImagePath = ReadServiceImagePath(clientkey, "tvnservice")
                     Catch ex As Exception
                         ex.ToString()
                     End Try
                 End If
                 If ImagePath = "" Then
                     Try
-                        ImagePath = clientkey.CreateSubKey("SYSTEM\CurrentControlSet\Services\tvnserver").GetValue("ImagePath", Nothing)
+                        ImagePath = ReadServiceImagePath(clientkey, "tvnserver")
                     Catch ex As Exception
                         ex.ToString()
                     End Try
                 End If
                 If ImagePath = "" Then
                     Try
-                        ImagePath = clientkey.CreateSubKey("SYSTEM\CurrentControlSet\Services\WinVNC4").GetValue("ImagePath", Nothing)
+                        ImagePath = ReadServiceImagePath(clientkey, "WinVNC4")
                     Catch ex As Exception
 
                     End Try
                 End If
                 If ImagePath = "" Then
                     Try
-                        ImagePath = clientkey.CreateSubKey("SYSTEM\CurrentControlSet\Services\winvnc.exe").GetValue("ImagePath", Nothing)
+                        ImagePath = ReadServiceImagePath(clientkey, "winvnc.exe")
                     Catch ex As Exception
 
                     End Try
                 End If
+                clientkey.Close()
                 ' Without a service entry, well-known install folders on the remote C$ share are
                 ' tried next.
                 If ImagePath = "" Then
@@ -445,7 +447,7 @@ Partial Public Class frmMain
                 If ImagePath = "" Then
                     Try
                         If System.IO.File.Exists("\\" & Computer & "\c$\program files\tigthvnc\tvnserver.exe") Then
-                            ImagePath = "\\" & Computer & "\c$\program files\ultravnc\winvnc.exe"
+                            ImagePath = "\\" & Computer & "\c$\program files\tigthvnc\tvnserver.exe"
                         End If
                     Catch ex As Exception
 
@@ -454,7 +456,7 @@ Partial Public Class frmMain
                 If ImagePath = "" Then
                     Try
                         If System.IO.File.Exists("\\" & Computer & "\c$\program files (x86)\tigthvnc\tvnserver.exe") Then
-                            ImagePath = "\\" & Computer & "\c$\program files (x86)\ultravnc\tvnserver.exe"
+                            ImagePath = "\\" & Computer & "\c$\program files (x86)\tigthvnc\tvnserver.exe"
                         End If
                     Catch ex As Exception
 
@@ -464,9 +466,11 @@ Partial Public Class frmMain
                     ImagePath = Replace(ImagePath, " -service", "")
                     ImagePath = Replace(ImagePath, Chr(34), "")
                     ImagePath = Trim(ImagePath)
-                    Dim DriveLetter As String = Strings.Left(ImagePath, 1)
-                    ImagePath = Replace(ImagePath, Strings.Left(ImagePath, 2), "")
-                    ImagePath = "\\" & Computer & "\" & DriveLetter & "$" & ImagePath
+                    If Not ImagePath.StartsWith("\\") Then
+                        Dim DriveLetter As String = Strings.Left(ImagePath, 1)
+                        ImagePath = Replace(ImagePath, Strings.Left(ImagePath, 2), "")
+                        ImagePath = "\\" & Computer & "\" & DriveLetter & "$" & ImagePath
+                    End If
                     If System.IO.File.Exists(ImagePath) Then
                         Try
                             Dim fv As FileVersionInfo = FileVersionInfo.GetVersionInfo(ImagePath)
@@ -530,6 +534,13 @@ Partial Public Class frmMain
         Catch ex As Exception
         End Try
     End Sub
+
+    Private Function ReadServiceImagePath(ByVal BaseKey As RegistryKey, ByVal Service As String) As String
+        Using svckey As RegistryKey = BaseKey.OpenSubKey("SYSTEM\CurrentControlSet\Services\" & Service)
+            If svckey Is Nothing Then Return Nothing
+            Return CStr(svckey.GetValue("ImagePath", Nothing))
+        End Using
+    End Function
 
     ''' <summary>
     ''' Opens Explorer on the share named by the current thread for every selected computer; a
