@@ -40,6 +40,8 @@ Public Class ConnectTests
     <Fact>
     Public Sub VNCConnectStartsTheViewerWithHostPortAndScale()
         SelectNewComputer(Main, "vnchost")
+        ' The viewer's switches from the options: a bare switch is written as 1.
+        PS.Switches = "-quality 5 -nocursor"
         Main.mnu12.PerformClick()
         Main.VNCToolStripMenuItem.PerformClick()
         WaitFor(Function() LogText(ToolsLog).Contains("ServerScale"))
@@ -48,6 +50,8 @@ Public Class ConnectTests
         Assert.Contains("host=127.0.0.1", log)
         Assert.Contains("port=5900", log)
         Assert.Contains("ServerScale=2", log)
+        Assert.Contains("quality=5", log)
+        Assert.Contains("nocursor=1", log)
         Assert.Single(Connections("vnchost"))
         Assert.Empty(Prompts)
     End Sub

@@ -117,6 +117,8 @@ Partial Public Class frmMain
                 Try
                     password = strEncPass(VNCPass.Password, False)
                 Catch ex As Exception
+                    password = ""
+                    DW(ex.ToString)
                 End Try
 
                 '//////////////////////////////////////////////////////////////////////
@@ -176,7 +178,7 @@ Partial Public Class frmMain
                         ' Each token is "name value". A missing value leaves v unset, and a bare
                         ' switch is then written as 1.
                         Dim Params() As String = Split(strArray(I), " ")
-                        Dim p, v As String
+                        Dim p As String = "", v As String = ""
                         Try
                             p = Params(0)
                             v = Params(1)
@@ -255,6 +257,7 @@ Partial Public Class frmMain
                 End If
 
                 AddToINI("options", "nostatus", "1", tmpPath)
+                SelectedScale = 0
                 ' A per-computer scale of "1/n" gives n. Any other text leaves the scale at 0, and
                 ' no ServerScale is written below unless a thumbnail sets one. Without a
                 ' per-computer scale, the last checked menu item wins.
