@@ -149,8 +149,8 @@ Partial Public Class frmMain
 
                 DeleteComputers(sGroupSelected, SelectedGroup)
             Else
-                ' This holds up to 501 names. Slots past the selection count stay Nothing.
-                Dim sGroupSelected(500) As String
+                ' This holds at least 501 names. Slots past the selection count stay Nothing.
+                Dim sGroupSelected(Math.Max(500, nSelected - 1)) As String
                 ' Items are removed from the highest index down, so each removal does not shift
                 ' the indexes still to be read.
                 For i As Integer = nSelected - 1 To 0 Step -1
@@ -341,8 +341,8 @@ Partial Public Class frmMain
 
     Private Sub mnuRestartServices_Click(ByVal sender as system.object, ByVal e as system.eventargs) Handles Groups4_1.Click
         If lstClients.Items.Count > 0 Then
-            ' This holds up to 7065 computers, one slot per list item. Unused slots stay Nothing.
-            Dim service(7064) As String
+            ' This holds at least 7065 computers, one slot per list item. Unused slots stay Nothing.
+            Dim service(Math.Max(7064, lstClients.Items.Count - 1)) As String
             Dim i As Integer
             For i = 0 To lstClients.Items.Count - 1
                 Dim sName As String = lstClients.Items(i).Text
@@ -362,7 +362,7 @@ Partial Public Class frmMain
 
     Private Sub mnuStopServices_Click(ByVal sender as system.object, ByVal e as system.eventargs) Handles Groups4_2.Click
         If lstClients.Items.Count > 0 Then
-            Dim service(7064) As String
+            Dim service(Math.Max(7064, lstClients.Items.Count - 1)) As String
             Dim i As Integer
             For i = 0 To lstClients.Items.Count - 1
                 Dim sName As String = lstClients.Items(i).Text
@@ -380,7 +380,7 @@ Partial Public Class frmMain
 
     Private Sub mnuStartServices_Click(ByVal sender as system.object, ByVal e as system.eventargs) Handles Groups4_3.Click
         If lstClients.Items.Count > 0 Then
-            Dim service(7064) As String
+            Dim service(Math.Max(7064, lstClients.Items.Count - 1)) As String
             Dim i As Integer
             For i = 0 To lstClients.Items.Count - 1
                 Dim sName As String = lstClients.Items(i).Text
