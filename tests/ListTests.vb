@@ -198,25 +198,26 @@ Public Class ListTests
             PS.SMTPServer = "127.0.0.1"
             PS.SMTPPort = CStr(CType(server.LocalEndpoint, Net.IPEndPoint).Port)
             PS.FromAddress = "admin@127.0.0.1"
-            ' A group made in its properties that watches its computers without the ping, mails
-            ' and shows a message when one goes down; its computer was online.
+            ' A group made in its properties that watches its computers with the ping, mails and
+            ' shows a message when one goes down; its computer was online and its name no longer
+            ' resolves, so the ping fails.
             Main.btnNewGroup.PerformClick()
             Dim props As frmGroupProperties = Open(Of frmGroupProperties)()
             props.txtGroupName.Text = "Watched"
-            props.chkbgPing.Checked = False
+            props.chkbgPing.Checked = True
             props.chkEmailOnDown.Checked = True
             props.chkPopupOnDown.Checked = True
             props.cmdOK.PerformClick()
-            gComputer.AddNewComputer("localhost", "Watched", "127.0.0.1")
-            gComputer.Online("localhost", "Watched") = True
+            gComputer.AddNewComputer("gone", "Watched", "gone.invalid")
+            gComputer.Online("gone", "Watched") = True
             Press(Main.lstClients, "OnKeyUp", Keys.F9)
             Assert.True(WaitFor(Function() smtp.IsCompleted And Prompts.Count > 0))
         Finally
             server.Stop()
         End Try
-        Assert.Contains("Subject: Offline: localhost", mail.ToString)
+        Assert.Contains("Subject: Offline: gone", mail.ToString)
         Assert.Contains("Responding: False", mail.ToString)
-        Assert.Contains(Prompts, Function(p) p.Contains("localhost"))
+        Assert.Contains(Prompts, Function(p) p.Contains("gone"))
     End Sub
 
     <Fact>

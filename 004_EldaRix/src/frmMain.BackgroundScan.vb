@@ -145,7 +145,13 @@ Partial Public Class frmMain
         End Try
     End Sub
 
+    Private Delegate Sub CheckingDelegate(ByVal ipadd As String, ByVal mGroupName As String, ByVal HostName As String)
+
     Private Sub bgScanner_Checking(ByVal ipadd As String, ByVal mGroupName As String, ByVal HostName As String) Handles bgScanner.Checking
+        If Me.InvokeRequired Then
+            Me.Invoke(New CheckingDelegate(AddressOf bgScanner_Checking), ipadd, mGroupName, HostName)
+            Exit Sub
+        End If
         ' The status bar must have at least four panels; panel 3 shows the background scan
         ' progress.
         Me.StatusBar.Panels.Item(3).Text = "Background Scan: " & mGroupName & " => " & ipadd
@@ -489,9 +495,9 @@ Partial Public Class frmMain
                 If ipRDPExists = True And RDP = False And bgRDP = True Then
                     connected = True
                 End If
-                ' A host recorded as online that now fails the scan counts as down, whatever the
-                ' service settings are.
-                If ipOnLine = True Then
+                ' A host recorded as online that now fails the scan counts as down when ping
+                ' monitoring is on.
+                If ipOnLine = True And bgPing = True Then
                     connected = True
                 End If
                 If connected = True Then
@@ -548,6 +554,10 @@ Partial Public Class frmMain
     ''' Clearing the flag lets the next timer tick start a new scan.
     ''' </summary>
     Private Sub CompletedBG(ByVal ScanName As String) Handles bgScanner.completed
+        If Me.InvokeRequired Then
+            Me.Invoke(New Action(Of String)(AddressOf CompletedBG), ScanName)
+            Exit Sub
+        End If
         Me.StatusBar.Panels.Item(3).Text = ""
         IsbgScanning = False
     End Sub
