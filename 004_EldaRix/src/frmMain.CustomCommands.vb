@@ -66,18 +66,19 @@ Partial Public Class frmMain
 		Dim clist As New ArrayList
 		Dim i As Integer = 0
 		clist = SelectedComputers(False)
-		' Every call rewrites the same tmpcmd.cmd, with one command line per selected computer.
-		Dim s As New System.IO.StreamWriter(Application.UserAppDataPath & "\tmpcmd.cmd")
+		' Every call writes its own tmpcmd script, with one command line per selected computer.
+		Dim ScriptPath As String = Application.UserAppDataPath & "\tmpcmd" & Guid.NewGuid().ToString("N") & ".cmd"
+		Dim s As New System.IO.StreamWriter(ScriptPath)
 		Dim PauseAfter As Boolean = False
 		Dim sComand As String
 		For i = 0 To clist.Count - 1
 			comp = clist.Item(i)
-			Dim MAC As String
-			Dim IP As String
-			Dim UserName As String
-			Dim WinPassword As String
-			Dim HName As String
-			Dim Comment As String
+			Dim MAC As String = ""
+			Dim IP As String = ""
+			Dim UserName As String = ""
+			Dim WinPassword As String = ""
+			Dim HName As String = ""
+			Dim Comment As String = ""
 			' Computers with neither host name nor IP address get no command line.
 			If comp.HostName <> "" Or comp.IPAddress <> "" Then
 
@@ -133,28 +134,28 @@ Partial Public Class frmMain
 					sComand = Replace(sComand, "%groupspath%", GroupsPath)
 					s.WriteLine(sComand)
 				End If
-			End If
             Dim ml As New EldaRix.VNCScanSettings.MaintenanceLogs
             Dim LogCommand As String = sComand
             ' The Windows password is masked before logging, so the maintenance log never holds it
             ' in clear text once it is non-blank.
             If Trim(WinPassword) <> "" Then LogCommand = Replace(LogCommand, Trim(WinPassword), "********")
             ml.AddLog(comp.HostName, "Custom Tool Usage Log", "Command Line: " & LogCommand)
+			End If
 		Next
 		' With "pause" the console window stays open for reading. Either way, the script deletes
 		' itself as its last action before exiting.
 		If PauseAfter = True Then
 			s.WriteLine("pause")
-			s.WriteLine("del " & Chr(34) & Application.UserAppDataPath & "\tmpcmd.cmd" & Chr(34))
+			s.WriteLine("del " & Chr(34) & ScriptPath & Chr(34))
 		Else
-			s.WriteLine("del " & Chr(34) & Application.UserAppDataPath & "\tmpcmd.cmd" & Chr(34))
+			s.WriteLine("del " & Chr(34) & ScriptPath & Chr(34))
 			s.WriteLine("exit")
 		End If
 		s.Flush()
 		s.Close()
 
 		' Shell returns without waiting for the script to finish.
-		Shell(Application.UserAppDataPath & "\tmpcmd.cmd", AppWinStyle.NormalFocus)
+		Shell(ScriptPath, AppWinStyle.NormalFocus)
 	End Sub
 
 	''' <summary>
@@ -168,7 +169,8 @@ Partial Public Class frmMain
 		Dim comp As lComputer
 		Dim c As New EldaRix.VNCScanSettings.CustomCommands
 		comp.HostName = HostName
-		Dim s As New System.IO.StreamWriter(Application.UserAppDataPath & "\tmpcmd.cmd")
+		Dim ScriptPath As String = Application.UserAppDataPath & "\tmpcmd" & Guid.NewGuid().ToString("N") & ".cmd"
+		Dim s As New System.IO.StreamWriter(ScriptPath)
 		Dim PauseAfter As Boolean = False
 		Dim sComand As String
 		Dim MAC As String
@@ -236,15 +238,15 @@ Partial Public Class frmMain
         ml.AddLog(comp.HostName, "Custom Tool Usage Log", "Command Line: " & LogCommand)
 		If PauseAfter = True Then
 			s.WriteLine("pause")
-			s.WriteLine("del " & Chr(34) & Application.UserAppDataPath & "\tmpcmd.cmd" & Chr(34))
+			s.WriteLine("del " & Chr(34) & ScriptPath & Chr(34))
 		Else
-			s.WriteLine("del " & Chr(34) & Application.UserAppDataPath & "\tmpcmd.cmd" & Chr(34))
+			s.WriteLine("del " & Chr(34) & ScriptPath & Chr(34))
 			s.WriteLine("exit")
 		End If
 		s.Flush()
 		s.Close()
 
-		Shell(Application.UserAppDataPath & "\tmpcmd.cmd", AppWinStyle.NormalFocus)
+		Shell(ScriptPath, AppWinStyle.NormalFocus)
 	End Sub
 
 
