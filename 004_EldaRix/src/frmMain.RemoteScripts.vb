@@ -25,7 +25,7 @@ Partial Public Class frmMain
             If lComputer.Address <> "" Then
                 If lComputer.Pinged = True Then
                     sp1.Text = "Finding who is logged into " & lComputer.Address & "..."
-                    LoggedOn = ConsoleUser(lComputer.HostName, EldaRix.SelectedGroup)
+                    LoggedOn = ConsoleUser(lComputer.HostName, GrabGroupName)
 
                     'Lets put it in the database
                     If LoggedOn <> "" Then
@@ -100,7 +100,7 @@ Partial Public Class frmMain
         If e.Control = True And e.KeyCode = Keys.A Then
             Try
                 Dim I As Int32
-                For I = 0 To lstClients.Items.Count
+                For I = 0 To lstClients.Items.Count - 1
                     lstClients.Items(I).Selected = True
                 Next
             Catch
@@ -377,6 +377,7 @@ Partial Public Class frmMain
         ' Selection is read after the editor closes, so changes made to the list meanwhile are
         ' picked up.
         Dim SelComputers() As String = GetSelectedComputers(True)
+        Dim ScriptGroup As String = SelectedGroup
 
         Dim i As Integer
 
@@ -399,7 +400,7 @@ Partial Public Class frmMain
                         If IsRealIP(SelComputers(i)) = False Then
                             ComputerName = SelComputers(i)
                         Else
-                            ComputerName = GroupSettings.GetHostNameFromIP(SelComputers(i), SelectedGroup)
+                            ComputerName = GroupSettings.GetHostNameFromIP(SelComputers(i), ScriptGroup)
                         End If
                         Dim PingP As Boolean = True
 
@@ -412,7 +413,7 @@ Partial Public Class frmMain
                             ' rExec is a WithEvents field, so each new instance replaces the last
                             ' and only the most recent one raises the handled events.
                             rExec = New remoteExec
-                            rExec.StartScripting(SelComputers(i), myName, EldaRix.SelectedGroup, ComputerName, True, False)
+                            rExec.StartScripting(SelComputers(i), myName, ScriptGroup, ComputerName, True, False)
                             Dim m1 As New EldaRix.VNCScanSettings.MaintenanceLogs
                             m1.AddLog(SelComputers(i), myName & "(Remote Script)", "Launched remote script: " & myName)
                         Else
