@@ -159,7 +159,7 @@ Partial Public Class frmMain
             If SelectedDomain = DomainName Then
                 Try
                     ' A computer whose name is already listed is not added a second time.
-                    For j As Integer = 0 To lstClients.Items.Count
+                    For j As Integer = 0 To lstClients.Items.Count - 1
                         If lstClients.Items.Item(j).Text = i.Text Then alreadyincluded = True
                     Next
                 Catch ex As Exception
@@ -227,6 +227,7 @@ Partial Public Class frmMain
     End Sub
     Private Sub ComputerPropertiesForm_Disposed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComputerPropertiesForm.Disposed
         Me.UseWaitCursor = False
+        Me.Cursor = Cursors.Default
     End Sub
     Private Sub ComputerPropertiesForm_RefreshLists(ByVal Icons As Boolean) Handles ComputerPropertiesForm.RefreshLists
         If Icons Then RefreshIcons()
@@ -383,26 +384,27 @@ Partial Public Class frmMain
     Private Sub SaveListViewSettings()
 
         Dim mSettings As New SaveListView.ListViewSettings(Me.lstClients)
-
+        Dim output As Stream = Nothing
         Try
 
             Dim binaryFormatter As New BinaryFormatter
             ' FileMode.Create overwrites the previous layout. Any failure, such as a read-only
             ' program folder, is silently ignored.
-            Dim output As Stream = New FileStream(Application.StartupPath & "\ListViewSettings.config", FileMode.Create, FileAccess.Write, FileShare.None)
+            output = New FileStream(Application.StartupPath & "\ListViewSettings.config", FileMode.Create, FileAccess.Write, FileShare.None)
             binaryFormatter.Serialize(output, mSettings)
             output.Close()
 
         Catch ex As Exception
-
+            If output IsNot Nothing Then output.Close()
         End Try
     End Sub
     Private Sub RestoreListViewSettings()
+        Dim input As Stream = Nothing
 
         Try
 
             Dim binaryFormatter As New BinaryFormatter
-            Dim input As Stream = New FileStream(Application.StartupPath & "\ListViewSettings.config", FileMode.Open, FileAccess.Read, FileShare.Read)
+            input = New FileStream(Application.StartupPath & "\ListViewSettings.config", FileMode.Open, FileAccess.Read, FileShare.Read)
             ' BinaryFormatter needs the stored type to match SaveListView.ListViewSettings; a
             ' missing or unreadable file is caught and the list keeps its default layout.
             Dim mSettings As SaveListView.ListViewSettings = CType(binaryFormatter.Deserialize(input), SaveListView.ListViewSettings)
@@ -410,7 +412,7 @@ Partial Public Class frmMain
             mSettings.RestoreFormat(Me.lstClients)
 
         Catch ex As Exception
-
+            If input IsNot Nothing Then input.Close()
         End Try
 
     End Sub
@@ -496,6 +498,7 @@ Partial Public Class frmMain
 
         Dim cmp As New ArrayList
         cmp = SelectedComputers(False)
+        If cmp Is Nothing OrElse cmp.Count = 0 Then Return
 
         Dim q As Integer = 0
         Dim idx As Integer = 0
