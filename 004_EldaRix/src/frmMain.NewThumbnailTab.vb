@@ -8,8 +8,8 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Asks for a tab name and builds a thumbnail tab for the selected computers, passing each
     ''' one's stored credentials with the password encrypted. It differs from th_NewTab only in
-    ''' calling CheckForServiceAccount first, taking its tab from RightTab.CreateTab, and passing
-    ''' False as the eighth argument to AddComputer.
+    ''' calling CheckForServiceAccount first and passing False as the eighth argument to
+    ''' AddComputer.
     ''' </summary>
     Private Sub AddToANewTabToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddToANewTabToolStripMenuItem.Click
 
@@ -112,8 +112,7 @@ Partial Public Class frmMain
 #Region "Add To NewA Tab"
     ''' <summary>
     ''' Same flow as AddToANewTabToolStripMenuItem_Click, but without the service account check,
-    ''' with a TabItem created here rather than by RightTab.CreateTab, and with True as the eighth
-    ''' argument to AddComputer.
+    ''' and with True as the eighth argument to AddComputer.
     ''' </summary>
     Private Sub th_NewTab()
         Dim dlg As New dlgGetTabName
@@ -134,6 +133,7 @@ Partial Public Class frmMain
             If NewTabName <> "" Then
                 Dim b As New DevComponents.DotNetBar.TabItem
                 b.Text = NewTabName
+                b = RightTab.CreateTab(NewTabName)
                 b.Tag = "thumbnails"
 
                 Dim ThumbsLoaded As Boolean = False
@@ -323,10 +323,11 @@ Partial Public Class frmMain
                                 Dim folderProcessInfo As _
                                     New ProcessStartInfo("mmc.exe", sspath & " /s /computer=" & tmpIP)
                                 folderProcessInfo.UseShellExecute = True
-                                folderProcessInfo.WindowStyle = ProcessWindowStyle.Hidden
+                                folderProcessInfo.WindowStyle = ProcessWindowStyle.Normal
                                 folderProcessInfo.WorkingDirectory = System.Environment.SystemDirectory.ToString()
                                 folderProcess.StartInfo = folderProcessInfo
                                 folderProcess.Start()
+                                folderProcess.Dispose()
                             End If
                         End If
                     End If
@@ -423,9 +424,12 @@ Partial Public Class frmMain
                 Case 4 '"Online"
                     ' An empty cell stores nothing.
                     If e.DisplayText <> "" Then
-                        If e.Item.Text <> "" Then
-                            gComputer.Online(e.Item.Text, SelectedGroup) = CBool(e.DisplayText)
-                        End If
+                        Try
+                            If e.Item.Text <> "" Then
+                                gComputer.Online(e.Item.Text, SelectedGroup) = CBool(e.DisplayText)
+                            End If
+                        Catch ex As Exception
+                        End Try
                     End If
                 Case 5 '"Last User"
                     If e.DisplayText <> "" Then
