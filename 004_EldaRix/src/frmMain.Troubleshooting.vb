@@ -210,6 +210,8 @@ Partial Public Class frmMain
         Try
             System.Diagnostics.Process.Start(PS.VNCPath)
         Catch ex As Exception
+            DW("Error starting the VNC viewer " & PS.VNCPath & " " & ex.ToString)
+            MsgBox("Could not start the VNC viewer """ & PS.VNCPath & """.  The error was: " & ex.Message)
         End Try
     End Sub
     Private Sub btnRDP_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRDP.Click
@@ -219,7 +221,8 @@ Partial Public Class frmMain
         Try
             System.Diagnostics.Process.Start(sSYSPath)
         Catch ex As Exception
-
+            DW("Error starting the RDP client " & sSYSPath & " " & ex.ToString)
+            MsgBox("Could not start the RDP client """ & sSYSPath & """.  The error was: " & ex.Message)
         End Try
     End Sub
     Private Sub PingComputerToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PingComputerToolStripMenuItem.Click
