@@ -97,10 +97,10 @@ Partial Public Class frmMain
 
                 Try
 
-                    ' A decryption failure is swallowed, and tPassword keeps whatever it already
-                    ' held.
+                    ' A decryption failure is swallowed, and tPassword is left empty.
                     tPassword = strEncPass(login.Password, False)
                 Catch ex As Exception
+                    tPassword = ""
 
                 End Try
 
@@ -159,7 +159,7 @@ Partial Public Class frmMain
                         Dim subCom() As String
                         subCom = Split(CommandLine(i), " ")
                         Dim Option1 As String
-                        Dim Option2 As String
+                        Dim Option2 As String = ""
                         ' A switch with no argument has no second element. The exception is
                         ' swallowed and Option2 is left without a value.
                         Try
@@ -241,6 +241,7 @@ Partial Public Class frmMain
                 ini.AddToINI("options", "nostatus", "1", tmpPath)
                 ' The per-computer scale wins over the menu. Written after the switches, it
                 ' replaces any ServerScale a "scale" switch set.
+                tScale = 0
                 Select Case gComputer.Scale(Computer, Groupname)
                     Case ""
                         ' With several menu items checked, the last one tested wins.
@@ -307,6 +308,7 @@ Partial Public Class frmMain
                         Try
                             Mac = clsStuff.GetMac(lstClients.SelectedItems(x).SubItems(1).Text)
                         Catch ex As Exception
+                            Mac = "00-00-00-00-00-00"
 
                         End Try
                         ' An all-zero MAC means the lookup found nothing, so the MAC stored for
@@ -504,10 +506,11 @@ Partial Public Class frmMain
                                         Dim info As New ProcessStartInfo("mmc.exe",
                                                                          vMmcFileName & " /s /computer=" & Computer)
                                         info.UseShellExecute = True
-                                        info.WindowStyle = ProcessWindowStyle.Hidden
+                                        info.WindowStyle = ProcessWindowStyle.Normal
                                         info.WorkingDirectory = Environment.SystemDirectory.ToString
                                         p1.StartInfo = info
                                         p1.Start()
+                                        p1.Dispose()
                                         ' Start management console for Computer.
                                     End If
                                 End If
