@@ -116,11 +116,11 @@ Public Class ListTests
     Public Sub TheXMLExportHoldsTheSelectedComputersOfTheGroup()
         SelectNewComputer(Main, "exp1", "exp2")
         Dim file As String = Path.Combine(Root, "export.xml")
-        ' The save dialog (Mono's file dialog form) is answered with the file.
+        ' The save dialog (Mono's file dialog form) is answered with the file, through its Save button.
         Using watch As Timer = Answer(Of Form)(Sub(f)
                                                      If f.GetType().Name <> "DialogForm" Then Exit Sub
-                                                     CType(f.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), FileDialog).FileName = file
-                                                     f.DialogResult = DialogResult.OK
+                                                     f.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                                                     CType(f.AcceptButton, Button).PerformClick()
                                                  End Sub)
             Main.ExportComputersToolStripMenuItem.PerformClick()
         End Using

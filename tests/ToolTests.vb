@@ -83,7 +83,8 @@ Public Class ToolTests
             Main.ExportComputersToolStripMenuItem.PerformClick()
         End Using
         Assert.True(WaitFor(Function() LogLines("explorer.exe").Length = 1))
-        Assert.StartsWith("explorer.exe /e c:", LogLines("explorer.exe").Single())
+        ' Explorer opens the folder that the export was saved in.
+        Assert.Equal("explorer.exe /e," & Root, LogLines("explorer.exe").Single())
         Assert.True(Main.Visible)
     End Sub
 

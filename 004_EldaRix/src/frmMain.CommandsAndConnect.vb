@@ -123,9 +123,10 @@ Partial Public Class frmMain
 
         ls = SelectedComputers(False)
 
-        ' All selected computers share one batch file in the program folder. It is run once, after
-        ' the loop.
-        Dim tf As New System.IO.StreamWriter(Application.StartupPath & "\" & "tmpcmd.cmd")
+        ' All selected computers share one batch file in the program folder, new for each run. It is
+        ' run once, after the loop.
+        Dim ScriptPath As String = Application.StartupPath & "\" & "tmpcmd" & Guid.NewGuid().ToString("N") & ".cmd"
+        Dim tf As New System.IO.StreamWriter(ScriptPath)
 
         Dim KeepOpen As Boolean = False
 
@@ -139,6 +140,7 @@ Partial Public Class frmMain
         For i = 0 To ls.Count - 1
 
             TmpComputer = ls(i)
+            RunTool = ""
 
             ' A computer with neither a host name nor an IP address gets no command line.
             If TmpComputer.HostName <> "" Or TmpComputer.IPAddress <> "" Then
@@ -155,7 +157,7 @@ Partial Public Class frmMain
 
                 End Try
 
-                Dim mac As String, iip As String, user As String, comp As String, comm As String
+                Dim mac As String = "", iip As String = "", user As String = "", comp As String = "", comm As String = ""
 
                 ' If any lookup throws, the fields after it stay unset for this computer.
                 Try
@@ -197,13 +199,13 @@ Partial Public Class frmMain
                     RunTool = Replace(RunTool, "%comment%", commArg)
 
                     ' The program path is wrapped in quotes but not escaped. The groups path is
-                    ' inserted as is, and %GROUP% also receives the groups path.
+                    ' inserted as is, and %GROUP% receives the escaped name of the selected group.
                     RunTool = Replace(RunTool, "%PROGPATH%", Chr(34) & Application.StartupPath & Chr(34))
                     RunTool = Replace(RunTool, "%progpath%", Chr(34) & Application.StartupPath & Chr(34))
                     RunTool = Replace(RunTool, "%GROUPSPATH%", GroupsPath)
                     RunTool = Replace(RunTool, "%groupspath%", GroupsPath)
-                    RunTool = Replace(RunTool, "%GROUP%", GroupsPath)
-                    RunTool = Replace(RunTool, "%group%", GroupsPath)
+                    RunTool = Replace(RunTool, "%GROUP%", EscapeBatchArgument(SelectedGroup))
+                    RunTool = Replace(RunTool, "%group%", EscapeBatchArgument(SelectedGroup))
 
                     tf.WriteLine(RunTool)
 
@@ -221,9 +223,9 @@ Partial Public Class frmMain
         ' deletes itself and the window closes.
         If KeepOpen Then
             tf.WriteLine("pause")
-            tf.WriteLine("del " & Application.StartupPath & "\" & "tmpcmd.cmd")
+            tf.WriteLine("del " & Chr(34) & ScriptPath & Chr(34))
         Else
-            tf.WriteLine("del " & Application.StartupPath & "\" & "tmpcmd.cmd")
+            tf.WriteLine("del " & Chr(34) & ScriptPath & Chr(34))
             tf.WriteLine("exit")
         End If
         ' The writer must be flushed and closed before Shell, so every line is on disk and the
@@ -231,7 +233,7 @@ Partial Public Class frmMain
         tf.Flush()
         tf.Close()
         ' Wait is False, so this returns at once and does not wait for the batch to finish.
-        Shell(Application.StartupPath & "\" & "tmpcmd.cmd", AppWinStyle.NormalFocus, False, -1)
+        Shell(ScriptPath, AppWinStyle.NormalFocus, False, -1)
 
     End Sub
 
@@ -357,12 +359,12 @@ Partial Public Class frmMain
         ' export.xml".
         sf.FileName = SelectedGroup & " computer export.xml"
 
-        sf.ShowDialog()
+        If sf.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
 
         Dim ec As New ExportComputers(Computers, SelectedGroup, sf.FileName)
         ec.WriteFile()
 
-        System.Diagnostics.Process.Start("explorer.exe", "/e c:\temp")
+        System.Diagnostics.Process.Start("explorer.exe", "/e," & Chr(34) & Path.GetDirectoryName(sf.FileName) & Chr(34))
 
     End Sub
 
