@@ -93,8 +93,7 @@ Partial Public Class frmMain
 
                                         ' The search is rooted at the picked object's own path, so
                                         ' the Subtree scope finds that computer itself.
-                                        Dim oRoot As New DirectoryServices.DirectoryEntry(result.Path)
-                                        Dim oSearcher As New DirectoryServices.DirectorySearcher
+                                        Using oRoot As New DirectoryServices.DirectoryEntry(result.Path), oSearcher As New DirectoryServices.DirectorySearcher
                                         oSearcher.SearchRoot = oRoot
                                         oSearcher.Filter = "(&(objectClass=computer)(objectCategory=computer))"
                                         oSearcher.SearchScope = DirectoryServices.SearchScope.Subtree
@@ -108,7 +107,8 @@ Partial Public Class frmMain
 
                                         oSearcher.Sort.PropertyName = "Name"
                                         Try
-                                            For Each oResult As DirectoryServices.SearchResult In oSearcher.FindAll
+                                            Using oResults As DirectoryServices.SearchResultCollection = oSearcher.FindAll
+                                            For Each oResult As DirectoryServices.SearchResult In oResults
                                                 ' Each result overwrites thDesc, so the last result
                                                 ' wins. A result with no description throws here,
                                                 ' which ends the loop and leaves thDesc with its
@@ -116,9 +116,11 @@ Partial Public Class frmMain
                                                 thDesc = oResult.Properties("description").Item(0).ToString
 
                                             Next
+                                            End Using
                                         Catch ex As Exception
 
                                         End Try
+                                        End Using
 
 
                                     Catch ex As Exception
@@ -500,10 +502,11 @@ Partial Public Class frmMain
                                 Dim computerManagement As New Process
                                 Dim p As ProcessStartInfo = New ProcessStartInfo("mmc.exe", Environment.SystemDirectory & "\compmgmt.msc" & " /s /computer=" & sClientSel)
                                 p.UseShellExecute = True
-                                p.WindowStyle = ProcessWindowStyle.Hidden
+                                p.WindowStyle = ProcessWindowStyle.Normal
                                 p.WorkingDirectory = Environment.SystemDirectory.ToString
                                 computerManagement.StartInfo = p
                                 computerManagement.Start()
+                                computerManagement.Dispose()
 
 
                             End If
@@ -620,7 +623,7 @@ Partial Public Class frmMain
             Dim f As New ProcessStartInfo("powershell.exe")
             ' Single quotes in the address are doubled so it stays a valid PowerShell
             ' single-quoted literal. Only the first selected computer is used.
-            f.Arguments = "invoke-command { enter-pssession '" & Replace(Computer.Address, "'", "''") & "'}"
+            f.Arguments = "-NoExit -Command enter-pssession '" & Replace(Computer.Address, "'", "''") & "'"
             proc1.Start(f)
         End If
 
@@ -674,7 +677,7 @@ Partial Public Class frmMain
         Try
             ' PuTTY is expected in the program folder. If it is missing, Shell throws and the
             ' click does nothing.
-            Shell(sPath, AppWinStyle.Hide)
+            Shell(sPath, AppWinStyle.NormalFocus)
         Catch ex As Exception
             Exit Sub
 
