@@ -189,7 +189,7 @@ Partial Public Class frmMain
             Try
                 File.Copy(SettingsRoot & "\data\vncscan.mdb", backupFilename, False)
             Catch ex As Exception
-
+                LiveLog.WriteEntry("Failed to back up the database to " & backupFilename & ": " & ex.ToString)
             End Try
         End If
         Try
