@@ -277,8 +277,11 @@ Partial Public Class frmMain
                 LiveLog.WriteEntry("Operning " & PS.DataPath & "\tabs.xml")
                 Dim sr As New System.IO.StreamReader(PS.DataPath & "\tabs.xml")
                 Dim x As New Xml.Serialization.XmlSerializer(LastTabs.GetType)
-                LastTabs = x.Deserialize(sr)
-                sr.Close()
+                Try
+                    LastTabs = x.Deserialize(sr)
+                Finally
+                    sr.Close()
+                End Try
                 sr.Dispose()
 
                 If Not LastTabs.Computers.Count = 0 Then
@@ -503,6 +506,7 @@ Partial Public Class frmMain
         aKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\Sysinternals\PsExec")
         aKey.SetValue("EulaAccepted", 1)
         aKey.Flush()
+        aKey.Close()
 
 
     End Sub
