@@ -28,6 +28,10 @@ Namespace AxMSTSCLib
         End Sub
     End Class
 
+    Public Class AxMsRdpClient7
+        Inherits MSTSCLib.MsRdpClient7
+    End Class
+
     Public Class AxMsRdpClient3
         Inherits MSTSCLib.MsRdpClient7
         Implements ISupportInitialize

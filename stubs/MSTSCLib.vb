@@ -1,7 +1,7 @@
-' Stand-in for the Remote Desktop ActiveX client library (MSTSCLib): MsRdpClient7, which frmMain
-' creates for a quick RDP tab, and the settings object behind its AdvancedSettings* and
-' SecuredSettings* properties. The AxMSTSCLib wrappers (AxMSTSCLib.vb) inherit MsRdpClient7, so
-' the three client types share one implementation of the connection.
+' Stand-in for the Remote Desktop ActiveX client library (MSTSCLib): MsRdpClient7 and the settings
+' object behind its AdvancedSettings* and SecuredSettings* properties. The AxMSTSCLib wrappers
+' (AxMSTSCLib.vb) inherit MsRdpClient7, so the client types share one implementation of the
+' connection.
 ' There is no RDP engine here. Connect opens a TCP connection to Server on
 ' AdvancedSettings2.RDPPort (3389 when unset) and raises OnConnecting, then OnConnected, or
 ' OnDisconnected when it can't connect (discReason 260 name not found, 264 timed out,
@@ -20,7 +20,7 @@ Namespace MSTSCLib
         Public Property ClearTextPassword As String
         Public Property ConnectToAdministerServer As Boolean
         Public Property ConnectToServerConsole As Boolean
-        Public Property DisplayConnectionBr As Boolean
+        Public Property DisplayConnectionBar As Boolean
         Public Property EnableAutoReconnect As Boolean
         Public Property EnableCredSspSupport As Boolean
         Public Property EnableWindowsKey As Integer

@@ -41,7 +41,14 @@ Partial Public Class frmMain
                     End Try
 
 
-                Catch
+                Catch ex As Exception
+                    MsgBox("The saved thumbnail data could not be deleted." & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Save Thumbnail Tab Data?")
+                    Try
+                        CType(Me.RightTab.SelectedTab.AttachedControl.Controls(0), clsThumbNail.ThumbnailContainer).Close()
+                        Me.RightTab.Tabs.Remove(Me.RightTab.SelectedTab)
+                    Catch ex2 As Exception
+                        DW(ex2.ToString)
+                    End Try
                 End Try
             Else
 
@@ -244,8 +251,8 @@ Partial Public Class frmMain
         If HostName = "" Then Exit Sub
         Dim strComputer As String = HostName
         Dim strPortNum As String = PortNum
-        tPage = New DevComponents.DotNetBar.TabItem
-        Dim axRdp As New MsRdpClient7
+        tPage = RightTab.CreateTab(UCase(strComputer))
+        Dim axRdp As New AxMsRdpClient7
         tPage.AttachedControl.Controls.Add(axRdp)
 
         Call PS.Flush()
@@ -269,7 +276,7 @@ Partial Public Class frmMain
         ' ahead with the control's defaults.
         Try
 
-            axRdp.AdvancedSettings4.DisplayConnectionBr = True
+            axRdp.AdvancedSettings4.DisplayConnectionBar = True
             axRdp.AdvancedSettings2.SmartSizing = False
             axRdp.AdvancedSettings2.RedirectPorts = PS.RDP_RedirectPorts
             axRdp.AdvancedSettings2.RedirectPrinters = PS.RDP_RedirectPrinters
@@ -298,8 +305,9 @@ Partial Public Class frmMain
             axRdp.AdvancedSettings2.RDPPort = strPortNum
         End If
 
-        axRdp.Connect()
         Dim FullScreenSetting As Boolean = PS.RDP_FullScreen
+        axRdp.FullScreen = FullScreenSetting
+        axRdp.Connect()
 
         tPage.Visible = True
         tPage.Text = UCase(strComputer)
