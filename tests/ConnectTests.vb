@@ -62,8 +62,10 @@ Public Class ConnectTests
         server.Start()
         Try
             SelectNewComputer(Main, "rdphost")
-            ' The computer's own RDP settings (the properties' Terminal Services page) name the port.
+            ' The computer's own RDP settings (the properties' Terminal Services page) name the port
+            ' and the desktop size (2: 1024 x 760).
             gComputer.TS_Override("rdphost", "Default Group") = True
+            gComputer.TS_Resolution("rdphost", "Default Group") = "2"
             gComputer.RDPPort("rdphost", "Default Group") = CStr(CType(server.LocalEndpoint, Net.IPEndPoint).Port)
             Main.RDPToolStripMenuItem.PerformClick()
             Dim tab As DevComponents.DotNetBar.TabItem = Main.RightTab.SelectedTab
@@ -71,6 +73,7 @@ Public Class ConnectTests
             Dim session As RDPNew.SelrolioRDP = CType(tab.AttachedControl.Controls(0), RDPNew.SelrolioRDP)
             WaitFor(Function() session.RDP.Connected = 1)
             Assert.Equal(1, CInt(session.RDP.Connected))
+            Assert.Equal({1024, 760}, {session.RDP.DesktopWidth, session.RDP.DesktopHeight})
             Dim row As clsConnectionLogs.ConnectLog = Connections("rdphost").Single()
             Assert.Equal("Connecting to RDP (New)", row.Message)
             Dim tabs As String = Path.Combine(Root, "data", "tabs.xml")

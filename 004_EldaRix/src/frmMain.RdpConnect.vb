@@ -275,9 +275,10 @@ Partial Public Class frmMain
                                 Case 4
                                     TermTab.RDP.DesktopWidth = FomWidth
                                     TermTab.RDP.DesktopHeight = FormHeight
+                                Case Else
+                                    TermTab.RDP.DesktopWidth = FomWidth
+                                    TermTab.RDP.DesktopHeight = FormHeight
                             End Select
-                            TermTab.RDP.DesktopWidth = FomWidth
-                            TermTab.RDP.DesktopHeight = FormHeight
                             TermTab.RDP.AdvancedSettings7.EnableWindowsKey = 1
                             Try
                                 Try
@@ -475,15 +476,17 @@ Partial Public Class frmMain
                 AddHandler TermTab.ConnectionUpdate, Sub(up, host, grp, tabID) TermTab_ConnectionUpdate(up, host, grp, ConnectTime)
 
                 TermTab.Dock = DockStyle.Fill
-                ' PS.RDP_FullScreen is applied after Connect. It therefore replaces the
-                ' per-computer TS_FullScreen value set above. A failure to switch is ignored.
+                ' PS.RDP_FullScreen is applied after Connect when the computer has no override of
+                ' its own. A failure to switch is ignored.
                 TermTab.RDP.Connect()
                 Dim FSString As String = PS.RDP_FullScreen
-                Try
-                    TermTab.RDP.FullScreen = FSString
-                Catch ex As Exception
+                If gComputer.TS_Override(sItemTake, SelectedGroup) = False Then
+                    Try
+                        TermTab.RDP.FullScreen = FSString
+                    Catch ex As Exception
 
-                End Try
+                    End Try
+                End If
 
 
                 tPage.Visible = True
