@@ -236,8 +236,10 @@ Partial Public Class frmMain
                             '================================
                             '====== SCREEN RESOLUTION ======
                             '================================
-                            TermTab.RDP.DesktopWidth = _width
-                            TermTab.RDP.DesktopHeight = _height
+                            If resX < 0 OrElse resX > 4 Then
+                                TermTab.RDP.DesktopWidth = _width
+                                TermTab.RDP.DesktopHeight = _height
+                            End If
                             TermTab.RDP.AdvancedSettings7.EnableWindowsKey = 1
 
                             Try
@@ -466,13 +468,15 @@ Partial Public Class frmMain
 
                 Dim rdpfs As String = PS.RDP_FullScreen
 
-                Try
-                    ' This runs after Connect and uses the general setting, replacing any
-                    ' per-computer FullScreen chosen earlier. A value that cannot convert to
-                    ' Boolean throws and is ignored.
-                    TermTab.RDP.FullScreen = rdpfs
-                Catch ex As Exception
-                End Try
+                If gComputer.TS_Override(h, GroupName) = False Then
+                    Try
+                        ' This runs after Connect and uses the general setting when the computer
+                        ' has no override. A value that cannot convert to
+                        ' Boolean throws and is ignored.
+                        TermTab.RDP.FullScreen = rdpfs
+                    Catch ex As Exception
+                    End Try
+                End If
                 tPage.Visible = True
                 ' The title drops everything from the first dot. For example, "srv01.corp.local"
                 ' becomes the text "SRV01" with the tooltip "srv01".
