@@ -22,8 +22,8 @@ Public Class frmMassPassReset
     End Sub
 
     ''' <summary>
-    ''' A registry connection failure is reported and ends the call. A failed write is ignored
-    ''' silently.
+    ''' A registry connection failure is reported and ends the call. A failed write is also
+    ''' reported.
     ''' </summary>
     Private Sub SetPass(ByVal Computer As String, ByVal Pass As String)
         Dim oReg As Microsoft.Win32.RegistryKey
@@ -38,11 +38,17 @@ Public Class frmMassPassReset
         End Try
 
         'Now, try writing the password in the key.
+        Dim oKey As Microsoft.Win32.RegistryKey = Nothing
         Try
             WriteLog("Writing to HKEY_LOCAL_MACHINE\SOFTWARE\ORL\WinVNC3")
             ' Pass is stored exactly as given, with no encoding here.
-            oReg.CreateSubKey("SOFTWARE\ORL\WinVNC3").SetValue("Password", Pass)
+            oKey = oReg.CreateSubKey("SOFTWARE\ORL\WinVNC3")
+            oKey.SetValue("Password", Pass)
         Catch ex As Exception
+            MsgBox("Failed to write password on " & Computer & ". Error was: " & ex.Message)
+        Finally
+            If Not oKey Is Nothing Then oKey.Close()
+            oReg.Close()
         End Try
     End Sub
 
