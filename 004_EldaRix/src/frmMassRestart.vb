@@ -18,8 +18,8 @@ Public Class frmMassRestart
     Private Sub frmMassRestart_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The single column is kept 4 pixels narrower than the list.
         Me.lstLog.Columns(0).Width = Me.lstLog.Width - 4
-        ' Addtext runs on the worker threads and writes to lstLog directly; this turns off the
-        ' check that would otherwise throw for that access.
+        ' Addtext is called from the worker threads and passes its writes to lstLog to the UI
+        ' thread; this turns off the cross-thread access check.
         Control.CheckForIllegalCrossThreadCalls = False
         Me.Text = Now() & " - VNC Service Log"
         tmStatus.Interval = 1000
@@ -115,6 +115,7 @@ Public Class frmMassRestart
             Else
                 Addtext(3, "Service not running on " & mComputer)
             End If
+            mServiceControl.Dispose()
         Catch ex As Exception
             ' A pipe-ended error is reported as access denied or no RPC; any other error shows its
             ' message.
@@ -123,6 +124,7 @@ Public Class frmMassRestart
             Else
                 Addtext(2, "Access Denied or no RPC service on " & mComputer)
             End If
+            If mServiceControl IsNot Nothing Then mServiceControl.Dispose()
         End Try
     End Sub
     Private Sub TryStart(ByVal mComputer As String)
@@ -138,10 +140,22 @@ Public Class frmMassRestart
             End If
         Catch
             Addtext(2, "Access Denied or no RPC service on " & mComputer)
+        Finally
+            If mServiceControl IsNot Nothing Then mServiceControl.Dispose()
         End Try
     End Sub
 
+    Private Delegate Sub AddtextDelegate(ByVal MessageCode As Integer, ByVal message As String)
+
     Private Sub Addtext(ByVal MessageCode As Integer, ByVal message As String)
+        If Me.lstLog.InvokeRequired Then
+            Try
+                Me.lstLog.Invoke(New AddtextDelegate(AddressOf Addtext), MessageCode, message)
+            Catch ex As Exception
+                ' The log window was closed while the run goes on.
+            End Try
+            Return
+        End If
         Dim X As New ListViewItem
         Select Case MessageCode
             Case 0 ' Black, Status
