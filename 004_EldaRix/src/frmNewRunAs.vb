@@ -14,7 +14,7 @@ Public Class frmNewRunAs
     ''' OK starts disabled in the designer and is enabled only here, after both passwords are
     ''' non-empty and equal and a name is present.
     ''' </summary>
-    Private Sub txtPassword_TextChanged(sender As Object, e As EventArgs) Handles txtPassword.TextChanged, txtPassword2.TextChanged
+    Private Sub txtPassword_TextChanged(sender As Object, e As EventArgs) Handles txtPassword.TextChanged, txtPassword2.TextChanged, txtName.TextChanged
         If txtPassword.Text <> "" And txtPassword2.Text <> "" And txtPassword.Text = txtPassword2.Text And txtName.Text <> "" Then
             OK_Button.Enabled = True
         Else
