@@ -40,15 +40,18 @@ Public Class frmOutput
             Try
                 ' False overwrites an existing file, and WriteLine gives each line a Windows line
                 ' break.
-                Dim sw As System.IO.StreamWriter = New System.IO.StreamWriter(fname, False)
+                Using sw As System.IO.StreamWriter = New System.IO.StreamWriter(fname, False)
                 For x = 0 To txtOutput.Lines.Length - 1
                     sw.WriteLine(txtOutput.Lines(x))
                 Next
                 sw.Flush()
                 sw.Close()
+                End Using
             Catch ex As Exception
+                MessageBox.Show("The output could not be saved: " & ex.Message, "Save", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             End Try
-            ' Runs even when writing failed, since the inner Catch ignores the error.
+            ' Runs only when writing succeeded, since the inner Catch leaves the sub on an error.
             Shell("notepad.exe """ & fname & """", AppWinStyle.MinimizedFocus)
         Catch ex As Exception
         End Try
