@@ -34,13 +34,25 @@ Public Class frmRemotePrograms
         Dim t As New System.Threading.Thread(AddressOf FillList)
         Me.Cursor = Cursors.WaitCursor
         lstPrograms.Cursor = Cursors.WaitCursor
+        cmdRefresh.Enabled = False
         t.Start()
     End Sub
     Private Sub FillList()
-        ' Any error skips to the next statement. If GetPrograms_Reg raises, Software keeps its
-        ' earlier list and the cursors are still reset.
-        On Error Resume Next
-        Software = Progs.GetPrograms_Reg
+        ' If GetPrograms_Reg raises, Software keeps its earlier list, the error is shown and the
+        ' cursors are still reset.
+        Dim errMsg As String = Nothing
+        Try
+            Software = Progs.GetPrograms_Reg
+        Catch ex As Exception
+            errMsg = ex.Message
+        End Try
+        Try
+            Me.Invoke(New Action(Of String)(AddressOf ShowList), errMsg)
+        Catch ex As InvalidOperationException
+        End Try
+    End Sub
+    Private Sub ShowList(ByVal errMsg As String)
+        If errMsg IsNot Nothing Then MsgBox(errMsg)
 
         lstPrograms.Items.Clear()
         For Each F As clsPrograms.Program In Software
@@ -50,13 +62,14 @@ Public Class frmRemotePrograms
 
         Me.Cursor = Cursors.Default
         lstPrograms.Cursor = Cursors.Default
+        cmdRefresh.Enabled = True
     End Sub
     Private Sub cmdClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdClose.Click
         Me.Close()
     End Sub
 
     Private Sub cmdExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExport.Click
-        S.ShowDialog()
+        If S.ShowDialog() <> DialogResult.OK Then Exit Sub
         Dim f As String = S.FileName
         Dim W As IO.StreamWriter
         Try
@@ -75,6 +88,8 @@ Public Class frmRemotePrograms
             W.Flush()
             W.Close()
         Catch ex As Exception
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
 
         Try
@@ -87,6 +102,7 @@ Public Class frmRemotePrograms
         Dim t As New System.Threading.Thread(AddressOf FillList)
         Me.Cursor = Cursors.WaitCursor
         lstPrograms.Cursor = Cursors.WaitCursor
+        cmdRefresh.Enabled = False
         t.Start()
     End Sub
 
