@@ -161,7 +161,7 @@ Public Class frmRemove
                         Contents += "mkdir " & "\\" & remoteComputer & "\c$\temp" + ControlChars.NewLine
                         Contents += "copy /y " & Chr(34) & System.IO.Path.GetDirectoryName(PS.PushPath) & "\ultra106\remove.cmd" & Chr(34) & " " & "\\" & remoteComputer & "\c$\temp\remove.cmd" + ControlChars.NewLine
 
-                        Contents += Chr(34) & Application.StartupPath & "\" & PS.ScriptEngine & Chr(34) & " \\" & remoteComputer & " -s -h -u " & userName & " -p " & password & " c:\temp\remove.cmd" + ControlChars.NewLine
+                        Contents += Chr(34) & Application.StartupPath & "\" & PS.ScriptEngine & Chr(34) & " \\" & remoteComputer & " -s -h -u ^" & Chr(34) & userName & "^" & Chr(34) & " -p ^" & Chr(34) & password & "^" & Chr(34) & " c:\temp\remove.cmd" + ControlChars.NewLine
 
                         Contents += "call " & Chr(34) & Path & Chr(34) & " " & remoteComputer & " /remove" + ControlChars.NewLine
                         Contents += "del /q /s " & Chr(34) & "\\" & remoteComputer & "\c$\Program Files\Orl\*.*" & Chr(34) + ControlChars.NewLine
@@ -178,6 +178,7 @@ Public Class frmRemove
             ' pause keeps the console open so output can be read, and Launch's wait lasts until it
             ' is dismissed.
             Contents += "pause" + ControlChars.NewLine
+            Contents += "del " & Chr(34) & vncDir & "\uninst.bat" & Chr(34)
 
             Dim tmrWriter As New StreamWriter(vncDir & "\uninst.bat")
             tmrWriter.Write(Contents)
