@@ -152,7 +152,8 @@ Public Class ToolTests
                 f.cmdRename.PerformClick()
             End Using
             Assert.Matches("^psexec\.exe \\\\127\.0\.0\.1 -u \S*admin -p s3cret c:\\temp\\rename\.cmd$", LogLines("psexec.exe").Single())
-            Assert.StartsWith("c:\temp\wsname.exe /N:newname /rcid", File.ReadAllText("/127.0.0.1/c$/temp/rename.cmd"))
+            ' The batch holds the login, so it is gone once the run is over.
+            Assert.False(File.Exists("/127.0.0.1/c$/temp/rename.cmd"))
         Finally
             If made AndAlso Directory.Exists("/127.0.0.1") Then Directory.Delete("/127.0.0.1", True)
         End Try

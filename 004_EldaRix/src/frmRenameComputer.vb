@@ -143,6 +143,7 @@ Public Class frmRenameComputer
             Dim s As String = ""
             Dim cip As String = ""
             Dim aus As String = ""
+            Dim failed As Boolean = False
             cip = """" & Application.StartupPath & "\" & PS.ScriptEngine & """ \\" & MyIP
             s = "c:\temp\wsname.exe" & " /N:" & txtnew.Text & " /rcid"
             If txtWinUserName.Text <> "" Then
@@ -150,51 +151,70 @@ Public Class frmRenameComputer
                     aus = FormUserName(txtWinUserName.Text, "", MyIP)
                     AuthUser(aus, txtWinPassword.Text, MyComputer)
                     cip &= " -u " & QuoteArgument(aus) & " -p " & QuoteArgument(txtWinPassword.Text)
-                    ' The password box is overwritten with its batch-escaped form, so this must
-                    ' come after the -p argument, which needs the raw text. For example, 50%&x
-                    ' becomes 50%%^&x.
-                    txtWinPassword.Text = EscapeForBatch(txtWinPassword.Text)
-                    s &= " /user:" & EscapeForBatch(aus) & " /pass:" & txtWinPassword.Text
+                    ' The quoted, batch-escaped password is kept apart from the box, because the -p
+                    ' argument above needs the raw text. For example, 50%&x
+                    ' becomes ^"50%%^&x^".
+                    Dim bpass As String = EscapeForBatch(QuoteArgument(txtWinPassword.Text))
+                    s &= " /user:" & EscapeForBatch(QuoteArgument(aus)) & " /pass:" & bpass
                 Catch ex As Exception
-
-                End Try
-                ' The copy, script and remote run happen only when a login name was entered. Their
-                ' errors are only logged.
-                Try
-                    System.IO.Directory.CreateDirectory("\\" & MyIP & "\c$\temp")
-                Catch ex As Exception
+                    failed = True
                     DW(ex.ToString)
-                End Try
-
-                Try
-                    System.IO.File.Copy(Application.StartupPath & "\wsname.exe", "\\" & MyIP & "\c$\temp\wsname.exe", True)
-                Catch ex As Exception
-                    DW(ex.ToString)
-                End Try
-
-                Try
-                    Dim WriteCMD As New System.IO.StreamWriter("\\" & MyIP & "\c$\temp\rename.cmd")
-
-                    WriteCMD.WriteLine(s)
-                    If chkReboot.Checked Then
-                        WriteCMD.WriteLine("shutdown -r -f")
-                    End If
-                    WriteCMD.WriteLine("pause")
-                    WriteCMD.Flush()
-                    WriteCMD.Close()
-                Catch ex As Exception
-                    DW(ex.ToString)
-                End Try
-
-                Try
-                    cip = cip & " c:\temp\rename.cmd"
-                    ' Wait is True, so this call blocks the UI until the remote script ends.
-                    Shell(cip, AppWinStyle.NormalFocus, True)
-                Catch ex As Exception
-
                 End Try
             End If
-            ' This runs whether or not the remote steps succeeded.
+            ' The copy, script and remote run happen with or without a login name (without one,
+            ' psexec runs under the current login). Their errors are logged and keep the stored
+            ' record from being renamed.
+            Try
+                System.IO.Directory.CreateDirectory("\\" & MyIP & "\c$\temp")
+            Catch ex As Exception
+                failed = True
+                DW(ex.ToString)
+            End Try
+
+            Try
+                System.IO.File.Copy(Application.StartupPath & "\wsname.exe", "\\" & MyIP & "\c$\temp\wsname.exe", True)
+            Catch ex As Exception
+                failed = True
+                DW(ex.ToString)
+            End Try
+
+            Try
+                Using WriteCMD As New System.IO.StreamWriter("\\" & MyIP & "\c$\temp\rename.cmd")
+
+                WriteCMD.WriteLine(s)
+                If chkReboot.Checked Then
+                    WriteCMD.WriteLine("shutdown -r -f")
+                End If
+                WriteCMD.WriteLine("pause")
+                WriteCMD.Flush()
+                WriteCMD.Close()
+                End Using
+            Catch ex As Exception
+                failed = True
+                DW(ex.ToString)
+            End Try
+
+            Try
+                cip = cip & " c:\temp\rename.cmd"
+                ' Wait is True, so this call blocks the UI until the remote script ends.
+                If Not failed Then Shell(cip, AppWinStyle.NormalFocus, True)
+            Catch ex As Exception
+                failed = True
+                DW(ex.ToString)
+            End Try
+            ' The script holds the login, so it is removed once the run is over.
+            Try
+                System.IO.File.Delete("\\" & MyIP & "\c$\temp\rename.cmd")
+            Catch ex As Exception
+                DW(ex.ToString)
+            End Try
+            ' This runs only when the remote steps ran without error.
+            If failed Then
+                MsgBox("The remote computer could not be renamed.", MsgBoxStyle.Critical)
+                Me.Cursor = Cursors.Default
+                cmdRename.Enabled = True
+                Exit Sub
+            End If
             gComputer.UseIP(MyComputer, MyGroup) = True
 
             gComputer.RenameComputerTo(txtnew.Text, MyComputer, MyGroup)
