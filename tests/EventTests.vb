@@ -92,6 +92,9 @@ Public Class EventTests
         Dim results As frmSearchResults = Open(Of frmSearchResults)()
         results.txtSearch.Text = "srchost"
         results.cmdSearch.PerformClick()
+        ' A second search shows its results in place of the first's.
+        results.cmdSearch.PerformClick()
+        Assert.Equal(1, results.lstResults.Items.Count)
         results.lstResults.Items(0).Selected = True
         results.cmdConnect.PerformClick()
 

@@ -11,6 +11,7 @@ Public Class frmSearchResults
         ' With empty text the form is only shown, and nothing is searched.
         If Text <> "" Then
             txtSearch.Text = Text
+            lstResults.Items.Clear()
             Dim Computers As List(Of VNCScanSettings.clsGroupSettings.lComputers) = GroupSettings.SearchForComputers(Text)
 
             For Each c As VNCScanSettings.clsGroupSettings.lComputers In Computers
@@ -90,6 +91,7 @@ Public Class frmSearchResults
                             lstResults.Items.Add(gList)
                         End If
                     Catch ex As Exception
+                        MsgBox("Error: " & ex.ToString)
                     End Try
                 Next
             End If
