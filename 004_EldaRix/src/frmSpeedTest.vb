@@ -69,7 +69,7 @@ Public Class frmSpeedTest
                 Catch ex As Exception
                 End Try
 
-                Dim sw As New System.IO.StreamWriter(DestFile, True)
+                Using sw As New System.IO.StreamWriter(DestFile, True)
 
                 Updater.Start()
 
@@ -98,6 +98,7 @@ Public Class frmSpeedTest
                 Next
                 sw.Flush()
                 sw.Close()
+                End Using
             Else
                 MsgBox("Could not connect to " & ThisShare)
 
@@ -133,7 +134,7 @@ Public Class frmSpeedTest
 
             If System.IO.File.Exists(ThisFile) = True Then
 
-                Dim sr As New System.IO.StreamReader(ThisFile, True)
+                Using sr As New System.IO.StreamReader(ThisFile, True)
                 Dim BlockSize As Integer = 1024 * Val(txtSize.Text)
                 Start = Environment.TickCount
                 Updater.Start()
@@ -154,6 +155,7 @@ Public Class frmSpeedTest
                 Loop
 
                 sr.Close()
+                End Using
             Else
                 MsgBox("** The remote file doesn't exist or access is denied.")
             End If
@@ -172,9 +174,9 @@ Public Class frmSpeedTest
         If Stat = 1 Then
 
             Try
-                ' This is rounded to whole seconds. Before half a second has passed it is 0, the
-                ' division cannot convert to Long, and Speed stays 0.
-                Dim ElapsedTime As Double = Math.Round(Math.Floor((Environment.TickCount - Start)) / 1000, 0)
+                ' TickCount is in milliseconds. If no tick passed, the time is 0, the division cannot
+                ' convert to Long, and Speed stays 0.
+                Dim ElapsedTime As Double = Math.Floor((Environment.TickCount - Start)) / 1000
                 Dim Speed As Long = 0
 
                 Try
@@ -193,7 +195,7 @@ Public Class frmSpeedTest
 
         Else
             Try
-                Dim ElapsedTime As Double = Math.Round(Math.Floor((Environment.TickCount - Start)) / 1000, 0)
+                Dim ElapsedTime As Double = Math.Floor((Environment.TickCount - Start)) / 1000
                 Dim Speed As Long
                 Try
                     Speed = Transferred / ElapsedTime
