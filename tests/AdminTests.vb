@@ -75,6 +75,10 @@ Public Class AdminTests
         Catch ex As SocketException
             ' Another run's listener there answers as well.
         End Try
+        ' The chunk goes to the host's admin share, which Mono maps to /127.0.0.1/ADMIN$; what the
+        ' test makes there is removed again.
+        Dim made As Boolean = Not Directory.Exists("/127.0.0.1")
+        Directory.CreateDirectory("/127.0.0.1/ADMIN$")
         Try
             SelectNewComputer(Main, "127.0.0.1")
             Main.SpeedTestToolStripMenuItem.PerformClick()
@@ -88,8 +92,15 @@ Public Class AdminTests
             Assert.Contains("Creating temporary file chunk of 1MB", f.txtlog.Text)
             Assert.Contains("Writing 1MB to \\127.0.0.1\ADMIN$", f.txtlog.Text)
             Assert.False(offThread)
+            ' A share that isn't there stops the test at the send, with no speed.
+            f.txtShare.Text = "NONE$"
+            f.cmdTest.PerformClick()
+            Assert.True(WaitFor(Function() f.txtlog.Text.Contains("Error sending file") And f.cmdTest.Enabled), f.txtlog.Text)
+            Application.DoEvents()
+            Assert.DoesNotContain("SEND SPEED", f.txtlog.Text)
         Finally
             smb.Stop()
+            If made Then Directory.Delete("/127.0.0.1", True)
         End Try
     End Sub
 

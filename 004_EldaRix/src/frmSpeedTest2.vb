@@ -60,18 +60,30 @@ Public Class frmSpeedTest2
         uLog("Creating temporary file chunk of " & txtSize.Text & "MB ...")
 
         ' create a file
-        Dim objFSO = New StreamWriter(LocalFile, False)
+        Dim objFSO As StreamWriter = Nothing
         Dim TestChars As String
         ' Each line holds 1024 characters per MB, and 1024 lines are written. For example, 30
         ' gives 30,720 "x" per line, plus a 2-byte line break each.
         Dim PackageSize As Long = (1024 * Val(txtSize.Text))
-        TestChars = New String("x"c, CInt(PackageSize))
-        For i As Integer = 1 To 1024
-            objFSO.WriteLine(TestChars)
-        Next i
-        ' close the textfile
-        objFSO.Flush()
-        objFSO.Close()
+        Try
+            objFSO = New StreamWriter(LocalFile, False)
+            TestChars = New String("x"c, CInt(PackageSize))
+            For i As Integer = 1 To 1024
+                objFSO.WriteLine(TestChars)
+            Next i
+            ' close the textfile
+            objFSO.Flush()
+            objFSO.Close()
+        Catch ex As Exception
+            uLog("Error creating file: " & ex.Message)
+            Try
+                If objFSO IsNot Nothing Then objFSO.Close()
+            Catch
+            End Try
+            cmdTest.Enabled = True
+            GroupBox2.Enabled = True
+            Exit Sub
+        End Try
 
 
         ' now send it accross the network
@@ -86,6 +98,13 @@ Public Class frmSpeedTest2
             File.Copy(LocalFile, RemoteFile, True)
         Catch ex As Exception
             uLog("Error sending file: " & ex.Message)
+            Try
+                File.Delete(LocalFile)
+            Catch
+            End Try
+            cmdTest.Enabled = True
+            GroupBox2.Enabled = True
+            Exit Sub
         End Try
 
         ' TickCount is in milliseconds. If no tick passed, the time is 0, the division gives
@@ -129,15 +148,16 @@ Public Class frmSpeedTest2
 
         CurTime = Environment.TickCount
 
+        Dim Grabbed As Boolean = True
         Try
             File.Copy(RemoteFile, LocalFile, True)
         Catch ex As Exception
             uLog("Error grabbing file: " & ex.Message)
+            Grabbed = False
         End Try
 
-        ' This rounds to whole seconds, so a copy under half a second logs 0 seconds and a speed
-        ' of 0.
-        ElaspedTime = Math.Round(Math.Floor(Environment.TickCount - CurTime) / 1000, 0)
+        ' TickCount is in milliseconds. If no tick passed, the time is 0 and the speed stays 0.
+        ElaspedTime = Math.Floor(Environment.TickCount - CurTime) / 1000
 
         KBPerSec = 0
         Dim FileSize As Long = (1024 * Val(txtSize.Text)) * 1024
@@ -149,7 +169,7 @@ Public Class frmSpeedTest2
 
         End Try
 
-        uLog("DOWNLOAD SPEED: " & FormatNumber(KBPerSec, 0, False, True, True) & "KB/Sec in " & ElaspedTime & " seconds.")
+        If Grabbed Then uLog("DOWNLOAD SPEED: " & FormatNumber(KBPerSec, 0, False, True, True) & "KB/Sec in " & ElaspedTime & " seconds.")
         uLog("=======================================")
         cmdTest.Enabled = True
         GroupBox2.Enabled = True
