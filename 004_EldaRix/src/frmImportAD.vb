@@ -29,6 +29,8 @@ Public Class frmImportAD
             ' A new timer is made for each fetch because ImportComputers sets its interval and
             ' starts it.
             Flasher = New Timers.Timer
+            ' Elapsed then runs on the form's thread, which owns lblStatus.
+            Flasher.SynchronizingObject = Me
             lstComputers.Items.Clear()
             ' The import runs on its own thread so the form can still take the Stop click while
             ' the search is going.
@@ -91,7 +93,8 @@ Public Class frmImportAD
         Flasher.Interval = 2000
         Flasher.Start()
         lblStatus.Visible = True
-        For Each Result In resultQuery.FindAll
+        Dim Results As System.DirectoryServices.SearchResultCollection = resultQuery.FindAll
+        For Each Result In Results
             Dim ComputerName As String = Result.Properties("Name").Item(0)
             If ComputerName = "" = False Then
                 Dim lstItem As New Windows.Forms.ListViewItem
@@ -139,6 +142,7 @@ Public Class frmImportAD
                 Exit For
             End If
         Next Result
+        Results.Dispose()
         Me.cmdApplyDomain.Text = "Fetch"
         Flasher.Stop()
         lblStatus.Text = "Idle."
