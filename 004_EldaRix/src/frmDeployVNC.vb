@@ -420,20 +420,20 @@ Public Class frmDeployVNC
             Try
                 ' Service names are tried in order, and the first non-empty ImagePath wins. The
                 ' file probes below run only when no service entry gives a path.
-                ServerPath = objReg.CreateSubKey("SYSTEM\CurrentControlSet\Services\WinVNC").GetValue("ImagePath")
+                ServerPath = objReg.OpenSubKey("SYSTEM\CurrentControlSet\Services\WinVNC").GetValue("ImagePath")
             Catch ex As Exception
                 Dim msg As String = ex.ToString
             End Try
             If ServerPath = "" Then
                 Try
-                    ServerPath = objReg.CreateSubKey("SYSTEM\CurrentControlSet\Services\tvnserver").GetValue("ImagePath")
+                    ServerPath = objReg.OpenSubKey("SYSTEM\CurrentControlSet\Services\tvnserver").GetValue("ImagePath")
                 Catch ex As Exception
                     Dim msg As String = ex.ToString
                 End Try
             End If
             If ServerPath = "" Then
                 Try
-                    ServerPath = objReg.CreateSubKey("SYSTEM\CurrentControlSet\Services\WinVNC4").GetValue("ImagePath")
+                    ServerPath = objReg.OpenSubKey("SYSTEM\CurrentControlSet\Services\WinVNC4").GetValue("ImagePath")
                 Catch ex As Exception
 
                 End Try
@@ -441,18 +441,19 @@ Public Class frmDeployVNC
 
             If ServerPath = "" Then
                 Try
-                    ServerPath = objReg.CreateSubKey("SYSTEM\CurrentControlSet\Services\winvnc.exe").GetValue("ImagePath")
+                    ServerPath = objReg.OpenSubKey("SYSTEM\CurrentControlSet\Services\winvnc.exe").GetValue("ImagePath")
                 Catch ex As Exception
 
                 End Try
             End If
             If ServerPath = "" Then
                 Try
-                    ServerPath = objReg.CreateSubKey("SYSTEM\CurrentControlSet\Services\uvnc_service").GetValue("ImagePath")
+                    ServerPath = objReg.OpenSubKey("SYSTEM\CurrentControlSet\Services\uvnc_service").GetValue("ImagePath")
                 Catch ex As Exception
 
                 End Try
             End If
+            objReg.Close()
 
             If ServerPath = "" Then
                 Try
@@ -485,7 +486,7 @@ Public Class frmDeployVNC
             If ServerPath = "" Then
                 Try
                     If System.IO.File.Exists("\\" & strComputerName & "\c$\program files\tigthvnc\tvnserver.exe") Then
-                        ServerPath = "\\" & strComputerName & "\c$\program files\ultravnc\winvnc.exe"
+                        ServerPath = "\\" & strComputerName & "\c$\program files\tigthvnc\tvnserver.exe"
                     End If
                 Catch ex As Exception
 
@@ -494,7 +495,7 @@ Public Class frmDeployVNC
             If ServerPath = "" Then
                 Try
                     If System.IO.File.Exists("\\" & strComputerName & "\c$\program files (x86)\tigthvnc\tvnserver.exe") Then
-                        ServerPath = "\\" & strComputerName & "\c$\program files (x86)\ultravnc\tvnserver.exe"
+                        ServerPath = "\\" & strComputerName & "\c$\program files (x86)\tigthvnc\tvnserver.exe"
                     End If
                 Catch ex As Exception
 
@@ -508,9 +509,11 @@ Public Class frmDeployVNC
                 ServerPath = Replace(ServerPath, " -service", "")
                 ServerPath = Replace(ServerPath, ControlChars.Quote, "")
                 ServerPath = Trim(ServerPath)
-                Dim DriveLetter As String = Strings.Left(ServerPath, 1)
-                ServerPath = Replace(ServerPath, Strings.Left(ServerPath, 2), "")
-                ServerPath = "\\" & strComputerName & "\" & DriveLetter & "$" & ServerPath
+                If Not ServerPath.StartsWith("\\") Then
+                    Dim DriveLetter As String = Strings.Left(ServerPath, 1)
+                    ServerPath = Replace(ServerPath, Strings.Left(ServerPath, 2), "")
+                    ServerPath = "\\" & strComputerName & "\" & DriveLetter & "$" & ServerPath
+                End If
                 If System.IO.File.Exists(ServerPath) Then
                     Dim RemoteFileVersion As FileVersionInfo
                     Try
