@@ -25,7 +25,8 @@ Public Class clsActiveDirectory
             Search.PageSize = 1000
             Search.SizeLimit = 100000
             Search.Sort.PropertyName = "Name"
-            For Each Result As SearchResult In Search.FindAll
+            Dim Results As System.DirectoryServices.SearchResultCollection = Search.FindAll
+            For Each Result As SearchResult In Results
                 If Cancel Then Exit For
                 Dim Name As String = First(Result, "Name")
                 If Name <> "" Then
@@ -39,6 +40,7 @@ Public Class clsActiveDirectory
                     RaiseEvent FoundOne(Name, IP, DomainName, Desc)
                 End If
             Next
+            Results.Dispose()
         Catch ex As Exception
             DW("Active Directory search of " & DomainName & " failed: " & ex.ToString)
         End Try

@@ -80,7 +80,8 @@ Public Class frmCompanyInfo
         'UserName, FirstName, LastName, Initials, Title, Telephone, Department, Description, EmailAddress, Notes
         Dim myUser As New VNCScanSettings.Users("", MyCompany)
 
-        For Each myResult In mySearcher.FindAll()
+        Dim Results As System.DirectoryServices.SearchResultCollection = mySearcher.FindAll()
+        For Each myResult In Results
             myUser.UserName = myResult.Properties("sAMAccountName")(0)
             With myUser
                 .Company = MyCompany
@@ -104,6 +105,7 @@ Public Class frmCompanyInfo
                 End If
             End With
         Next
+        Results.Dispose()
 
     End Sub
 

@@ -162,10 +162,12 @@ Public Class frmScanning
             Search.PageSize = 1000
             Search.PropertiesToLoad.Add("Name")
             Dim Known As ArrayList = GroupSettings.GetComputerNames_AL(GroupName)
-            For Each result As System.DirectoryServices.SearchResult In Search.FindAll
+            Dim Results As System.DirectoryServices.SearchResultCollection = Search.FindAll
+            For Each result As System.DirectoryServices.SearchResult In Results
                 Dim Name As String = result.Properties.Item("Name").Item(0).ToString
                 If Name <> "" And Not Known.Contains(Name) Then gComputer.AddNewComputer(Name, GroupName)
             Next
+            Results.Dispose()
         Catch ex As Exception
             DW("Could not read the computers of " & ADPath & ": " & ex.Message)
         End Try

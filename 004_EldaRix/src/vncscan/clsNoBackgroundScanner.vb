@@ -155,10 +155,12 @@ Public Class clsNoBackgroundScanner
         ' Cleared before filling, so an empty search leaves Computers empty and StartScan neither
         ' prunes nor scans.
         Computers.Clear()
-        For Each result As System.DirectoryServices.SearchResult In Search.FindAll
+        Dim Results As System.DirectoryServices.SearchResultCollection = Search.FindAll
+        For Each result As System.DirectoryServices.SearchResult In Results
             Dim Name As String = result.Properties.Item("Name").Item(0).ToString
             If Name <> "" Then Computers.Add(Name)
         Next
+        Results.Dispose()
 
         GetADFinished = True
     End Sub
