@@ -198,6 +198,7 @@ Public Class frmRebootWizard
                     rk.DeleteSubKey("System\CurrentControlSet\Control\Safeboot\Network\WinVNC")
                     rk.DeleteSubKey("System\CurrentControlSet\Control\Safeboot\Network\WinVNC4")
                     rk.Flush()
+                    rk.Close()
                 Catch ex As Exception : Return False
                 End Try
             Else
@@ -249,6 +250,7 @@ Public Class frmRebootWizard
                         rk.CreateSubKey("System\CurrentControlSet\Control\Safeboot\Network\WinVNC4")
                         rk.CreateSubKey("System\CurrentControlSet\Control\Safeboot\Network\rexesvr")
                         rk.CreateSubKey("System\CurrentControlSet\Control\Safeboot\Network\winvnc.exe").Flush()
+                        rk.Close()
                     Catch ex As Exception : MsgBox("Error setting safe mode: " & ex.Message & vbNewLine & vbNewLine & "You may be able to succeed if you copy " & Application.StartupPath & "\safeboot.exe to the remote computer and execute it manually throught a VNC session." & vbNewLine & vbNewLine & "Likely cause for this error message: Either there is a firewall blocking Windows SMB traffic or you need to put an Administrator username and password valid on the remote computer into the computer or group properties." & vbNewLine & vbNewLine & ex.Message) : Return False
                     End Try
                 Else
@@ -312,6 +314,8 @@ Public Class frmRebootWizard
                     ' as a driver.
                     x.SetValue("", "Driver")
                     x.Flush()
+                    x.Close()
+                    rk.Close()
                 Catch ex As Exception : MsgBox("Error setting safe mode: " & ex.Message & vbNewLine & vbNewLine & "You may be able to succeed if you copy " & Application.StartupPath & "\safeboot.exe to the remote computer and execute it manually throught a VNC session." & vbNewLine & vbNewLine & "Likely cause for this error message: Either there is a firewall blocking Windows SMB traffic or you need to put an Administrator username and password valid on the remote computer into the computer or group properties." & vbNewLine & vbNewLine & ex.Message) : Return False
                 End Try
                 ' Shell is not told to wait, so True only means the command was launched, not that
@@ -425,6 +429,8 @@ Public Class frmRebootWizard
         rk = Microsoft.Win32.RegistryKey.OpenRemoteBaseKey(Microsoft.Win32.RegistryHive.LocalMachine, Computer)
         Dim rk2 As RegistryKey = rk.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", False)
         AllUsersStartupPath = rk2.GetValue("Common Desktop")
+        rk2.Close()
+        rk.Close()
         If AllUsersStartupPath <> "" Then
             Dim DriveLetter As String = Strings.Left(AllUsersStartupPath, 1)
             AllUsersStartupPath = Replace(AllUsersStartupPath, DriveLetter & ":", "\\" & Computer & "\" & DriveLetter & "$")
