@@ -287,13 +287,8 @@ Public Class SelrolioRDP
             RDP.DesktopWidth = My.Computer.Screen.Bounds.Width
             ' RDP.FullScreen is always set True here, and the flag passed to the event matches
             ' it.
-            If IsFullScreen Then
-                IsFullScreen = True
-                RaiseEvent FullScreen(IsFullScreen, HostName, GroupName, MyName)
-            Else
-                IsFullScreen = True
-                RaiseEvent FullScreen(IsFullScreen, HostName, GroupName, MyName)
-            End If
+            IsFullScreen = True
+            RaiseEvent FullScreen(IsFullScreen, HostName, GroupName, MyName)
             RDP.Connect()
         Catch ex As Exception
 
