@@ -384,6 +384,16 @@ Module Module1
             Return ex.Message
         End Try
     End Function
+    ''' <summary>
+    ''' The ImagePath of a service under SYSTEM\CurrentControlSet\Services of BaseKey (a remote
+    ''' machine's HKLM), or Nothing when the service has no key. The key is opened, not created.
+    ''' </summary>
+    Public Function ReadServiceImagePath(ByVal BaseKey As Microsoft.Win32.RegistryKey, ByVal Service As String) As String
+        Using svckey As Microsoft.Win32.RegistryKey = BaseKey.OpenSubKey("SYSTEM\CurrentControlSet\Services\" & Service)
+            If svckey Is Nothing Then Return Nothing
+            Return CStr(svckey.GetValue("ImagePath", Nothing))
+        End Using
+    End Function
 #End Region
 
 End Module

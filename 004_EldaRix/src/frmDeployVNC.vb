@@ -420,20 +420,20 @@ Public Class frmDeployVNC
             Try
                 ' Service names are tried in order, and the first non-empty ImagePath wins. The
                 ' file probes below run only when no service entry gives a path.
-                ServerPath = objReg.OpenSubKey("SYSTEM\CurrentControlSet\Services\WinVNC").GetValue("ImagePath")
+                ServerPath = ReadServiceImagePath(objReg, "WinVNC")
             Catch ex As Exception
                 Dim msg As String = ex.ToString
             End Try
             If ServerPath = "" Then
                 Try
-                    ServerPath = objReg.OpenSubKey("SYSTEM\CurrentControlSet\Services\tvnserver").GetValue("ImagePath")
+                    ServerPath = ReadServiceImagePath(objReg, "tvnserver")
                 Catch ex As Exception
                     Dim msg As String = ex.ToString
                 End Try
             End If
             If ServerPath = "" Then
                 Try
-                    ServerPath = objReg.OpenSubKey("SYSTEM\CurrentControlSet\Services\WinVNC4").GetValue("ImagePath")
+                    ServerPath = ReadServiceImagePath(objReg, "WinVNC4")
                 Catch ex As Exception
 
                 End Try
@@ -441,14 +441,14 @@ Public Class frmDeployVNC
 
             If ServerPath = "" Then
                 Try
-                    ServerPath = objReg.OpenSubKey("SYSTEM\CurrentControlSet\Services\winvnc.exe").GetValue("ImagePath")
+                    ServerPath = ReadServiceImagePath(objReg, "winvnc.exe")
                 Catch ex As Exception
 
                 End Try
             End If
             If ServerPath = "" Then
                 Try
-                    ServerPath = objReg.OpenSubKey("SYSTEM\CurrentControlSet\Services\uvnc_service").GetValue("ImagePath")
+                    ServerPath = ReadServiceImagePath(objReg, "uvnc_service")
                 Catch ex As Exception
 
                 End Try

@@ -535,13 +535,6 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Function ReadServiceImagePath(ByVal BaseKey As RegistryKey, ByVal Service As String) As String
-        Using svckey As RegistryKey = BaseKey.OpenSubKey("SYSTEM\CurrentControlSet\Services\" & Service)
-            If svckey Is Nothing Then Return Nothing
-            Return CStr(svckey.GetValue("ImagePath", Nothing))
-        End Using
-    End Function
-
     ''' <summary>
     ''' Opens Explorer on the share named by the current thread for every selected computer; a
     ''' failure for one computer does not stop the others.
