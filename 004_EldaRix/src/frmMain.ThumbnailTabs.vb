@@ -32,23 +32,15 @@ Partial Public Class frmMain
                     ' Deleting it stops the tab from being recreated. Answering Yes keeps the
                     ' file, so the tab reloads.
                     File.Delete(Application.StartupPath & "\" & "tm" & "_" & Me.RightTab.SelectedTab.Text & ".ini")
-
-                    Try
-                        CType(Me.RightTab.SelectedTab.AttachedControl.Controls(0), clsThumbNail.ThumbnailContainer).Close()
-                        Me.RightTab.Tabs.Remove(Me.RightTab.SelectedTab)
-                    Catch ex As Exception
-                        DW(ex.ToString)
-                    End Try
-
-
                 Catch ex As Exception
                     MsgBox("The saved thumbnail data could not be deleted." & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Save Thumbnail Tab Data?")
-                    Try
-                        CType(Me.RightTab.SelectedTab.AttachedControl.Controls(0), clsThumbNail.ThumbnailContainer).Close()
-                        Me.RightTab.Tabs.Remove(Me.RightTab.SelectedTab)
-                    Catch ex2 As Exception
-                        DW(ex2.ToString)
-                    End Try
+                End Try
+                ' The tab is closed whether or not the delete worked.
+                Try
+                    CType(Me.RightTab.SelectedTab.AttachedControl.Controls(0), clsThumbNail.ThumbnailContainer).Close()
+                    Me.RightTab.Tabs.Remove(Me.RightTab.SelectedTab)
+                Catch ex As Exception
+                    DW(ex.ToString)
                 End Try
             Else
 
