@@ -339,7 +339,7 @@ Public Class frmRemoteScript
         Dim sw As StreamWriter
         Try
             sw = New StreamWriter(ScriptDir & "\" & sjobFile)
-            If cmbScriptType.Text = "CMD" Then
+            If cmbScriptType.SelectedIndex = 0 Then
                 If txtScript.Lines(0) <> "%SYSTEMDRIVE%" Then
                     sw.WriteLine("%SYSTEMDRIVE%")
                     sw.WriteLine("cd \temp\vncscan")
