@@ -45,7 +45,7 @@ Partial Public Class frmMain
             Try
                 Dim sMinIP As Net.IPAddress = Net.IPAddress.Parse(GroupSettings.StartIP(GroupName))
                 Dim sMaxIP As Net.IPAddress = Net.IPAddress.Parse(GroupSettings.EndIP(GroupName))
-                If sMinIP.Address >= sMaxIP.Address Then
+                If BitConverter.ToUInt32(sMinIP.GetAddressBytes().Reverse().ToArray(), 0) >= BitConverter.ToUInt32(sMaxIP.GetAddressBytes().Reverse().ToArray(), 0) Then
                     MsgBox("The Address range is invalid.")
                     Exit Sub
                 End If
