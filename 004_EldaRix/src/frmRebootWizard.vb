@@ -80,14 +80,14 @@ Public Class frmRebootWizard
         Dim y = 0
         Dim YError As Integer = 0
         Try
-            ProgressBar1.Minimum = 0
-            ProgressBar1.Maximum = Computers.Count
+            OnWindowThread(Me, Sub() ProgressBar1.Minimum = 0)
+            OnWindowThread(Me, Sub() ProgressBar1.Maximum = Computers.Count)
             Dim i As Integer
             For i = 0 To Computers.Count - 1
                 Try
                     ' Value is the index before this computer is handled, so the bar counts
                     ' finished computers out of Computers.Count.
-                    ProgressBar1.Value = i
+                    Me.Invoke(New MethodInvoker(Sub() ProgressBar1.Value = i))
                 Catch ex As Exception
                 End Try
                 Try
@@ -157,7 +157,7 @@ Public Class frmRebootWizard
             Next
         Catch ex As Exception
         End Try
-        Me.Close()
+        OnWindowThread(Me, AddressOf Close)
         Exit Sub
     End Sub
     ''' <summary>
@@ -337,10 +337,11 @@ Public Class frmRebootWizard
         ' seconds. With the checkbox ticked but the text empty, no -t is sent, so shutdown uses
         ' its own default.
         If chkDisplayMessage.Checked = True Then
-            If txtMessage.Text <> "" Then
+            Dim Message As String = CStr(Me.Invoke(New Func(Of String)(Function() txtMessage.Text)))
+            If Message <> "" Then
                 ' Double quotes are removed from the message because it is wrapped in quotes on
                 ' the command line.
-                _cmd = _cmd & " -c " & Chr(34) & Replace(txtMessage.Text, Chr(34), "") & Chr(34) & " -t " & txtSeconds.Value
+                _cmd = _cmd & " -c " & Chr(34) & Replace(Message, Chr(34), "") & Chr(34) & " -t " & txtSeconds.Value
             End If
         Else
             _cmd = _cmd & " -t 2"
@@ -364,8 +365,9 @@ Public Class frmRebootWizard
     Private Function ScheduleReboot(ByVal ComputerName As String, ByVal Type As Integer, ByVal _time As String) As Boolean
         Dim _cmd As String = "AT " & QuoteArgument("\\" & ComputerName) & " " & _time & " shutdown"
         If chkDisplayMessage.Checked = True Then
-            If txtMessage.Text <> "" Then
-                _cmd = _cmd & " -c " & Chr(34) & Replace(txtMessage.Text, Chr(34), "") & Chr(34) & " -t " & txtSeconds.Value
+            Dim Message As String = CStr(Me.Invoke(New Func(Of String)(Function() txtMessage.Text)))
+            If Message <> "" Then
+                _cmd = _cmd & " -c " & Chr(34) & Replace(Message, Chr(34), "") & Chr(34) & " -t " & txtSeconds.Value
             End If
         Else
             _cmd = _cmd & " -t 2"
