@@ -30,13 +30,12 @@ Public Class frmSpeedTest
     Sub New(ByVal HostName As String)
 
         MyHost = HostName
-        ' TestWrite runs on a worker thread and Updater raises Elapsed on pool threads, and both
-        ' set control properties directly. Turning this check off stops WinForms from throwing on
-        ' those calls.
-        System.Windows.Forms.Control.CheckForIllegalCrossThreadCalls = False
 
         ' This call is required by the designer.
         InitializeComponent()
+        ' TestWrite runs on a worker thread and hands its control changes to the window's thread;
+        ' Updater raises Elapsed on the window's thread.
+        Updater.SynchronizingObject = Me
 
     End Sub
     Private Sub MyAuth()
@@ -49,15 +48,15 @@ Public Class frmSpeedTest
 
         If IsWindows(MyHost) = False Then
             MsgBox("Windows was not detected on the remote computer. Could be a firewall in the way of TCP Port 443?")
-            GroupBox2.Enabled = True
+            OnWindowThread(Me, Sub() GroupBox2.Enabled = True)
             Exit Sub
         End If
-        ProgressBar1.Value = ProgressBar1.Minimum
+        OnWindowThread(Me, Sub() ProgressBar1.Value = ProgressBar1.Minimum)
         Transferred = 0
         Stat = 1
-        cmdTest.Text = "Stop"
+        OnWindowThread(Me, Sub() cmdTest.Text = "Stop")
 
-        lblError.Visible = False
+        OnWindowThread(Me, Sub() lblError.Visible = False)
         Dim ThisShare As String = "\\" & MyHost & "\" & txtShare.Text
         Dim DestFile As String = ThisShare & "\speed.tmp"
         Try
@@ -91,7 +90,7 @@ Public Class frmSpeedTest
                     Try
                         ' ProgressBar1.Maximum is 1024, the same as Count, so each block moves the
                         ' bar one step.
-                        ProgressBar1.Value = i
+                        Me.Invoke(New MethodInvoker(Sub() ProgressBar1.Value = i))
                     Catch ex As Exception
                     End Try
 
@@ -124,7 +123,7 @@ Public Class frmSpeedTest
 
     Private Sub TestRead()
 
-        ProgressBar1.Value = ProgressBar1.Minimum
+        OnWindowThread(Me, Sub() ProgressBar1.Value = ProgressBar1.Minimum)
         Stat = 2
         Transferred = 0
 
@@ -148,7 +147,7 @@ Public Class frmSpeedTest
                     Try
                         ' If the file has more lines than Maximum, the out-of-range error is
                         ' swallowed and the bar stays full.
-                        ProgressBar1.Value += 1
+                        Me.Invoke(New MethodInvoker(Sub() ProgressBar1.Value += 1))
                     Catch ex As Exception
                     End Try
 
@@ -165,8 +164,8 @@ Public Class frmSpeedTest
         End Try
 
         Stat = 0
-        cmdTest.Text = "Start"
-        GroupBox2.Enabled = True
+        OnWindowThread(Me, Sub() cmdTest.Text = "Start")
+        OnWindowThread(Me, Sub() GroupBox2.Enabled = True)
     End Sub
 
     Private Sub Updater_Elapsed(sender As Object, e As System.Timers.ElapsedEventArgs) Handles Updater.Elapsed
