@@ -364,9 +364,10 @@ Partial Public Class frmConnectStatus
     Private Sub WatchTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WatchTimer.Tick
         Dim S As Threading.ThreadState = LaunchThread.ThreadState
         Select Case S
-            ' Any thread state other than Running logs a disconnect, removes the temp file and
-            ' closes the form.
-            Case Is <> Threading.ThreadState.Running
+            ' Running, or waiting on the viewer (WaitSleepJoin), is a session still going; any
+            ' other thread state logs a disconnect, removes the temp file and closes the form.
+            Case Threading.ThreadState.Running, Threading.ThreadState.WaitSleepJoin
+            Case Else
                 Try
                     cLog.DisconnectAction(HostName, GroupName, StartTime)
                     '/ Try to delete the temporary file for security and to make sure it didnt remain if the process is still running in mem
