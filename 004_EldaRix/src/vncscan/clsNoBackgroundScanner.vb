@@ -13,6 +13,7 @@ Public Class clsNoBackgroundScanner
     Private GroupNames As ArrayList
     Private threaded As Boolean = False
     Private ShouldAbort As Boolean = False
+    Private ScanThread As Threading.Thread
     Public GetADFinished As Boolean = False
     Public ADpath As String = "" 'Ad path of the groups sync computers.
     Private WithEvents BackScanner As frmScanning
@@ -40,7 +41,7 @@ Public Class clsNoBackgroundScanner
     Public Sub Abort()
         ShouldAbort = True
         Try
-            Threading.Thread.CurrentThread.Abort()
+            ScanThread.Abort()
         Catch ex As Exception
 
         End Try
@@ -84,6 +85,7 @@ Public Class clsNoBackgroundScanner
     'Use this function to scan multiple groups ina thread.
     Public Sub ScanMultipleGroups()
         threaded = True
+        ScanThread = Threading.Thread.CurrentThread
         Computers = New ArrayList
         ' Flushed once before the loop so every group resolves against fresh DNS answers rather
         ' than cached ones.
