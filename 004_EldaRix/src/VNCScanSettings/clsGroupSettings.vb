@@ -275,16 +275,17 @@ Public Class clsGroupSettings
             Dim dataReader As OleDbDataReader
             Try
                 dataReader = ocommand.ExecuteReader()
-                dataReader.Read()
-                Try
-                    If IsDBNull(dataReader(0)) Then
-                        S = ""
-                    Else
-                        S = dataReader(0)
-                    End If
-                Catch ex As OleDbException
-                    DW(ex.ToString)
-                End Try
+                If dataReader.Read() Then
+                    Try
+                        If IsDBNull(dataReader(0)) Then
+                            S = ""
+                        Else
+                            S = dataReader(0)
+                        End If
+                    Catch ex As OleDbException
+                        DW(ex.ToString)
+                    End Try
+                End If
             Catch ex As OleDbException
                 DW(ex.ToString)
             End Try
