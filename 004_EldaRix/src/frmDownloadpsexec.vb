@@ -57,7 +57,7 @@ Public Class frmDownloadpsexec
 
             progress = New DownloadProgressHandler(AddressOf DownloadProgress)
             AddStatus("Downloading: ")
-            result = wd.Download("http://www.selrolio.com/psexec.exe", progress)
+            result = wd.Download("https://www.selrolio.com/psexec.exe", progress)
             fStream = New FileStream(Application.StartupPath & "\psexec.exe", IO.FileMode.Create)
             Try
                 fStream.Write(result, 0, result.Length)
