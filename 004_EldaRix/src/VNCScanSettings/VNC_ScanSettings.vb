@@ -214,9 +214,14 @@ Public Class Company
 
         End Try
         Try
-            ' Only the Company_ file is moved. The "<company>_Users.xml" file keeps the old name.
-            ' If the move fails, the error is ignored.
+            ' The Company_ file and the "<company>_Users.xml" file are moved. If a move fails, the
+            ' error is ignored.
             IO.File.Move(GetClientsPath() & "\Company_" & MyCompany & ".xml", GetClientsPath() & "\Company_" & NewName & ".xml")
+        Catch ex As Exception
+
+        End Try
+        Try
+            IO.File.Move(GetClientsPath() & "\" & MyCompany & "_Users.xml", GetClientsPath() & "\" & NewName & "_Users.xml")
         Catch ex As Exception
 
         End Try
