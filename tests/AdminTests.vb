@@ -120,6 +120,12 @@ Public Class AdminTests
             Assert.Equal("Scan complete. 1 computers found.", scan.lblStatus.Text)
             Assert.Equal({"127.0.0.1"}, GroupSettings.GetComputerNames_AL("Default Group").Cast(Of String).ToArray())
             Assert.True(gComputer.FoundVNC("127.0.0.1", "Default Group"))
+            ' A range that runs on into the next third octet is scanned too.
+            scan.Close()
+            GroupSettings.StartIP("Default Group") = "127.0.0.254"
+            GroupSettings.EndIP("Default Group") = "127.0.1.1"
+            Main.cmdScanGroup.PerformClick()
+            Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmScanning)().Any(Function(f) f.lblStatus.Text.StartsWith("Scan complete"))))
         Finally
             vnc.Stop()
         End Try

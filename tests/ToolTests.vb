@@ -57,8 +57,17 @@ Public Class ToolTests
         For i As Integer = 1 To 5
             w.Wizard1.PerformNextButtonClick()
         Next
-        w.Wizard1.PerformFinishButtonClick()
-        Assert.True(WaitFor(Function() LogLines("shutdown").Length = 2))
+        ' With the cross-thread checks on, as under a debugger, the run still reaches each computer
+        ' and the wizard closes when it is done.
+        Dim checks As Boolean = Control.CheckForIllegalCrossThreadCalls
+        Control.CheckForIllegalCrossThreadCalls = True
+        Try
+            w.Wizard1.PerformFinishButtonClick()
+            Assert.True(WaitFor(Function() LogLines("shutdown").Length = 2))
+            Assert.True(WaitFor(Function() w.IsDisposed))
+        Finally
+            Control.CheckForIllegalCrossThreadCalls = checks
+        End Try
         Assert.Equal({"shutdown -t 2 -m \\127.0.0.1 -f -r", "shutdown -t 2 -m \\127.0.0.2 -f -r"}, LogLines("shutdown"))
         Assert.True(Main.Visible)
     End Sub

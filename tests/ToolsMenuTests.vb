@@ -48,6 +48,8 @@ Public Class ToolsMenuTests
         Assert.Equal("Nightly backup", editor.txtNotes.Text)
         editor.cmdSaveClose.PerformClick()
         Assert.Equal("payload", File.ReadAllText(Path.Combine(Root, "jobs", "Backup", "payload.txt")))
+        ' A Windows CMD Shell script first changes to the folder it is copied to, once.
+        Assert.Equal({"%SYSTEMDRIVE%", "cd \temp\vncscan", "echo hi"}, File.ReadAllLines(Path.Combine(Root, "jobs", "Backup", "script.cmd")).Take(3))
     End Sub
 
     <Fact>
@@ -85,7 +87,17 @@ Public Class ToolsMenuTests
         info.cmdOK.PerformClick()
         Assert.Equal("Acme", companies.cmbCompany.Text)
         companies.cmdEditCompany.PerformClick()
-        Assert.Equal("Springfield", Open(Of frmCompanyInfo)().txtCity.Text)
+        info = Open(Of frmCompanyInfo)()
+        Assert.Equal("Springfield", info.txtCity.Text)
+        ' A user added on the users tab, the company renamed: the user stays with it.
+        info.TabControl1.SelectedTab = info.TabPage3
+        info.cmdAdd.PerformClick()
+        Dim user As frmUserProperties = Open(Of frmUserProperties)()
+        user.txtUserName.Text = "jdoe"
+        user.cmdOK.PerformClick()
+        info.txtCompanyName.Text = "Acme Ltd"
+        info.cmdOK.PerformClick()
+        Assert.Equal({"jdoe"}, New VNCScanSettings.Company("Acme Ltd").EnumerateUsers())
     End Sub
 
     <Fact>
