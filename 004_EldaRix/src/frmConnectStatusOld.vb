@@ -264,7 +264,7 @@ Public Class frmConnectStatusOld
     End Sub
 
     Private Sub WatchTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WatchTimer.Tick
-        If LaunchThread.ThreadState <> 0 Then
+        If LaunchThread.ThreadState <> 0 And LaunchThread.ThreadState <> Threading.ThreadState.WaitSleepJoin Then
             Try
                 cLog.DisconnectAction(HostName, GroupName, StartTime)
                 System.IO.File.Delete(TempPath)
