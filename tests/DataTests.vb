@@ -44,6 +44,12 @@ Public Class DataTests
         Assert.True(GroupSettings.GroupExists("Lab"))
         GroupSettings.PortNum("Lab") = "5901"
         Assert.Equal("5901", GroupSettings.PortNum("Lab"))
+        ' A value is stored as given, apostrophe and all.
+        GroupSettings.WindowsUserName("Lab") = "o'brien"
+        Assert.Equal("o'brien", GroupSettings.WindowsUserName("Lab"))
+        ' A setting for a group that is not there yet adds the group, after another group's.
+        GroupSettings.PortNum("Lab2") = "5902"
+        Assert.Equal("5902", GroupSettings.PortNum("Lab2"))
         gComputer.AddNewComputer("PC-01", "Lab")
 
         GroupSettings.DeleteGroup("Lab", True)

@@ -16,6 +16,7 @@ Public Class clsGroupSettings
     Private oAccessConn As OleDbConnection
     Private conn As String
     Private Exists As Boolean
+    Private ExistsGroup As String
     Private MyDs As DataSet
     Private _LastSort As String
     ''' <summary>
@@ -305,17 +306,15 @@ Public Class clsGroupSettings
             ' logging it.
             If GroupName <> "" And Setting <> "" Then
                 DW("Attempting to set " & Setting & " for " & GroupName & " to " & value)
-                ' Exists is kept on the instance, not per group. Only calls made while it is still
-                ' False check for the group and add it. Once it turns True, every later call on
-                ' this instance goes straight to the UPDATE for any group name, and an UPDATE that
-                ' matches no row changes nothing.
-                If Exists = False Then
+                ' Exists holds for the group named in ExistsGroup. A call for that group goes
+                ' straight to the UPDATE; a call for any other group checks for it and adds it.
+                If Exists = False Or ExistsGroup <> GroupName Then
                     If GroupExists(GroupName) = False Then
                         AddGroup(GroupName)
                     End If
                     Exists = GroupExists(GroupName)
+                    ExistsGroup = GroupName
                 End If
-                value = Replace(value, "'", "''")
                 ' Jet's OLE DB provider binds parameters by position, not by name. The "@Setting"
                 ' placeholder takes the first parameter added and the "?" takes the second, so
                 ' Sparam must stay ahead of GroupName in the Parameters collection. Setting itself
