@@ -538,6 +538,8 @@ Partial Public Class frmComputerProperties
         Dim MySettings As New clsXML.Settings("Commands", GetCommandsPath)
         Dim myArray As Array
         myArray = MySettings.GetSectionNames
+        ' The list is filled on the window's thread, after the stored command was set there.
+        OnWindowThread(Me, Sub()
         cmbCommands.Items.Clear()
         If myArray.Length > 0 Then
 
@@ -559,6 +561,7 @@ Partial Public Class frmComputerProperties
             End Try
 
         End If
+                       End Sub)
     End Sub
 
 
