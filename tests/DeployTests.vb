@@ -65,6 +65,17 @@ Public Class DeployTests
         Assert.Equal({"+127.0.0.1/255.255.255.255"}, again.Connections_lstAuthHosts.Items.Cast(Of String)().ToArray())
         Assert.Equal("ConnectPriority REG_DWORD 2", String.Join(" ", again.lstCustom.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text)))
         again.Dispose()
+
+        ' Another flavor stages its settings in the registry: the last import script takes both
+        ' the pushvnc4 and the pushvnc5 copies.
+        Dim tight As New frmDeployEditor("")
+        tight.Show()
+        tight.txtProfileName.Text = "Tight"
+        tight.cmbVNCVersion.SelectedItem = "TightVNC"
+        Using AnswerMessageBoxes(Sub(m) m.Close())
+            tight.CmdSave.PerformClick()
+        End Using
+        Assert.Contains("tmp5.reg", File.ReadAllText(Path.Combine(FileIO.SpecialDirectories.Temp, "vncscan.cmd")))
     End Sub
 
     <Fact>

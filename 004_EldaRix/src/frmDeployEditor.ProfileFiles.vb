@@ -311,8 +311,9 @@ Partial Public Class frmDeployEditor
         sw5.Close()
 
         Temp2 = New StreamWriter(My.Computer.FileSystem.SpecialDirectories.Temp & "\vncscan.cmd", False)
-        ' passid is 4 after the loop, so this line imports tmp4.reg.
+        ' passid is 4 after the loop, so this line imports tmp4.reg, and the next one tmp5.reg.
         Temp2.WriteLine(Environment.SystemDirectory & "\regedit" & " /s " & Chr(34) & MyProfileFolder & "\tmp" & passid & ".reg" & Chr(34))
+        Temp2.WriteLine(Environment.SystemDirectory & "\regedit" & " /s " & Chr(34) & MyProfileFolder & "\tmp5.reg" & Chr(34))
         Temp2.Flush()
         Temp2.Close()
         ' Wait = True blocks until the script ends, before WriteFile runs.
