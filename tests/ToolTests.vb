@@ -132,6 +132,12 @@ Public Class ToolTests
         Dim Saved As String() = Directory.GetFiles(Folder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f).ToArray()
         Dim Zip As String = Path.Combine(Root, "Hello.zip")
         list.lstScripts.Items(0).Selected = True
+        ' Cancel in the save dialog leaves the script as it was and makes no archive.
+        Dim Xml As String = File.ReadAllText(Path.Combine(Folder, "script.xml"))
+        Using Answer(Of Form)(Sub(f) If f.GetType().Name = "DialogForm" Then CType(f.CancelButton, Button).PerformClick())
+            list.ExportScriptToolStripMenuItem.PerformClick()
+        End Using
+        Assert.Equal(Xml, File.ReadAllText(Path.Combine(Folder, "script.xml")))
         Using Choose(Zip)
             list.ExportScriptToolStripMenuItem.PerformClick()
         End Using

@@ -99,7 +99,7 @@ Public Class frmEditScripts
                 frmSF.DefaultExt = ".zip"
                 frmSF.Filter = ".zip|*.zip"
                 frmSF.FileName = lstScripts.SelectedItems(0).Text & ".zip"
-                frmSF.ShowDialog()
+                If frmSF.ShowDialog() <> DialogResult.OK Then Exit Sub
                 sFilePath = frmSF.FileName
                 zippaths = zippaths & " a " & Chr(34) & sFilePath & Chr(34) & " " & Chr(34) & ScriptsRoot & "\" & lstScripts.SelectedItems(0).Text & "\*" & Chr(34)
                 ' The credentials are blanked in the stored script.xml itself, not just in the
@@ -124,7 +124,7 @@ Public Class frmEditScripts
             frmSF.CheckFileExists = True
             frmSF.DefaultExt = ".zip"
             frmSF.Filter = ".zip|*.zip"
-            frmSF.ShowDialog()
+            If frmSF.ShowDialog() <> DialogResult.OK Then Exit Sub
             sFilePath = frmSF.FileName
             ' The archive name becomes the script folder name, so "Backup.zip" imports into
             ' ScriptsRoot\Backup. An existing folder of that name is reused.
