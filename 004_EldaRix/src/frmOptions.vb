@@ -383,7 +383,7 @@ Public Class frmOptions
                     Select Case MsgBox("You've changed the root location to the data.  " & _
                                  "Would you like me to COPY all of the files and folders from " & _
                                  txtDataRootPath.Text & "\VNCScan to " & _
-                                 browse.SelectedPath & "\VNCScan?", MsgBoxStyle.YesNoCancel, "Confirm Data Path Change")
+                                 browse.SelectedPath & "\VNCScan?  The data, jobs and profiles folders already in " & browse.SelectedPath & " are deleted first.", MsgBoxStyle.YesNoCancel, "Confirm Data Path Change")
 
                         Case MsgBoxResult.Yes
                             Me.UseWaitCursor = True
@@ -410,7 +410,7 @@ Public Class frmOptions
                             O = "xcopy /e /c /f /h /r /k /y " & txtDataRootPath.Text & "\*.* " & browse.SelectedPath
 
                             Dim sh As New Process
-                            Process.Start("xcopy.exe", "/e /c /f /h /r /k /y " & Chr(34) & txtDataRootPath.Text & "\*.*" & Chr(34) & " " & Chr(34) & browse.SelectedPath & Chr(34))
+                            Process.Start("xcopy.exe", "/e /c /f /h /r /k /y " & Chr(34) & txtDataRootPath.Text & "\*.*" & Chr(34) & " " & Chr(34) & browse.SelectedPath & Chr(34)).WaitForExit()
 
                         Case MsgBoxResult.No
 
