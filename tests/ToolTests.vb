@@ -47,6 +47,11 @@ Public Class ToolTests
 
     <Fact>
     Public Sub RebootWizardRestartsEachComputerThroughShutdown()
+        ' With no computer chosen, the wizard says so and closes.
+        Using AnswerMessageBoxes(Sub(m) m.Close())
+            Main.Clients2_7.PerformClick()
+            Assert.True(WaitFor(Function() Not Application.OpenForms.OfType(Of frmRebootWizard)().Any()))
+        End Using
         ' Each computer is reached by its name, which is its address.
         SelectNewComputer(Main, "127.0.0.1", "127.0.0.2")
         For Each c As String In {"127.0.0.1", "127.0.0.2"}

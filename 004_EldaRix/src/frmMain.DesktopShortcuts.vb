@@ -450,7 +450,7 @@ Partial Public Class frmMain
                 Dim cArray() As String = GetSelectedComputers(False)
 
                 ' The reboot wizard takes its list as an ArrayList.
-                Dim c1 As New ArrayList(cArray)
+                Dim c1 As New ArrayList(If(cArray, New String() {}))
                 RebootForm = New frmRebootWizard(c1, SelectedGroup)
                 RebootForm.Show()
             Case "Computer Properties"

@@ -238,7 +238,7 @@ Partial Public Class frmMain
         Dim ar As Collections.ArrayList
         Dim sGroupSelected() As String
         sGroupSelected = GetSelectedComputers(True)
-        ar = New ArrayList(sGroupSelected)
+        ar = New ArrayList(If(sGroupSelected, New String() {}))
         RebootForm = New frmRebootWizard(ar, SelectedGroup)
         RebootForm.Show()
     End Sub

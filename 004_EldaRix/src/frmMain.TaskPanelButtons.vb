@@ -553,7 +553,7 @@ Partial Public Class frmMain
 
     Private Sub cmdReboot_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdReboot.Click
         Dim rComputers() As String = GetSelectedComputers(False)
-        Dim rBootArray As New ArrayList(rComputers)
+        Dim rBootArray As New ArrayList(If(rComputers, New String() {}))
         RebootForm = New frmRebootWizard(rBootArray, SelectedGroup)
         RebootForm.Show()
     End Sub

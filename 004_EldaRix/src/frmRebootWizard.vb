@@ -20,7 +20,8 @@ Public Class frmRebootWizard
 
     End Sub
     ''' <summary>
-    ''' Empty names are skipped. If no names are left, the user is told and the form closes.
+    ''' Empty names are skipped. If no names are left, the user is told and the form closes once
+    ''' it is shown.
     ''' </summary>
     Private Sub FillComputers()
         Try
@@ -37,7 +38,7 @@ Public Class frmRebootWizard
         End Try
         If lstComputers.Items.Count = 0 Then
             MsgBox("Can't reboot without any computers!")
-            Me.Close()
+            AddHandler Me.Shown, Sub() Me.Close()
         End If
     End Sub
     Private Sub chkDisplayMessage_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
