@@ -146,6 +146,12 @@ Public Class EventTests
             item.PerformClick()
             Assert.True(WaitFor(Function() Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType() Is items(item) AndAlso f.Visible)), item.Name)
         Next
+        ' With no computer chosen, the password wizards say so instead of failing.
+        Main.lstClients.SelectedItems.Clear()
+        Using AnswerMessageBoxes(Sub(m) m.Close())
+            Main.Clients1_6.PerformClick()
+            Main.Clients2_6.PerformClick()
+        End Using
     End Sub
 
     <Fact>

@@ -73,7 +73,7 @@ Partial Public Class frmMain
         Catch
             Exit Sub
         End Try
-        Dim oFrm As New frmVNCPasswordWizard(New ArrayList(SelComputers))
+        Dim oFrm As New frmVNCPasswordWizard(New ArrayList(If(SelComputers, New String() {})))
         oFrm.Show()
     End Sub
 

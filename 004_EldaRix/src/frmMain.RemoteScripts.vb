@@ -585,7 +585,7 @@ Partial Public Class frmMain
         End Try
 
         ' The wizard gets its own ArrayList copy of the selection.
-        SelComputers2 = New ArrayList(SelComputers)
+        SelComputers2 = New ArrayList(If(SelComputers, New String() {}))
         Dim oFrm As New frmWindowsPasswordWizard(SelComputers2)
         oFrm.Show()
 
