@@ -40,8 +40,9 @@ Public Class frmWindowsPasswordWizard
     Dim Finished As Integer
     Dim Count As Integer
     Private Sub frmWindowsPasswordWizard_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' Worker threads started per computer update the list views, cursor and wizard buttons
-        ' directly, so cross-thread checks are turned off for the whole form.
+        ' Worker threads started per computer read the wizard's boxes directly, so cross-thread
+        ' checks are turned off for the whole form; they change the list views, cursor and wizard
+        ' buttons on the form's thread.
         Control.CheckForIllegalCrossThreadCalls = False
         Count = Computers.Count
         Finished = 0
@@ -136,6 +137,7 @@ Public Class frmWindowsPasswordWizard
     Private Sub ChangePass()
         Dim Name As String = Threading.Thread.CurrentThread.Name
         Status("Updating password on " & Name, 0)
+        OnWindowThread(Me, Sub()
         Try
             For i = 0 To lstComputers.Items.Count - 1
                 If lstComputers.Items(i).Text = Name Then
@@ -146,10 +148,11 @@ Public Class frmWindowsPasswordWizard
         Catch ex As Exception
 
         End Try
+                       End Sub)
         Dim w As New Selrolio.clsWMI(Name)
         Dim results As Boolean
-        ' Alternate credentials are passed whenever a login name is filled in.
-        If txtWinUserName.Text <> "" Then
+        ' Alternate credentials are passed when that option is chosen and a login name is filled in.
+        If chkUseAlternate.Checked And txtWinUserName.Text <> "" Then
             results = w.ChangeWindowsPassword(txtNewUserName.Text, txtNewPassword.Text, txtWinUserName.Text, txtWinPassword.Text)
         Else
             'No alternate credentials
