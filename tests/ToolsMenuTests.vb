@@ -98,6 +98,14 @@ Public Class ToolsMenuTests
         info.txtCompanyName.Text = "Acme Ltd"
         info.cmdOK.PerformClick()
         Assert.Equal({"jdoe"}, New VNCScanSettings.Company("Acme Ltd").EnumerateUsers())
+        ' A new company under that name is refused, and the first keeps its city.
+        companies.cmdNewCompany.PerformClick()
+        info = Open(Of frmCompanyInfo)()
+        info.txtCompanyName.Text = "Acme Ltd"
+        Using AnswerMessageBoxes(Sub(m) m.Close())
+            info.cmdOK.PerformClick()
+        End Using
+        Assert.Equal("Springfield", New VNCScanSettings.Company("Acme Ltd").City)
     End Sub
 
     <Fact>

@@ -174,8 +174,8 @@ Public Class frmCompanyInfo
     End Sub
 
     Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
-        ' SaveCompany shows a message and writes nothing when the name is empty. The dialog closes
-        ' either way.
+        ' SaveCompany shows a message and writes nothing when the name is empty or another company's.
+        ' The dialog closes either way.
         SaveCompany()
         Me.Close()
     End Sub
@@ -184,6 +184,11 @@ Public Class frmCompanyInfo
 
         If txtCompanyName.Text = "" Then
             MsgBox("Please enter a company name")
+            Exit Sub
+        End If
+        ' Another company's name is refused, so its file is not replaced by this one.
+        If String.Compare(txtCompanyName.Text, MyCompany, True) <> 0 AndAlso IO.File.Exists(GetClientsPath() & "\Company_" & txtCompanyName.Text & ".xml") Then
+            MsgBox("A company with that name already exists")
             Exit Sub
         End If
 
