@@ -50,6 +50,20 @@ Public Class ToolsMenuTests
         Assert.Equal("payload", File.ReadAllText(Path.Combine(Root, "jobs", "Backup", "payload.txt")))
         ' A Windows CMD Shell script first changes to the folder it is copied to, once.
         Assert.Equal({"%SYSTEMDRIVE%", "cd \temp\vncscan", "echo hi"}, File.ReadAllLines(Path.Combine(Root, "jobs", "Backup", "script.cmd")).Take(3))
+        ' A script file that can't be written is reported.
+        Directory.CreateDirectory(Path.Combine(Root, "jobs", "Locked", "script.cmd"))
+        scripts.cmdAdd.PerformClick()
+        editor = Open(Of frmRemoteScript)()
+        editor.txtJobName.Text = "Locked"
+        editor.txtScript.Text = "echo hi"
+        Dim told As Integer = 0
+        Using AnswerMessageBoxes(Sub(m)
+                                     told += 1
+                                     m.Close()
+                                 End Sub)
+            editor.cmdSaveClose.PerformClick()
+        End Using
+        Assert.Equal(1, told)
     End Sub
 
     <Fact>

@@ -350,6 +350,8 @@ Public Class frmRemoteScript
             For i As Integer = 0 To txtScript.Lines.GetUpperBound(0)
                 sw.WriteLine(txtScript.Lines(i))
             Next
+        Catch ex As Exception When TypeOf ex Is IOException Or TypeOf ex Is UnauthorizedAccessException
+            MsgBox("The script file could not be written: " & ex.Message, MsgBoxStyle.Exclamation)
         Catch ex As Exception
             ex.ToString()
         End Try
