@@ -155,8 +155,8 @@ Partial Public Class frmConnectStatus
                 f.WriteLine("CD " & PathToVNC & vbNewLine)
                 DW("CD " & PathToVNC & vbNewLine)
 
-                f.WriteLine(ExePath)
-                DW(ExePath)
+                f.WriteLine(ExePath & " " & Parms)
+                DW(ExePath & " " & Parms)
                 f.Close()
                 f.Dispose()
                 Try
