@@ -34,6 +34,8 @@ Public Class AdminTests
     <Fact>
     Public Sub VNCPasswordWizardRunsPsexecOnEachComputerAndCloses()
         PS.ScriptEngine = "psexec.exe"
+        PS.WindowsUserName = "admin"
+        PS.WindowsPassword = Encrypt("s3cret", "admin")
         SelectNewComputer(Main, "127.0.0.1", "127.0.0.2")
         ' Each computer is reached by its name, which is its address.
         For Each c As String In {"127.0.0.1", "127.0.0.2"}
@@ -46,6 +48,9 @@ Public Class AdminTests
             Main.Clients1_6.PerformClick()
             Dim w As frmVNCPasswordWizard = Application.OpenForms.OfType(Of frmVNCPasswordWizard)().Single()
             w.txtNewPassword.Text = "newpw"
+            ' The stored login fills the boxes, but the current user is chosen: none is sent.
+            Assert.Equal("admin", w.txtWinUserName.Text)
+            w.chkUseCurrent.Checked = True
             ' Welcome, credentials, choice, then the computers page's Next starts the work.
             For i As Integer = 1 To 4
                 w.Wizard1.PerformNextButtonClick()

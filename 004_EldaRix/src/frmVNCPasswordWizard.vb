@@ -904,7 +904,7 @@ Public Class frmVNCPasswordWizard
                 CL = Chr(34) & Application.StartupPath & "\" & PS.ScriptEngine & Chr(34)
 
                 CL = BE & " \\" & computername
-                If txtWinUserName.Text <> "" And txtWinPassword.Text <> "" Then
+                If chkUseAlternate.Checked And txtWinUserName.Text <> "" And txtWinPassword.Text <> "" Then
                     If LCase(txtDomain.Text) = "%host%" Then txtDomain.Text = computername
                     If txtDomain.Text <> "" Then
                         user = txtDomain.Text & "\" & txtWinUserName.Text
