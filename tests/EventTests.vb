@@ -146,11 +146,14 @@ Public Class EventTests
             item.PerformClick()
             Assert.True(WaitFor(Function() Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType() Is items(item) AndAlso f.Visible)), item.Name)
         Next
-        ' With no computer chosen, the password wizards say so instead of failing.
+        ' With no computer chosen, the password wizards say so and close.
         Main.lstClients.SelectedItems.Clear()
+        Dim wizards As Func(Of Integer) = Function() Application.OpenForms.Cast(Of Form).Count(Function(f) TypeOf f Is frmVNCPasswordWizard OrElse TypeOf f Is frmWindowsPasswordWizard)
+        Dim before As Integer = wizards()
         Using AnswerMessageBoxes(Sub(m) m.Close())
             Main.Clients1_6.PerformClick()
             Main.Clients2_6.PerformClick()
+            Assert.True(WaitFor(Function() wizards() = before))
         End Using
     End Sub
 

@@ -98,10 +98,10 @@ Public Class frmVNCPasswordWizard
         Catch ex As Exception
 
         End Try
-        ' Close only requests closing; the credential setup below still runs before Load returns.
+        ' The form closes once it is shown; the credential setup below still runs before Load returns.
         If lstComputers.Items.Count = 0 Then
             MsgBox("Can't do anything without any computers!")
-            Me.Close()
+            AddHandler Me.Shown, Sub() Me.Close()
         End If
         Try
             ' Explicit admin credentials take precedence over those stored for the first computer

@@ -63,7 +63,7 @@ Public Class frmWindowsPasswordWizard
         Count = lstComputers.Items.Count
         If lstComputers.Items.Count = 0 Then
             MsgBox("Can't reboot without any computers!")
-            Me.Close()
+            AddHandler Me.Shown, Sub() Me.Close()
         End If
         Try
             If admUser <> "" Then
