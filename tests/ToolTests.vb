@@ -124,8 +124,6 @@ Public Class ToolTests
 
     <Fact>
     Public Sub ScriptExportedAsZipComesBackOnImport()
-        ' The push file is chosen beside the program, where utils\zip\7z.exe is.
-        PS.PushPath = Application.StartupPath & "\vnc7.cmd"
         Main.Tools10_1.PerformClick()
         Dim list As frmEditScripts = Application.OpenForms.OfType(Of frmEditScripts)().Single()
         list.cmdAdd.PerformClick()
@@ -137,6 +135,11 @@ Public Class ToolTests
         Dim Saved As String() = Directory.GetFiles(Folder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f).ToArray()
         Dim Zip As String = Path.Combine(Root, "Hello.zip")
         list.lstScripts.Items(0).Selected = True
+        ' Export before a push file is chosen does nothing. Here it is chosen beside the program,
+        ' where utils\zip\7z.exe is.
+        PS.PushPath = ""
+        list.ExportScriptToolStripMenuItem.PerformClick()
+        PS.PushPath = Application.StartupPath & "\vnc7.cmd"
         ' Cancel in the save dialog leaves the script as it was and makes no archive.
         Dim Xml As String = File.ReadAllText(Path.Combine(Folder, "script.xml"))
         Using Answer(Of Form)(Sub(f) If f.GetType().Name = "DialogForm" Then CType(f.CancelButton, Button).PerformClick())

@@ -93,8 +93,10 @@ Public Class frmEditScripts
     Private Sub ExportScriptToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ExportScriptToolStripMenuItem.Click
         Dim frmSF As New SaveFileDialog
         Dim sFilePath As String
-        Dim zippaths As String = Chr(34) & IO.Path.GetDirectoryName(PS.PushPath) & "\utils\zip\7z.exe" & Chr(34)
+        Dim zippaths As String
         Try
+            ' With no push file chosen yet, GetDirectoryName throws here and nothing is done.
+            zippaths = Chr(34) & IO.Path.GetDirectoryName(PS.PushPath) & "\utils\zip\7z.exe" & Chr(34)
             If lstScripts.SelectedItems.Count > 0 Then
                 frmSF.DefaultExt = ".zip"
                 frmSF.Filter = ".zip|*.zip"
@@ -119,8 +121,10 @@ Public Class frmEditScripts
     Private Sub ImportScript()
         Dim frmSF As New OpenFileDialog
         Dim sFilePath As String
-        Dim zippaths As String = Chr(34) & IO.Path.GetDirectoryName(PS.PushPath) & "\utils\zip\7z.exe" & Chr(34)
+        Dim zippaths As String
         Try
+            ' With no push file chosen yet, GetDirectoryName throws here and nothing is done.
+            zippaths = Chr(34) & IO.Path.GetDirectoryName(PS.PushPath) & "\utils\zip\7z.exe" & Chr(34)
             frmSF.CheckFileExists = True
             frmSF.DefaultExt = ".zip"
             frmSF.Filter = ".zip|*.zip"
