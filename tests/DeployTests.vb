@@ -103,6 +103,23 @@ Public Class DeployTests
         Dim entry = MaintLog.GetLogs("PC-01", "Office").Single()
         Assert.Equal("VNC Installed", entry.Subject)
         Assert.Contains("Profile: Lab", entry.Data)
+        ' A profile without machine.ini (its push folder had no common\machine.ini) still adds the
+        ' computer, with the cross-thread checks on, as under a debugger.
+        File.Delete(PS.ProfilePath & "\Lab\machine.ini")
+        f = New frmDeployVNC(New ArrayList From {"127.0.0.1"}, "", "Office", New ArrayList From {"Office"})
+        f.Show()
+        f.txtUserName.Text = "admin"
+        f.txtpPassword.Text = "secret"
+        f.chkAddComputers.Checked = True
+        Dim checks As Boolean = Control.CheckForIllegalCrossThreadCalls
+        Control.CheckForIllegalCrossThreadCalls = True
+        Try
+            f.cmdPush.PerformClick()
+            Assert.True(WaitFor(Function() f.IsDisposed))
+        Finally
+            Control.CheckForIllegalCrossThreadCalls = checks
+        End Try
+        Assert.Equal(2, MaintLog.GetLogs("PC-01", "Office").Count)
         For Each o In Application.OpenForms.OfType(Of frmOutput)().ToList()
             o.Dispose()
         Next

@@ -38,9 +38,9 @@ Public Class frmDeployVNC
         Me.Enabled = False
         If Password <> "" Then
             ' The caret is cmd.exe's escape character, so it must be doubled before carets are
-            ' added in front of the pipe and redirect characters. Otherwise those new carets would
-            ' be doubled too. For example, a|b>c becomes a^|b^>c.
-            Password = Replace(Replace(Replace(Replace(Password, "^", "^^"), "|", "^|"), ">", "^>"), "<", "^<")
+            ' added in front of the ampersand, pipe and redirect characters. Otherwise those new
+            ' carets would be doubled too. For example, a&b|c>d becomes a^&b^|c^>d.
+            Password = Replace(Replace(Replace(Replace(Replace(Password, "^", "^^"), "&", "^&"), "|", "^|"), ">", "^>"), "<", "^<")
         End If
         If chkNoIcons.Checked Then
             ' This only changes a path that contains vnc7.cmd. It selects the script variant that
@@ -332,7 +332,7 @@ Public Class frmDeployVNC
             End If
 
         Next
-        Me.Close()
+        OnWindowThread(Me, AddressOf Close)
     End Sub
 
     Private Sub UpdateComputer(ByVal mc As String, ByVal Groupname As String, ByVal i As Integer)
@@ -340,8 +340,7 @@ Public Class frmDeployVNC
         Dim Mac As Object
         Dim ProfileName As String = MyProfile
         Dim ProfileDir As String = PS.ProfilePath & "\" & ProfileName
-        ' Usesmslogon reads machine.ini from the profile folder. A missing file throws before any
-        ' settings for this computer are written.
+        ' Usesmslogon reads machine.ini from the profile folder; a missing file counts as False.
         Dim UseMS As Boolean = Usesmslogon()
         Dim NW As New clsNetwork.clsStuff
         Dim CS As New VNCScanSettings.ClientSettings
@@ -381,7 +380,7 @@ Public Class frmDeployVNC
         If CS.PortNum(mc, Groupname) = "" Then
             CS.PortNum(mc, Groupname) = "5900"
         End If
-        CS.ScanName(mc, Groupname) = cmbGroups.Text
+        CS.ScanName(mc, Groupname) = Groupname
         CS.UseDSM(mc, Groupname) = UsesDSM()
         CS.DSMPlugin(mc, Groupname) = SettingsFile.GetSettingStr("Settings", "DSMPlugin", "")
         CS.LastDeployedProfile(mc, Groupname) = MyProfile
@@ -595,8 +594,8 @@ Public Class frmDeployVNC
     Private Function Usesmslogon() As Boolean
         Dim ProfileName As String = MyProfile
         Dim ProfileDir As String = PS.ProfilePath & "\" & ProfileName
-        ' The whole file is read. If the profile folder has no machine.ini, this throws to the
-        ' caller.
+        ' The whole file is read. A profile folder with no machine.ini counts as not required.
+        If Not File.Exists(ProfileDir & "\machine.ini") Then Return False
         Dim sr0 As New StreamReader(ProfileDir & "\machine.ini")
         Dim ini As String = sr0.ReadToEnd
         sr0.Close()
