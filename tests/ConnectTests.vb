@@ -91,7 +91,17 @@ Public Class ConnectTests
     <Fact>
     Public Sub VNCRowKeepsItsDisconnectTimeOnceTheViewerHasEnded()
         SelectNewComputer(Main, "vncend")
+        GroupSettings.AddLogEntry("Default Group") = "True"
         Main.VNCToolStripMenuItem.PerformClick()
+        ' Another group is chosen while the session runs: the note asked for at its end still goes
+        ' to the computer's group.
+        SelectedGroup = "Lab"
+        Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmNewEntry)().Any()))
+        Dim note As frmNewEntry = Application.OpenForms.OfType(Of frmNewEntry)().Single()
+        note.txtSubject.Text = "checked"
+        note.cmdOK.PerformClick()
+        SelectedGroup = "Default Group"
+        Assert.Equal("checked", MaintLog.GetLogs("vncend", "Default Group").Single().Subject)
         WaitFor(Function() Connections("vncend").Single().DisconnectTime <> Nothing)
         Dim ended As Date = Connections("vncend").Single().DisconnectTime
         Assert.NotEqual(Nothing, ended)

@@ -200,12 +200,12 @@ Partial Public Class frmConnectStatus
                             '// Do nothing :)
                         Case "Stop VNC"
                             '// Just uses the service start code to stop the service :)
-                            GlobalAuth(Computer, SelectedGroup)
+                            GlobalAuth(Computer, GroupName)
                             Dim s As New frmRemoteStart
                             s.StopService(_IPAddress)
                         Case "Remove VNC"
                             '// Uses the remove code to remove it :)
-                            GlobalAuth(Computer, SelectedGroup)
+                            GlobalAuth(Computer, GroupName)
                             Dim r As New frmRemove
                             r.RemoveNow(Computer)
                     End Select
@@ -216,7 +216,7 @@ Partial Public Class frmConnectStatus
                 Try
                     If ShowLogEntry = True Then
                         '// Open that frmNewEntry :)
-                        Dim e As New frmNewEntry(HostName, SelectedGroup)
+                        Dim e As New frmNewEntry(HostName, GroupName)
                         e.Show()
                         ' Keeps this thread here, pumping messages, until the note window is
                         ' hidden, so Connect returns only after the note is done.

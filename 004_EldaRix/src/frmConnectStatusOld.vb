@@ -135,11 +135,11 @@ Public Class frmConnectStatusOld
                     Select Case AfterAction
                         Case "Do Nothing"
                         Case "Stop VNC"
-                            GlobalAuth(Address, SelectedGroup)
+                            GlobalAuth(Address, GroupName)
                             Dim fStart As New frmRemoteStart
                             fStart.StopService(_IPAddress)
                         Case "Remove VNC"
-                            GlobalAuth(Address, SelectedGroup)
+                            GlobalAuth(Address, GroupName)
                             Dim fa As New frmRemove
                             fa.RemoveNow(Address)
                     End Select
@@ -148,7 +148,7 @@ Public Class frmConnectStatusOld
 
                 Try
                     If ShowLogEntry = True Then
-                        Dim fLog As New frmNewEntry(HostName, SelectedGroup)
+                        Dim fLog As New frmNewEntry(HostName, GroupName)
                         fLog.Show()
                         While fLog.Visible
                             System.Windows.Forms.Application.DoEvents()
