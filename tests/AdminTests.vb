@@ -131,6 +131,18 @@ Public Class AdminTests
             GroupSettings.EndIP("Default Group") = "127.0.1.1"
             Main.cmdScanGroup.PerformClick()
             Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmScanning)().Any(Function(f) f.lblStatus.Text.StartsWith("Scan complete"))))
+            ' Another group's computers, scanned from its properties (the tree's right-click menu)
+            ' while "Default Group" stays selected, are that group's.
+            GroupSettings.AddGroup("Office")
+            GroupSettings.PortNum("Office") = GroupSettings.PortNum("Default Group")
+            GroupSettings.UseIP("Office") = "True"
+            gComputer.AddNewComputer("PC-01", "Office", "127.0.0.1")
+            GetType(frmMain).GetField("ClickedNode", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(Main, "Office")
+            Main.Groups11.PerformClick()
+            Dim props As frmGroupProperties = Application.OpenForms.OfType(Of frmGroupProperties)().Single()
+            props.chkScanNow.Checked = True
+            props.cmdOK.PerformClick()
+            Assert.True(WaitFor(Function() gComputer.FoundVNC("PC-01", "Office")))
         Finally
             vnc.Stop()
         End Try

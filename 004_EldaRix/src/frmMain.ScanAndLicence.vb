@@ -75,8 +75,8 @@ Partial Public Class frmMain
                 computernames = GroupSettings.GetComputerNames_AL(GroupName)
                 If computernames.Count > 0 Then
                     CaughtEnding = False
-                    LiveLog.WriteEntry("Starting scan for group " & SelectedGroup & "...")
-                    ScanningStatus = New frmScanning(computernames, SelectedGroup)
+                    LiveLog.WriteEntry("Starting scan for group " & GroupName & "...")
+                    ScanningStatus = New frmScanning(computernames, GroupName)
                     ScanningStatus.ShouldUseIP = UseIPEntry
                     ScanningStatus.Start()
                     ScanningStatus.Visible = True
@@ -128,8 +128,8 @@ Partial Public Class frmMain
 
         If computernames.Count > 0 Then
             CaughtEnding = False
-            LiveLog.WriteEntry("Starting scan for group " & SelectedGroup & "...")
-            ScanningStatus = New frmScanning(computernames, SelectedGroup)
+            LiveLog.WriteEntry("Starting scan for group " & GroupName & "...")
+            ScanningStatus = New frmScanning(computernames, GroupName)
             ScanningStatus.ShouldUseIP = UseIPEntry
             ScanningStatus.Start()
             ScanningStatus.Visible = True
