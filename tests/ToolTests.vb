@@ -62,6 +62,13 @@ Public Class ToolTests
         For i As Integer = 1 To 5
             w.Wizard1.PerformNextButtonClick()
         Next
+        ' Normal mode on a computer without boot.ini deletes the bcdedit safe-boot setting, with the
+        ' credentials entered here.
+        PS.ScriptEngine = "psexec.exe"
+        w.chkUseAlternate.Checked = True
+        w.txtDomain.Text = "lab"
+        w.txtWinUserName.Text = "admin"
+        w.txtWinPassword.Text = "pw"
         ' With the cross-thread checks on, as under a debugger, the run still reaches each computer
         ' and the wizard closes when it is done.
         Dim checks As Boolean = Control.CheckForIllegalCrossThreadCalls
@@ -74,6 +81,7 @@ Public Class ToolTests
             Control.CheckForIllegalCrossThreadCalls = checks
         End Try
         Assert.Equal({"shutdown -t 2 -m \\127.0.0.1 -f -r", "shutdown -t 2 -m \\127.0.0.2 -f -r"}, LogLines("shutdown"))
+        Assert.Equal({"psexec.exe \\127.0.0.1 -u lab\admin -p pw bcdedit /deletevalue safeboot", "psexec.exe \\127.0.0.2 -u lab\admin -p pw bcdedit /deletevalue safeboot"}, LogLines("psexec.exe"))
         Assert.True(Main.Visible)
     End Sub
 

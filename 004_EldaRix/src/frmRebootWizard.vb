@@ -108,6 +108,9 @@ Public Class frmRebootWizard
                             _ping = True
                         End If
                         If _ping = True Then
+                            ' shutdown and AT take no login, so the credentials entered on Finish
+                            ' open a session to the computer first.
+                            If chkUseAlternate.Checked Then AuthUser(UserName, Password, Computers(i))
                             If chkSchedule.Checked = False Then
                                 ' Normal mode first takes the safe-boot settings off, so a machine
                                 ' left in safe mode restarts normally. A failure there still lets
@@ -170,8 +173,9 @@ Public Class frmRebootWizard
         Exit Sub
     End Sub
     ''' <summary>
-    ''' Acts only where the machine has \\computer\c$\boot.ini. Without that file it returns False
-    ''' and changes nothing. Each step returns False on failure and skips the steps after it.
+    ''' Where the machine has \\computer\c$\boot.ini, it edits that file. Without that file, safe
+    ''' mode was set with bcdedit, so the script engine deletes that setting and False is returned.
+    ''' Each step returns False on failure and skips the steps after it.
     ''' </summary>
     Private Function SetNormalReboot(ByVal Computer As String) As Boolean
         Try
@@ -203,6 +207,11 @@ Public Class frmRebootWizard
                 Catch ex As Exception : Return False
                 End Try
             Else
+                Dim t = If(chkUseAlternate.Checked, {UserName, Password}, GetUserName(GroupName, Computer))
+                Dim PsExecString As String = Chr(34) & Application.StartupPath & "\" & PS.ScriptEngine & Chr(34) & " " & QuoteArgument("\\" & Computer)
+                If t(0) <> "" Then PsExecString &= " -u " & QuoteArgument(Replace(LCase(Replace(t(0), Chr(34), "")), "%host%\", "")) & " -p " & QuoteArgument(t(1))
+                ' Waited for, so the setting is gone before the restart.
+                Shell(PsExecString & " bcdedit /deletevalue safeboot", AppWinStyle.NormalFocus, True)
                 Return False
             End If
         Catch ex As Exception : Return False
@@ -261,11 +270,11 @@ Public Class frmRebootWizard
             Else
                 Dim String1 As String = "bcdedit /set safeboot network"
                 Dim PsExecString As String = Chr(34) & Application.StartupPath & "\" & PS.ScriptEngine & Chr(34) & " " & QuoteArgument("\\" & Computer)
-                ' These per-group credentials overwrite the UserName and Password fields set on
-                ' Finish.
-                Dim t = GetUserName(GroupName, Computer)
-                UserName = t(0)
-                Password = t(1)
+                ' The credentials entered on Finish when alternate credentials are chosen, else the
+                ' stored ones; locals, so the fields set on Finish stay for the next computer.
+                Dim t = If(chkUseAlternate.Checked, {Me.UserName, Me.Password}, GetUserName(GroupName, Computer))
+                Dim UserName As String = t(0)
+                Dim Password As String = t(1)
                 DW("UserName started out as " & UserName)
                 If UserName <> "" Then
                     UserName = Replace(UserName, Chr(34), "")
