@@ -63,6 +63,22 @@ Public Class AdminTests
             w.Wizard1.PerformFinishButtonClick()
             Assert.True(WaitFor(Function() w.IsDisposed))
             Assert.True(Main.Visible)
+            ' Windows-logon mode with the stored login, whose domain is %HOST%: each computer logs
+            ' on as itself, and its reg file turns the logon on.
+            Main.Clients1_6.PerformClick()
+            w = Application.OpenForms.OfType(Of frmVNCPasswordWizard)().Single()
+            w.chkUseAlternate.Checked = True
+            w.chkMSLogin.Checked = True
+            w.txtACL.Text = "Administrators"
+            For i As Integer = 1 To 4
+                w.Wizard1.PerformNextButtonClick()
+            Next
+            Assert.True(WaitFor(Function() w.lstStatus.Items.Cast(Of ListViewItem).Where(Function(i) i.Text.Contains(":Finished execution")).Count() = 2))
+            lines = File.ReadAllLines(ToolsLog).Where(Function(l) l.StartsWith("psexec") AndAlso l.Contains(" -u ")).OrderBy(Function(l) l).ToArray()
+            Assert.Equal({"psexec.exe \\127.0.0.1 -u 127.0.0.1\admin -p s3cret -s C:\temp\mslogonacl.exe /i /o C:\temp\acl.txt", "psexec.exe \\127.0.0.1 -u 127.0.0.1\admin -p s3cret -s C:\temp\newreg.cmd",
+                          "psexec.exe \\127.0.0.2 -u 127.0.0.2\admin -p s3cret -s C:\temp\mslogonacl.exe /i /o C:\temp\acl.txt", "psexec.exe \\127.0.0.2 -u 127.0.0.2\admin -p s3cret -s C:\temp\newreg.cmd"}, lines)
+            Assert.Contains("""MSLogonRequired""=dword:00000001", File.ReadAllText("/127.0.0.1/C$/temp/NewReg.reg"))
+            w.Wizard1.PerformFinishButtonClick()
         Finally
             For Each s As String In made
                 If Directory.Exists(s) Then Directory.Delete(s, True)

@@ -69,8 +69,8 @@ Public Class frmVNCPasswordWizard
     End Sub
 
     Private Sub frmWindowsPasswordWizard_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        ' Lets the worker threads started from page 3 read the wizard's boxes (and set txtDomain for
-        ' %HOST%) without the cross-thread check raising; the status list, progress bar, cursor and
+        ' Lets the worker threads started from page 3 read the wizard's boxes without the
+        ' cross-thread check raising; the status list, progress bar, cursor and
         ' Finish button are changed on the wizard's thread (Status, OnWindowThread).
         Control.CheckForIllegalCrossThreadCalls = False
         Wizard1.HelpButtonEnabled = False
@@ -211,7 +211,8 @@ Public Class frmVNCPasswordWizard
     ''' <summary>
     ''' Windows-logon worker for one computer. It authenticates optionally, then finds the system
     ''' drive share and copies acl.txt and MSLogonACL.exe to its temp folder. Next it runs
-    ''' MSLogonACL remotely, updates ultravnc.ini if found, then writes and runs the command file.
+    ''' MSLogonACL remotely, updates ultravnc.ini if found, then writes the logon reg file
+    ''' (WriteRegFile2) and writes and runs the command file.
     ''' </summary>
     Private Sub SetACL()
         Dim ComputerName As String = ""
@@ -227,7 +228,8 @@ Public Class frmVNCPasswordWizard
                 ' steps below.
                 Status(ComputerName & ":Authenticating", 0)
                 If txtDomain.Text <> "" Then
-                    user = txtDomain.Text & "\" & txtWinUserName.Text
+                    ' As in ExecuteFile, %host% stands for the computer itself.
+                    user = If(LCase(txtDomain.Text) = "%host%", ComputerName, txtDomain.Text) & "\" & txtWinUserName.Text
                 Else
                     user = txtWinUserName.Text
                 End If
@@ -337,7 +339,7 @@ Public Class frmVNCPasswordWizard
 
             End Try
             Status(ComputerName & ":Writing reg file for " & ComputerName, 0)
-
+            WriteRegFile2(ComputerName, Vista7, x64, s)
             WriteCmdFile(ComputerName, user, Vista7, x64, s)
             ExecuteFile(ComputerName, Vista7, x64, s)
 
@@ -441,7 +443,7 @@ Public Class frmVNCPasswordWizard
 
                 server = gComputer.ServerPath(ComputerName, SelectedGroup)
                 If server = "" Then
-                    server = VNCVersion(ComputerName, ComputerName, SelectedGroup, False)
+                    server = VNCVersion(ComputerName, ComputerName, SelectedGroup, True)
                 End If
                 If version <> "" Then
                     If InStr(version, "ultra") And Not InStr(version, "1.1.0") Then
@@ -538,8 +540,9 @@ Public Class frmVNCPasswordWizard
     ''' <summary>
     ''' Probes the remote registry for a VNC service ImagePath in fixed order, then known install
     ''' folders. It reads the executable's product name and version, and on success stores version,
-    ''' brand and server path for HostName and Mygroup. Returns Nothing when the machine name is
-    ''' empty, the registry is unreachable or nothing is found.
+    ''' brand and server path for HostName and Mygroup, and returns the version (the server path
+    ''' when imgpath is True). Returns Nothing when the machine name is empty, the registry is
+    ''' unreachable or nothing is found.
     ''' </summary>
     Private Function VNCVersion(ByVal Address As String, ByVal HostName As String, ByVal Mygroup As String, ByVal imgpath As Boolean) As String
         Dim ver As String = Nothing
@@ -654,10 +657,14 @@ Public Class frmVNCPasswordWizard
                 Server = Replace(Server, " -service", "")
                 Server = Replace(Server, Chr(34), "")
                 Server = Trim(Server)
-                Dim Drive = Strings.Left(Server, 1)
-                Server = Replace(Server, Strings.Left(Server, 2), "")
+                ' A path the file probes found is already on the admin share.
+                If Not Server.StartsWith("\\") Then
+                    Dim Drive = Strings.Left(Server, 1)
+                    Server = Replace(Server, Strings.Left(Server, 2), "")
 
-                Server = "\\" & machine & "\" & Drive & "$" & Server
+                    Server = "\\" & machine & "\" & Drive & "$" & Server
+                End If
+
 
 
                 If IO.File.Exists(Server) Then
@@ -702,6 +709,8 @@ Public Class frmVNCPasswordWizard
             End If
 
             If ver <> "" Then
+                ' The server's path when imgpath is True, else its version.
+                VNCVersion = If(imgpath, Server, ver)
                 Try
                     Dim gc As VNCScanSettings.ClientSettings = New VNCScanSettings.ClientSettings
                     gc.VNCVersion(HostName, Mygroup) = ver
@@ -905,9 +914,11 @@ Public Class frmVNCPasswordWizard
 
                 CL = BE & " \\" & computername
                 If chkUseAlternate.Checked And txtWinUserName.Text <> "" And txtWinPassword.Text <> "" Then
-                    If LCase(txtDomain.Text) = "%host%" Then txtDomain.Text = computername
-                    If txtDomain.Text <> "" Then
-                        user = txtDomain.Text & "\" & txtWinUserName.Text
+                    ' Each worker puts its own computer in place of %host%; the box stays as typed.
+                    Dim domain As String = txtDomain.Text
+                    If LCase(domain) = "%host%" Then domain = computername
+                    If domain <> "" Then
+                        user = domain & "\" & txtWinUserName.Text
                     End If
                     CL = CL & " -u " & QuoteArg(user) & " -p " & QuoteArg(txtWinPassword.Text)
                 End If
