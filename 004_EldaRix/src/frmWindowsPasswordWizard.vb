@@ -233,7 +233,8 @@ Public Class frmWindowsPasswordWizard
     Private Sub WizardPage2_NextButtonClick(sender As Object, e As ActiproSoftware.Wizard.WizardPageCancelEventArgs) Handles WizardPage2.NextButtonClick
         If txtNewPassword.Text <> txtNewPassword2.Text Then
             MsgBox("Your passwords to not match")
-            ' Reselecting page 2 keeps the wizard there until both password boxes match.
+            ' Cancelling the Next keeps the wizard on page 2 until both password boxes match.
+            e.Cancel = True
             Wizard1.SelectedPage = WizardPage2
         End If
     End Sub
