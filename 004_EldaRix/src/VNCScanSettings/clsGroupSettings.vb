@@ -963,7 +963,7 @@ Public Class clsGroupSettings
     End Property
     Public Property SortRank(ByVal GroupName As String) As Integer
         Get
-            Return GetSetting("SortRank", GroupName)
+            Return Val(GetSetting("SortRank", GroupName))
         End Get
         Set(ByVal Value As Integer)
             ' Passing "Integer" makes SetSetting store a number parsed by Val rather than text.
@@ -1267,7 +1267,7 @@ Public Class clsGroupSettings
     ''' </summary>
     Public Property RDP_Colors(ByVal GroupName As String) As String
         Get
-            Dim I As Integer = GetSetting("RDP_Colors", GroupName)
+            Dim I As String = GetSetting("RDP_Colors", GroupName)
             If Val(I) < 16 Then I = "16"
             Return I
         End Get
@@ -1380,7 +1380,12 @@ Public Class clsGroupSettings
     End Property
 
     Public Sub Dispose()
-
+        ' The connection that the methods leave open is closed here, as ClientSettings.dispose does.
+        Try
+            oAccessConn.Close()
+            oAccessConn.Dispose()
+        Catch ex As Exception
+        End Try
         Me.Finalize()
     End Sub
     Public Function GetComputersList(ByVal GroupName As String, Optional ByVal OrderBy As String = "") As List(Of Entry)
@@ -1531,7 +1536,7 @@ Public Class clsGroupSettings
                 End Try
             End While
         End If
-
+        dataReader.Close()
         Return l
     End Function
 
