@@ -466,7 +466,7 @@ Partial Public Class frmMain
                         Exit Sub
                     End Try
 
-                    ' The form is initialised here but not shown in this branch.
+                    ' init fills the form and shows it.
                     ComputerPropertiesForm = New frmComputerProperties
                     ComputerPropertiesForm.init(computer, sGroup)
                 End If

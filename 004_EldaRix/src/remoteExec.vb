@@ -201,7 +201,7 @@ End Class
 Public Class RemoteCommand
     ''' <summary>
     ''' ProfileDir is the profile's folder (profiles root \ profile name). Password arrives escaped
-    ''' for a cmd line (^ before ^ | &lt; &gt;), as frmDeployVNC.DeployProfile hands it on;
+    ''' for a cmd line (^ before ^ &amp; | &lt; &gt;), as frmDeployVNC.DeployProfile hands it on;
     ''' clsDeployVNC escapes for its own script, so the carets are taken off first.
     ''' </summary>
     Public Sub DeployVNC(ByVal PushPath As String, ByVal ProfileDir As String, ByVal Address As String, ByVal UserName As String, ByVal Password As String)

@@ -68,7 +68,7 @@ Public Class clsNoBackgroundScanner
                         If IP <> DNSNames.Item(i) Then
                             'Update the IP in the DB.
                             gComputer.IPAddress(DNSNames.Item(i), _Group) = IP
-                            RaiseEvent UpdatedIP(DNSNames.Item(i), IP, _Group, Computers.Item(i))
+                            RaiseEvent UpdatedIP(DNSNames.Item(i), IP, _Group, DNSNames.Item(i))
                         End If
 
                     Catch ex As Exception
